@@ -1,0 +1,53 @@
+Partial Class AlarmSettingsForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ProfileCurrentlyLowPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ProfileNormal2LowPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ProfileHigh2NormalPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ProfileCurrentlyHighPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ProfileNormal2HighPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox10 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox9 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox8 As System.Windows.Forms.PictureBox
+    Friend WithEvents ASPressureControlTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents CreateFlatProfileGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents PressureControlDeadBandTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label83 As System.Windows.Forms.Label
+    Friend WithEvents PressureControlDeadBandVScrollBar As System.Windows.Forms.VScrollBar
+    Friend WithEvents DeadbandUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents CreatePressureControlProfileButton As System.Windows.Forms.Button
+    Friend WithEvents Label84 As System.Windows.Forms.Label
+    Friend WithEvents ProfileCentreUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents PressureControlProfileCentreNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents PressureControlConfigureAlarmsButton As System.Windows.Forms.Button
+    Friend WithEvents DSTProfileShiftLabel As System.Windows.Forms.Label
+    Friend WithEvents DSTProfileShiftCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents DSTProfileShiftComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents EditAlarmProfilesPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents DSTProfileShiftGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents PressureControlAlarmsWarningPanel As System.Windows.Forms.Panel
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents PresConAlarmsWarningPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents CSOAlarmsWarningPanel As System.Windows.Forms.Panel
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents CSOAlarmsWarningPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents CSOConfigureAlarmsButton As System.Windows.Forms.Button
+    Friend WithEvents ProgramCSOThresholdsListView As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ProgramThresholdsGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents RemoveButton As System.Windows.Forms.Button
+    Friend WithEvents AddCSOThresholdsTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ApplyButton As System.Windows.Forms.Button
+    Friend WithEvents AddButton As System.Windows.Forms.Button
+    Friend WithEvents AddCSOThresholdsWarningPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ProfileAlarmRoutingLabel As System.Windows.Forms.Label
+    Friend WithEvents ProfileSizeLabel As System.Windows.Forms.Label
+    Friend WithEvents ThreshholdProfileAlarmsPanel As System.Windows.Forms.Panel
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents ThresholdLow2NormalPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ThresholdNormal2HighEnableCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ThresholdCurrentlyLowPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ThresholdLow2NormalEnableCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ThresholdNormal2LowPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ThresholdHigh2NormalEnableCheckBox As System.Windows.Forms.CheckBox
+End Class

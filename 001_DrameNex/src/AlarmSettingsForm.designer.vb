@@ -1,0 +1,57 @@
+Partial Class AlarmSettingsForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents ASThresholdTagPage As System.Windows.Forms.TabPage
+    Friend WithEvents ASProfileTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents ASAdvancedTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents ASCSOTabPage As System.Windows.Forms.TabPage
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents SaveButton As System.Windows.Forms.Button
+    Friend WithEvents CancelButton1 As System.Windows.Forms.Button
+    Friend WithEvents Label79 As Label
+    Friend WithEvents CSOProfileLowValueLabel As Label
+    Friend WithEvents Label73 As Label
+    Friend WithEvents Label77 As Label
+    Friend WithEvents CSOThresholdHighValueLabel As Label
+    Friend WithEvents CSOProfileHighValueLabel As Label
+    Friend WithEvents Label71 As Label
+    Friend WithEvents Label75 As Label
+    Friend WithEvents CSOThresholdLowValueLabel As Label
+    Friend WithEvents CSOProfileDeadbandLabel As Label
+    Friend WithEvents Label72 As Label
+    Friend WithEvents CSOProfileValueLabel As Label
+    Friend WithEvents ProfileNormal2LowEnableCheckBox As CheckBox
+    Friend WithEvents ProfileCurrentlyLowEnableCheckBox As CheckBox
+    Friend WithEvents ProfileCurrentlyHighEnableCheckBox As CheckBox
+    Friend WithEvents ProfileLow2NormalEnableCheckBox As CheckBox
+    Friend WithEvents ProfileNormal2HighEnableCheckBox As CheckBox
+    Friend WithEvents ProfileHigh2NormalEnableCheckBox As CheckBox
+    Friend WithEvents Label1 As Label
+    Friend WithEvents SendOptionsGroupBox As GroupBox
+    Friend WithEvents RepeatDataSendCheckBox As CheckBox
+    Friend WithEvents SendOptionsComboBox As ComboBox
+    Friend WithEvents ThresholdLowEnableCheckBox As CheckBox
+    Friend WithEvents ThresholdHighEnableCheckBox As CheckBox
+    Friend WithEvents ThresholdLowUnitsLabel As Label
+    Friend WithEvents ThresholdHighUnitsLabel As Label
+    Friend WithEvents ThresholdLowNUD As NumericUpDown
+    Friend WithEvents ThresholdHighNUD As NumericUpDown
+    Friend WithEvents WriteFlatProfileLabel As Label
+    Friend WithEvents ThresholdLowWindowCheckBox As CheckBox
+    Friend WithEvents ThresholdHighWindowCheckBox As CheckBox
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Label8 As Label
+    Friend WithEvents Label13 As Label
+    Friend WithEvents Label12 As Label
+    Friend WithEvents Label11 As Label
+    Friend WithEvents ThresholdLowLabel As Label
+    Friend WithEvents ThresholdHighLabel As Label
+    Friend WithEvents RepeatSendingDataPictureBox As PictureBox
+    Friend WithEvents ProfileLow2NormalPictureBox As PictureBox
+End Class

@@ -1,0 +1,56 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MainTabControl As System.Windows.Forms.TabControl
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ToolsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContentsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IndexToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SearchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents ActivityToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents LocalTab As System.Windows.Forms.TabPage
+    Friend WithEvents C4_GeneralTab As System.Windows.Forms.TabPage
+    Friend WithEvents C4_ChannelsTab As System.Windows.Forms.TabPage
+    Friend WithEvents C4_RemoteCommsTab As System.Windows.Forms.TabPage
+    Friend WithEvents C4_AlarmsTab As System.Windows.Forms.TabPage
+    Friend WithEvents C4_IndexTab As System.Windows.Forms.TabPage
+    Friend WithEvents C4_PressureControlTab As System.Windows.Forms.TabPage
+    Friend WithEvents CommunicateButton As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents C4_LoggerVersionLabel As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents C4_MemSizeLabel As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents PCClockLabel As System.Windows.Forms.Label
+    Friend WithEvents LoggerClockLabel As System.Windows.Forms.Label
+    Friend WithEvents ClockLabel As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents SetClockButton As System.Windows.Forms.Button
+    Friend WithEvents StartStopButton As System.Windows.Forms.Button
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents NpMainValueTextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents NpMainValueTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents NpMainValueTextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents NpTitleLabel As System.Windows.Forms.Label
+    Friend WithEvents NpMainPromptLabel1 As System.Windows.Forms.Label
+    Friend WithEvents NpMainPromptLabel3 As System.Windows.Forms.Label
+    Friend WithEvents NpMainPromptLabel2 As System.Windows.Forms.Label
+    Friend WithEvents NpMainPromptLabel6 As System.Windows.Forms.Label
+    Friend WithEvents NpMainValueTextBox6 As System.Windows.Forms.TextBox
+    Friend WithEvents NpMainPromptLabel5 As System.Windows.Forms.Label
+    Friend WithEvents NpMainValueTextBox5 As System.Windows.Forms.TextBox
+    Friend WithEvents NpMainPromptLabel4 As System.Windows.Forms.Label
+    Friend WithEvents NpMainValueTextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents GTabNpChangesLabel As System.Windows.Forms.Label
+    Friend WithEvents NpMainPromptLabel7 As System.Windows.Forms.Label
+    Friend WithEvents NpMainValueTextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents SecondsTickTimer As System.Windows.Forms.Timer
+End Class

@@ -1,0 +1,54 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CRDecrementNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents CRIncrementNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents CRDecrementLabel As System.Windows.Forms.Label
+    Friend WithEvents CRIncrementLabel As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents ClosedLoopCommsGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox12 As System.Windows.Forms.GroupBox
+    Friend WithEvents ZeroReservoirButton As System.Windows.Forms.Button
+    Friend WithEvents RequiredReservoirNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents RequiredReservoirUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents CurrentReservoirLabel As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents ReservoirPanel As System.Windows.Forms.Panel
+    Friend WithEvents Label46 As Label
+    Friend WithEvents ReservoirFullScaleComboBox As ComboBox
+    Friend WithEvents PumpTimeoutNUD As NumericUpDown
+    Friend WithEvents ReservoirThresholdNUD As NumericUpDown
+    Friend WithEvents ThresholdLabel1 As Label
+    Friend WithEvents PumpTimeoutLabel As Label
+    Friend WithEvents ReservoirThresholdUnitsLabel As Label
+    Friend WithEvents C4_AdvancedSettingsCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ValveOpTimeoutsGroupBox As GroupBox
+    Friend WithEvents C4_ExhaustTimeoutNUD As NumericUpDown
+    Friend WithEvents C4_InletTimeoutNUD As NumericUpDown
+    Friend WithEvents C4_ExhaustTimeoutLabel As Label
+    Friend WithEvents Label48 As Label
+    Friend WithEvents C4_InletTimeoutLabel As Label
+    Friend WithEvents Label49 As Label
+    Friend WithEvents C4_ValveParametersGroupBox As GroupBox
+    Friend WithEvents C4_ExhaustValveDeadbandNUD As NumericUpDown
+    Friend WithEvents C4_InletValveDeadbandNUD As NumericUpDown
+    Friend WithEvents C4_ExhaustValveCoefficientNUD As NumericUpDown
+    Friend WithEvents C4_InletValveCoefficientNUD As NumericUpDown
+    Friend WithEvents Label50 As Label
+    Friend WithEvents Label51 As Label
+    Friend WithEvents Label52 As Label
+    Friend WithEvents Label53 As Label
+    Friend WithEvents Label54 As Label
+    Friend WithEvents Label55 As Label
+    Friend WithEvents Label56 As Label
+    Friend WithEvents Label57 As Label
+    Friend WithEvents FailsafeThresholdPanel As System.Windows.Forms.Panel
+    Friend WithEvents FailsafeThresholdNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents IndexLVColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ITabEditFormatButton As System.Windows.Forms.Button
+    Friend WithEvents NpChangesPanel As Panel
+End Class

@@ -1,0 +1,52 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents WiFiGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents Label87 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents WiFiWake_TapCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents WiFiWake_NFCCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents WiFiWake_MagnetCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label88 As System.Windows.Forms.Label
+    Friend WithEvents WiFiPasswordTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents StartWiFiButton As System.Windows.Forms.Button
+    Friend WithEvents Label90 As System.Windows.Forms.Label
+    Friend WithEvents WiFiNoConnectTimeoutNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents WiFiAdvancedPanel As System.Windows.Forms.Panel
+    Friend WithEvents Label99 As System.Windows.Forms.Label
+    Friend WithEvents WiFiInactivityTimeoutNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label100 As System.Windows.Forms.Label
+    Friend WithEvents WiFiAdvancedCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label101 As System.Windows.Forms.Label
+    Friend WithEvents CO1GraphPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents CO1Phase2ClearButton As System.Windows.Forms.Button
+    Friend WithEvents CO1Phase1ClearButton As System.Windows.Forms.Button
+    Friend WithEvents CO1Phase1StartLabel As System.Windows.Forms.Label
+    Friend WithEvents CO1Phase2EndLabel As System.Windows.Forms.Label
+    Friend WithEvents CO1Phase1EndLabel As System.Windows.Forms.Label
+    Friend WithEvents CO1Phase2StartLabel As System.Windows.Forms.Label
+    Friend WithEvents IndexLVColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ITabSnapshotGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents ITabSnapshotIntervalLabel As System.Windows.Forms.Label
+    Friend WithEvents ITabSnapshotIntervalComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label102 As System.Windows.Forms.Label
+    Friend WithEvents ITabSnapshotTimeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents TempHistToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CO2GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents CO2EnableCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label116 As System.Windows.Forms.Label
+    Friend WithEvents CO2NumComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents CO2Phase2StartLabel As System.Windows.Forms.Label
+    Friend WithEvents CO2Phase1EndLabel As System.Windows.Forms.Label
+    Friend WithEvents CO2Phase2EndLabel As System.Windows.Forms.Label
+    Friend WithEvents CO2Phase1StartLabel As System.Windows.Forms.Label
+    Friend WithEvents CO2Phase2ClearButton As System.Windows.Forms.Button
+    Friend WithEvents CO2Phase1ClearButton As System.Windows.Forms.Button
+    Friend WithEvents CO2GraphPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents CO2Phase2StateLabel As System.Windows.Forms.Label
+    Friend WithEvents CO2Phase1StateLabel As System.Windows.Forms.Label
+    Friend WithEvents CO2Phase2EndDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents CO2Phase2StartDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents CO2Phase1EndDateTimePicker As System.Windows.Forms.DateTimePicker
+End Class

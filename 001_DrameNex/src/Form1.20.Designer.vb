@@ -1,0 +1,53 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CO2Phase1StartDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents CO1InvertButton As System.Windows.Forms.Button
+    Friend WithEvents CO2InvertButton As System.Windows.Forms.Button
+    Friend WithEvents DevelopToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SimulatorSettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SimulatorRunToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadLoggerInfoFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WiFiConnectionToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents SubDaily3Panel As System.Windows.Forms.Panel
+    Friend WithEvents HLCLabel As System.Windows.Forms.Label
+    Friend WithEvents Label111 As System.Windows.Forms.Label
+    Friend WithEvents ExtBattSenseLabel As System.Windows.Forms.Label
+    Friend WithEvents Label109 As System.Windows.Forms.Label
+    Friend WithEvents ExtBattLabel As System.Windows.Forms.Label
+    Friend WithEvents Label107 As System.Windows.Forms.Label
+    Friend WithEvents IntBattLabel As System.Windows.Forms.Label
+    Friend WithEvents Label105 As System.Windows.Forms.Label
+    Friend WithEvents PowerModeLabel As System.Windows.Forms.Label
+    Friend WithEvents Label104 As System.Windows.Forms.Label
+    Friend WithEvents ConverterValueLabel As System.Windows.Forms.Label
+    Friend WithEvents ConverterLabel As System.Windows.Forms.Label
+    Friend WithEvents TemperatureLabel As System.Windows.Forms.Label
+    Friend WithEvents Label106 As System.Windows.Forms.Label
+    Friend WithEvents OrientationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MagneticSensorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsToolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents HardwareBuildToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CheckConfigurationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ChainIDToolStripStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ViewLogsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShortcutKeysToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GPSLocationGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents LongitudeLabel As System.Windows.Forms.Label
+    Friend WithEvents LatitudeLabel As System.Windows.Forms.Label
+    Friend WithEvents RecordGPSLocButton As System.Windows.Forms.Button
+    Friend WithEvents Label140 As System.Windows.Forms.Label
+    Friend WithEvents Label145 As System.Windows.Forms.Label
+    Friend WithEvents GeoLocAccuracyLabel As System.Windows.Forms.Label
+    Friend WithEvents GeoLocAccuracyPromptLabel As System.Windows.Forms.Label
+    Friend WithEvents SimulatorControlToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Index1TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Index2TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Index3TextBox As System.Windows.Forms.TextBox
+End Class

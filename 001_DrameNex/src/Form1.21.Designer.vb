@@ -1,0 +1,53 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Index4TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Index5TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Index6TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Index7TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Index8TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents C4_PresConTabControl As System.Windows.Forms.TabControl
+    Friend WithEvents C4_PresCon_StatusTab As System.Windows.Forms.TabPage
+    Friend WithEvents C4_PresCon_ModesTab As System.Windows.Forms.TabPage
+    Friend WithEvents C4_PresCon_SettingsTab As System.Windows.Forms.TabPage
+    Friend WithEvents BypassValveHeadlossNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents BypassValveHeadlossUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents Label112 As System.Windows.Forms.Label
+    Friend WithEvents Label130 As System.Windows.Forms.Label
+    Friend WithEvents InletProfileComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label129 As System.Windows.Forms.Label
+    Friend WithEvents InletModeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents C4_OutletModeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label118 As System.Windows.Forms.Label
+    Friend WithEvents Label113 As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletTargetLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletTargetValueLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletTargetValueNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents C4_OutletTargetUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletThresholdUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletThresholdNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents C4_OutletThresholdLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_InletTargetLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_InletTargetValueLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_InletTargetValueNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents C4_InletTargetUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_InletThresholdUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_InletThresholdNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents C4_InletThresholdLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_InletTargetPanel As System.Windows.Forms.Panel
+    Friend WithEvents C4_OutletTargetPanel As System.Windows.Forms.Panel
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents C4_BypassValveLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_BypassValvePictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents AlarmDecayNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents AveragingTimeLabel As System.Windows.Forms.Label
+    Friend WithEvents AveragingNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents OutletProfileLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletProfileComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents ModuloNumberPanel As System.Windows.Forms.Panel
+    Friend WithEvents CRDecrementPanel As System.Windows.Forms.Panel
+    Friend WithEvents Label117 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,62 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+    Implements System.Windows.Forms.IMessageFilter
+
+    Friend WithEvents OutletProtectionUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents OutletProtectionThresholdNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label119 As System.Windows.Forms.Label
+    Friend WithEvents InletGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents C4_OutletGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents MiscellaneousGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents TankLevelSettingsPanel As System.Windows.Forms.Panel
+    Friend WithEvents Label110 As System.Windows.Forms.Label
+    Friend WithEvents TankLevelUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents Label120 As System.Windows.Forms.Label
+    Friend WithEvents TankLevelFillOffsetNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label123 As System.Windows.Forms.Label
+    Friend WithEvents Label124 As System.Windows.Forms.Label
+    Friend WithEvents TankLevelTimeoutNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents AlarmDecayPanel As System.Windows.Forms.Panel
+    Friend WithEvents OutletProfilePanel As System.Windows.Forms.Panel
+    Friend WithEvents OutletAltProfilePanel As System.Windows.Forms.Panel
+    Friend WithEvents OutletAltProfileLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletAltProfileComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents InletProfilePanel As System.Windows.Forms.Panel
+    Friend WithEvents TankLevelDisabledLabel As System.Windows.Forms.Label
+    Friend WithEvents Label131 As System.Windows.Forms.Label
+    Friend WithEvents Label132 As System.Windows.Forms.Label
+    Friend WithEvents _420FeedbackCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label134 As System.Windows.Forms.Label
+    Friend WithEvents _420FeedbackDisabledLabel As System.Windows.Forms.Label
+    Friend WithEvents AlarmDecaySettingsPanel As System.Windows.Forms.Panel
+    Friend WithEvents AlarmDecayDisabledLabel As System.Windows.Forms.Label
+    Friend WithEvents InletSettingsPanel As System.Windows.Forms.Panel
+    Friend WithEvents InletDisabledLabel As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents OutletAltProfileDisabledLabel As System.Windows.Forms.Label
+    Friend WithEvents _420FeedbackPanel As System.Windows.Forms.Panel
+    Friend WithEvents TankLevelGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents C4_InletProfileXLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_InletProfilePictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents C4_InletProfileYLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletProfile2PictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents C4_OutletProfile2XLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletProfile2YLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletProfile1PictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents C4_OutletProfile1XLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletProfile1YLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_FlowTargetPanel As System.Windows.Forms.Panel
+    Friend WithEvents C4_FlowTargetLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_FlowThresholdLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_FlowThresholdNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents C4_FlowThresholdUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_FlowTargetUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_FlowTargetValueLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_FlowTargetValueNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents OutletOffsetPanel As System.Windows.Forms.Panel
+    Friend WithEvents C4_OutletOffsetLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_TimeRemainingLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletOffsetTimeLabel As System.Windows.Forms.Label
+    Friend WithEvents OutletOffsetValueLabel As System.Windows.Forms.Label
+    Friend WithEvents C4_OutletProtectionWarningLabel As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,56 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Daily1to2CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label103 As System.Windows.Forms.Label
+    Friend WithEvents Label121 As System.Windows.Forms.Label
+    Friend WithEvents Daily2to1DateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents AlarmsTabListView As System.Windows.Forms.ListView
+    Friend WithEvents AlarmsLVColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader8 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmIconsHighPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents AlarmsLVColumnHeader9 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader10 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader11 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader12 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader13 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader14 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader15 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader16 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmsLVColumnHeader17 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents AlarmIconsLowPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents AlarmIconsExtraPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ATabEditChannelButton As System.Windows.Forms.Button
+    Friend WithEvents RepeatDataSendOnAlarmGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents ThresholdAlarmsTimeWindowGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents Label122 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents NumberOfRepeatsNoteLabel As System.Windows.Forms.Label
+    Friend WithEvents Label127 As System.Windows.Forms.Label
+    Friend WithEvents Label126 As System.Windows.Forms.Label
+    Friend WithEvents C4_RepeatIntervalNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label125 As System.Windows.Forms.Label
+    Friend WithEvents C4_NumberOfRepeatsNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ATabLVContextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ATabEditChannelContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ATabCopyAllContextMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ThresholdAlarmTimeWindowEndComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents ThresholdAlarmTimeWindowStartComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents AlarmIconsAdvancedPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents N4_GeneralTab As System.Windows.Forms.TabPage
+    Friend WithEvents N4_ChannelsTab As System.Windows.Forms.TabPage
+    Friend WithEvents N4_DigitalAlarmsTab As System.Windows.Forms.TabPage
+    Friend WithEvents N4_ClockedOutputsTab As System.Windows.Forms.TabPage
+    Friend WithEvents N4_PressureControlTab As System.Windows.Forms.TabPage
+    Friend WithEvents N4_DisplayTab As System.Windows.Forms.TabPage
+    Friend WithEvents N4_RemoteCommsTab As System.Windows.Forms.TabPage
+    Friend WithEvents N4_PowerTab As System.Windows.Forms.TabPage
+    Friend WithEvents N4_GeneralTab_ClocksGroupBox As System.Windows.Forms.GroupBox
+End Class

@@ -1,0 +1,57 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents N4_SetClockButton As System.Windows.Forms.Button
+    Friend WithEvents N4_ClockLabel As System.Windows.Forms.Label
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents N4_PCClockLabel As System.Windows.Forms.Label
+    Friend WithEvents N4_LoggerClockLabel As System.Windows.Forms.Label
+    Friend WithEvents N4_StartStopButton As System.Windows.Forms.Button
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents N4_StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents N4_GeneralTab_LoggerGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents Label75 As System.Windows.Forms.Label
+    Friend WithEvents N4_MemSizeLabel As System.Windows.Forms.Label
+    Friend WithEvents Label79 As System.Windows.Forms.Label
+    Friend WithEvents N4_LoggerVersionLabel As System.Windows.Forms.Label
+    Friend WithEvents Label84 As System.Windows.Forms.Label
+    Friend WithEvents Label128 As System.Windows.Forms.Label
+    Friend WithEvents N4_GeneralTab_ScratchpadGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents Label148 As System.Windows.Forms.Label
+    Friend WithEvents N4_ScratchpadTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents N4_GeneralTab_CellModGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents N4_EMSerialNumberTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label150 As System.Windows.Forms.Label
+    Friend WithEvents N4_EMVersionLabel As System.Windows.Forms.Label
+    Friend WithEvents Label152 As System.Windows.Forms.Label
+    Friend WithEvents Label153 As System.Windows.Forms.Label
+    Friend WithEvents N4_LoggerUserCountNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents N4_LoggerUnitID_NUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents N4_RemoteCommsCMGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents N4_RemoteCommsLoggerGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents N4_ScratchpadCharsUsedLabel As System.Windows.Forms.Label
+    Friend WithEvents TextBoxContextMenuStrip As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents TBCutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBCopyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBPasteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TBDeleteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TBSelectAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label73 As System.Windows.Forms.Label
+    Friend WithEvents DialOutNumber3Label As System.Windows.Forms.Label
+    Friend WithEvents N4_Dialout1TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents N4_Dialout3TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents N4_Dialout2TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label83 As System.Windows.Forms.Label
+    Friend WithEvents N4_MQTTBrokerGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents Label147 As System.Windows.Forms.Label
+    Friend WithEvents N4_MQTTBrokerURLTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents N4_MQTTBrokerPortTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label149 As System.Windows.Forms.Label
+    Friend WithEvents N4_APNGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents Label151 As System.Windows.Forms.Label
+    Friend WithEvents Label154 As System.Windows.Forms.Label
+    Friend WithEvents N4_APNUserNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents N4_APNPasswordTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents N4_APNServerTextBox As System.Windows.Forms.TextBox
+End Class

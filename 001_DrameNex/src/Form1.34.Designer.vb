@@ -1,0 +1,54 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents A1_Low_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents A1_High_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents A2_Low_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents A2_High_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents A3_Low_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents A3_High_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents A4_Low_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents A4_High_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents C1_Low_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents C1_High_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents C2_Low_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents C2_High_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents N4_CalibrateButton As System.Windows.Forms.Button
+    Friend WithEvents Label192 As System.Windows.Forms.Label
+    Friend WithEvents Label160 As System.Windows.Forms.Label
+    Friend WithEvents Label195 As System.Windows.Forms.Label
+    Friend WithEvents Label202 As System.Windows.Forms.Label
+    Friend WithEvents Label209 As System.Windows.Forms.Label
+    Friend WithEvents A2_RateComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents A2_RangeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents A2_UnitComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents A2_LiveLabel As System.Windows.Forms.Label
+    Friend WithEvents Label224 As System.Windows.Forms.Label
+    Friend WithEvents Label231 As System.Windows.Forms.Label
+    Friend WithEvents Label232 As System.Windows.Forms.Label
+    Friend WithEvents A3_RateComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents A3_RangeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents A3_UnitComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents A3_LiveLabel As System.Windows.Forms.Label
+    Friend WithEvents Label239 As System.Windows.Forms.Label
+    Friend WithEvents Label241 As System.Windows.Forms.Label
+    Friend WithEvents Label242 As System.Windows.Forms.Label
+    Friend WithEvents A4_RateComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents A4_RangeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents A4_UnitComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents A4_LiveLabel As System.Windows.Forms.Label
+    Friend WithEvents Label244 As System.Windows.Forms.Label
+    Friend WithEvents Label245 As System.Windows.Forms.Label
+    Friend WithEvents Label246 As System.Windows.Forms.Label
+    Friend WithEvents C1_RateComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents C1_RangeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents C1_UnitComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents C1_LiveLabel As System.Windows.Forms.Label
+    Friend WithEvents Label248 As System.Windows.Forms.Label
+    Friend WithEvents Label249 As System.Windows.Forms.Label
+    Friend WithEvents Label250 As System.Windows.Forms.Label
+    Friend WithEvents C2_RateComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents C2_RangeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents C2_UnitComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents C2_LiveLabel As System.Windows.Forms.Label
+End Class

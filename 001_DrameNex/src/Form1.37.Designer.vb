@@ -1,0 +1,55 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents FTCHigh_ClearButton As System.Windows.Forms.Button
+    Friend WithEvents FTCHigh_AlarmStatusPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents FTCHigh_DialOnAlarmCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents FTCHigh_AlarmEnableCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label259 As System.Windows.Forms.Label
+    Friend WithEvents Label260 As System.Windows.Forms.Label
+    Friend WithEvents Label261 As System.Windows.Forms.Label
+    Friend WithEvents Label262 As System.Windows.Forms.Label
+    Friend WithEvents Label264 As System.Windows.Forms.Label
+    Friend WithEvents Label265 As System.Windows.Forms.Label
+    Friend WithEvents Label266 As System.Windows.Forms.Label
+    Friend WithEvents N4_SetCellularModuleClockPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents N4_SetLoggerClockPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents LicenceToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents N4_PressureControlTab_Low_AlarmTimeLabel As System.Windows.Forms.Label
+    Friend WithEvents Label243 As System.Windows.Forms.Label
+    Friend WithEvents N4_PressureControlTab_High_AlarmTimeLabel As System.Windows.Forms.Label
+    Friend WithEvents N4_ControlTimeoutNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents N4_ControlTimeoutLabel As System.Windows.Forms.Label
+    Friend WithEvents Label375 As System.Windows.Forms.Label
+    Friend WithEvents N4_SettleTimeNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label257 As System.Windows.Forms.Label
+    Friend WithEvents ProfilingGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents InferenceOfFlowGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents N4_OutletGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents N4_OutletModeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label331 As System.Windows.Forms.Label
+    Friend WithEvents Label337 As System.Windows.Forms.Label
+    Friend WithEvents N4_PressureAveragingLabel As System.Windows.Forms.Label
+    Friend WithEvents Label269 As System.Windows.Forms.Label
+    Friend WithEvents Label268 As System.Windows.Forms.Label
+    Friend WithEvents N4_IoFThresholdNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label267 As System.Windows.Forms.Label
+    Friend WithEvents N4_IoFCurrentValueLabel As System.Windows.Forms.Label
+    Friend WithEvents Label263 As System.Windows.Forms.Label
+    Friend WithEvents N4_PressureAveragingComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents N4_NextProfileComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents N4_CurrentProfileComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label271 As System.Windows.Forms.Label
+    Friend WithEvents Label270 As System.Windows.Forms.Label
+    Friend WithEvents N4_StepRateLabel As System.Windows.Forms.Label
+    Friend WithEvents Label136 As System.Windows.Forms.Label
+    Friend WithEvents N4_ProfilePressureOffsetUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents N4_ProfilePressureOffsetNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents N4_SwitchTimeDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label273 As System.Windows.Forms.Label
+    Friend WithEvents Label272 As System.Windows.Forms.Label
+    Friend WithEvents N4_IoFEndTimeDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents N4_IofStartTimeDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents N4_DailyModemResetCheckBox As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,51 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents N4_MAOCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents N4_IPWakeupEnableCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents N4_SMSWakeupEnableCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents N4_ResetAtSwitchCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents N4_ProfileModeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label274 As System.Windows.Forms.Label
+    Friend WithEvents N4_WeekdayLabel As System.Windows.Forms.Label
+    Friend WithEvents N4_ExtendedValveOperationComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label275 As System.Windows.Forms.Label
+    Friend WithEvents N4_SetStdb7CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents N4_NextProfilePanel As System.Windows.Forms.Panel
+    Friend WithEvents DigitalOutputsValvesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LiveUpdateWarningPanel As System.Windows.Forms.Panel
+    Friend WithEvents Label276 As System.Windows.Forms.Label
+    Friend WithEvents LiveUpdateWarningPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents TestDigitalAlarmsButton As System.Windows.Forms.Button
+    Friend WithEvents N4_Dialout3WarningLabel As System.Windows.Forms.Label
+    Friend WithEvents N4_Dialout2WarningLabel As System.Windows.Forms.Label
+    Friend WithEvents N4_Dialout1WarningLabel As System.Windows.Forms.Label
+    Friend WithEvents ShowTablesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SensorToolkitButton As System.Windows.Forms.Button
+    Friend WithEvents SensorToolkitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents N4_Channels_C3Tab As System.Windows.Forms.TabPage
+    Friend WithEvents C3_StoredPointsLabel As System.Windows.Forms.Label
+    Friend WithEvents Label278 As System.Windows.Forms.Label
+    Friend WithEvents Label279 As System.Windows.Forms.Label
+    Friend WithEvents Label280 As System.Windows.Forms.Label
+    Friend WithEvents Label281 As System.Windows.Forms.Label
+    Friend WithEvents C3_RateComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents C3_RangeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents C3_UnitComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents C3_LiveLabel As System.Windows.Forms.Label
+    Friend WithEvents C3_Low_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents C3_High_ThresholdUnitLabel As System.Windows.Forms.Label
+    Friend WithEvents Label285 As System.Windows.Forms.Label
+    Friend WithEvents C3_Low_AlarmTimeLabel As System.Windows.Forms.Label
+    Friend WithEvents C3_High_ThresholdNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents C3_NALow_ClearButton As System.Windows.Forms.Button
+    Friend WithEvents Label287 As System.Windows.Forms.Label
+    Friend WithEvents C3_NALow_AlarmStatusPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents Label288 As System.Windows.Forms.Label
+    Friend WithEvents C3_NALow_DialOnAlarmCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label289 As System.Windows.Forms.Label
+    Friend WithEvents C3_NALow_AlarmEnableCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label290 As System.Windows.Forms.Label
+    Friend WithEvents C3_CurLow_ClearButton As System.Windows.Forms.Button
+    Friend WithEvents C3_CurLow_AlarmStatusPictureBox As System.Windows.Forms.PictureBox
+End Class

@@ -1,0 +1,55 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents StopTestDigitalAlarmsButton As System.Windows.Forms.Button
+    Friend WithEvents C4_RCTabControl As System.Windows.Forms.TabControl
+    Friend WithEvents C4_RCBearerTab As System.Windows.Forms.TabPage
+    Friend WithEvents GPRSPanel As System.Windows.Forms.Panel
+    Friend WithEvents SecondaryAPNGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents APN2serverTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents APN2userTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents APN2passwordTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents APNmodeLabel As System.Windows.Forms.Label
+    Friend WithEvents APNmodeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents FillParamsButton As System.Windows.Forms.Button
+    Friend WithEvents ServerGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents ServerURLTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ServerPortTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents WITSServerGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents IPmodeLabel As System.Windows.Forms.Label
+    Friend WithEvents IPmodeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label91 As System.Windows.Forms.Label
+    Friend WithEvents WITSServerURL4TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents WITSPort4TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label92 As System.Windows.Forms.Label
+    Friend WithEvents Label93 As System.Windows.Forms.Label
+    Friend WithEvents WITSServerURL3TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents WITSPort3TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label94 As System.Windows.Forms.Label
+    Friend WithEvents Label95 As System.Windows.Forms.Label
+    Friend WithEvents WITSServerURL2TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents WITSPort2TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label96 As System.Windows.Forms.Label
+    Friend WithEvents Label97 As System.Windows.Forms.Label
+    Friend WithEvents WITSServerURL1TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents WITSPort1TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents PrimaryAPNGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents APNuserTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents APNpasswordTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents APNserverTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents OfficeSMSPanel As System.Windows.Forms.Panel
+    Friend WithEvents OfficeSMS2Panel As System.Windows.Forms.Panel
+    Friend WithEvents Label135 As System.Windows.Forms.Label
+    Friend WithEvents OfficeSMS2TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents OfficeSMSTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents DataNumbersPanel As System.Windows.Forms.Panel
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,59 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+    Implements IMessageFilter
+
+    Friend WithEvents DataCallNumber1TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents DataCallNumber3TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents DataCallNumber2TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents C4_RCSIMTab As System.Windows.Forms.TabPage
+    Friend WithEvents MCRBypassLabel As System.Windows.Forms.Label
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents IssuerPromptLabel As System.Windows.Forms.Label
+    Friend WithEvents SMSMessagesGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents MsgUpdateLabel As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents MsgReserveLabel As System.Windows.Forms.Label
+    Friend WithEvents MsgsSentLabel As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents IssuerLabel As System.Windows.Forms.Label
+    Friend WithEvents ICCIDTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ICCIDPromptLabel As System.Windows.Forms.Label
+    Friend WithEvents IMSITextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents NetworkLabel As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents OwnNumberTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents C4_RCModemTab As System.Windows.Forms.TabPage
+    Friend WithEvents MAOAdvancedButton As System.Windows.Forms.Button
+    Friend WithEvents AlwaysOnGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents SMSPollCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ResetModemDailyCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents SMSPollIntervalNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents GPRSCSD2TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents GPRSCSD1TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents GPRSCSDCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents RegularModemResetTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents ModemAlwaysOnCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents C4_RCLPPTab As System.Windows.Forms.TabPage
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents LPPControlChannelsComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents LPPCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents LPPGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents ConfidMsgPanel2 As System.Windows.Forms.Panel
+    Friend WithEvents SendConfigMsgCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents ConfidMsgIntervalNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents ConfidMsgPanel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents ConfidMsgIntervalComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents ConfidMsgSyncComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents ConfidMsgSyncLabel As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents PagerSMSExtraPanel As System.Windows.Forms.Panel
+End Class

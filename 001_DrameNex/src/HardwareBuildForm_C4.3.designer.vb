@@ -1,0 +1,64 @@
+Partial Class HardwareBuildForm_C4
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents HiResVoltageGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Exp8ChOffsetCalNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Exp8ChVoltageCalNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Transducer1CalNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Transducer3CalNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Transducer2CalNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Range1Label As System.Windows.Forms.Label
+    Friend WithEvents Range3Label As System.Windows.Forms.Label
+    Friend WithEvents Range2Label As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Transducer3RangeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Transducer2RangeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Transducer1RangeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents OptionsCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents InternalAntComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents VrefLiveUpdateCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Exp8ChCalLiveUpdateCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents SwitchingConverterComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents SwitchingConverterLabel As System.Windows.Forms.Label
+    Friend WithEvents WITSComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents CPLDPowerCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents CurrentCalUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents ExpansionPanel As System.Windows.Forms.Panel
+    Friend WithEvents TransducerPanel As System.Windows.Forms.Panel
+    Friend WithEvents LithiumTableGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents LithiumTableNameLabel As System.Windows.Forms.Label
+    Friend WithEvents LithiumTableParametersLabel As System.Windows.Forms.Label
+    Friend WithEvents AlkalineTableGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents AlkalineTableParametersLabel As System.Windows.Forms.Label
+    Friend WithEvents AlkalineTableNameLabel As System.Windows.Forms.Label
+    Friend WithEvents ClockCalUnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents CalibrateU8CEBButton As System.Windows.Forms.Button
+    Friend WithEvents ReguloGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents ReguloModeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents ReguloModeLabel As System.Windows.Forms.Label
+    Friend WithEvents Transducer3Panel As System.Windows.Forms.Panel
+    Friend WithEvents ReguloOptionsPanel As System.Windows.Forms.Panel
+    Friend WithEvents ReguloOptionsLabel As System.Windows.Forms.Label
+    Friend WithEvents BackupCellLabel As System.Windows.Forms.Label
+    Friend WithEvents BackupCellComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents ReguloOptionsContextMenuStrip As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ClearAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddAllToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReguloOptionsCheckedComboBox As DrameNex.CheckedComboBox
+    Friend WithEvents ModemConnectivityCheckedComboBox As DrameNex.CheckedComboBox
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CreateReguloLicenceKeyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MSFMGroupBox As System.Windows.Forms.GroupBox
+
+End Class
