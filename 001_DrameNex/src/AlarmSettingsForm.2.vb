@@ -20,7 +20,7 @@ Partial Public Class AlarmSettingsForm
     ''' and their writes are queued here, on load, before the user confirms anything. Tabs are added
     ''' according to the channel type and the logger's features.
     ''' </summary>
-    Private Sub AlarmSettingsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AlarmSettingsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim DecimalPlaces As Short
         Dim LowLimit As Integer
         Dim HighLimit As Integer

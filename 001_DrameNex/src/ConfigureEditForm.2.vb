@@ -348,7 +348,7 @@ ShowTimebase:
     Private Sub SettingsPictureBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GeneralSettingsPictureBox.Click
         Dim notepadform As New EditNotepadForm
         notepadform.Channel = -1
-        C4_LoggerNotepad.CopyTo(notepadform.ENF_Notepad)
+        ConfigNotepad.CopyTo(notepadform.ENF_Notepad)
         If notepadform.ShowDialog = Windows.Forms.DialogResult.OK Then
             notepadform.ENF_Notepad.CopyTo(ConfigNotepad)
         End If
@@ -377,7 +377,7 @@ ShowTimebase:
         Dim notepadform As New EditNotepadForm()
         notepadform.Channel = ChannelToEdit
         notepadform.ChannelType = ConvertTTItoChType(CurrentTTI(ChannelToEdit))
-        C4_LoggerNotepad.CopyTo(notepadform.ENF_Notepad)
+        ConfigNotepad.CopyTo(notepadform.ENF_Notepad)
         If notepadform.ShowDialog = Windows.Forms.DialogResult.OK Then
             notepadform.ENF_Notepad.CopyTo(ConfigNotepad)
         End If
@@ -402,6 +402,7 @@ ShowTimebase:
     End Sub ' ControlOutputsToolStripMenuItem_Click()
 
     Private Sub MemoryToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MemoryToolStripMenuItem.Click
+        ShowChannelMemory(ChannelToEdit)
     End Sub ' MemoryToolStripMenuItem_Click()
 
     Private Sub RS485MODBUSToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RS485MODBUSToolStripMenuItem.Click
@@ -715,7 +716,7 @@ ShowTimebase:
     Private Sub SaveButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         ' The UI is committed first, so the diff against C4_Memory reflects the current screen.
         CommitUItoConfigMemory()
-        C4_LoggerNotepad.Lines(1) = TitleTextBox.Text
+        ConfigNotepad.Lines(1) = TitleTextBox.Text
 
         ' Everything queued from here up to CriticalEnd1 forms one critical sequence.
         CommsQueue_AddCommand(Nothing, EventHandlerTypes.CommsEvent.CriticalBegin1, 1)
@@ -761,10 +762,6 @@ ShowTimebase:
     Private Sub CancelButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CancelButton1.Click
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
-    End Sub
-
-    Private Sub RateComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Ch1_RateComboBox.SelectedIndexChanged, Ch2_RateComboBox.SelectedIndexChanged, Ch3_RateComboBox.SelectedIndexChanged, Ch4_RateComboBox.SelectedIndexChanged, Ch5_RateComboBox.SelectedIndexChanged, Ch6_RateComboBox.SelectedIndexChanged, Ch7_RateComboBox.SelectedIndexChanged, Ch8_RateComboBox.SelectedIndexChanged
-
     End Sub
 
 #End Region

@@ -6,7 +6,7 @@ Partial Friend Class EditNotepadForm
 
     Friend Channel As Short
     Friend ChannelType As ChType
-    Friend ENF_Notepad As NotepadClass
+    Friend ENF_Notepad As New NotepadClass
 
     Enum FieldPairType
         Prompt = 0
@@ -309,6 +309,7 @@ Partial Friend Class EditNotepadForm
         Scaling = 1
         Information = 2
         DisplayFields = 4
+        Status = 7
     End Enum
 
     ''' <summary>

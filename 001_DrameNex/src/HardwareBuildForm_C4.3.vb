@@ -17,8 +17,8 @@ Partial Friend Class HardwareBuildForm_C4
     ''' <summary>
     ''' At least eight entries, indexed 0 to 7. Entry 0 is channel 1.
     ''' </summary>
-    Private HWMAP_Mapping() As Byte
-    Private HWMAP_Shadow() As Byte
+    Private HWMAP_Mapping(7) As Byte
+    Private HWMAP_Shadow(7) As Byte
     Private HWMAP_Pullup As Byte
     Private HWMAP_Debounce As Byte
 

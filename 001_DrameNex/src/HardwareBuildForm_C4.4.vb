@@ -283,7 +283,7 @@ Partial Class HardwareBuildForm_C4
         Me.Close()
     End Sub
 
-    Private Sub HardwareBuildForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub HardwareBuildForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         VrefOnOff(False)
     End Sub
 

@@ -22,7 +22,7 @@ Partial Class HardwareBuildForm_C4
     Friend WithEvents DigitalInputLevelWarningPictureBox As System.Windows.Forms.PictureBox
     Friend WithEvents DigitalInputDirWarningPictureBox As System.Windows.Forms.PictureBox
 
-    Private Sub HardwareBuildForm_Load(sender As Object, e As EventArgs)
+    Private Sub HardwareBuildForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Text = My.Application.Info.ProductName & " - Edit Hardware Build"
         ' The panel is disabled before any command is queued, and nothing in this method enables

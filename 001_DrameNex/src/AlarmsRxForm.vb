@@ -1,0 +1,4 @@
+Partial Class AlarmsRxForm
+    Friend Sub AlarmsRxReceived()
+    End Sub
+End Class

@@ -1,0 +1,3 @@
+Partial Class ChangePasswordForm
+    Friend Password As String
+End Class

@@ -1,0 +1,4 @@
+Public Class CheckConfigForm
+    Friend Sub Process()
+    End Sub
+End Class

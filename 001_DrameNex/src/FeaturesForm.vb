@@ -1,0 +1,2 @@
+Partial Class FeaturesForm
+End Class

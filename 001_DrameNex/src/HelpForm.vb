@@ -1,0 +1,3 @@
+Public Class HelpForm
+    Friend HelpFile As String = ""
+End Class

@@ -1,0 +1,3 @@
+Public Class LicenceForm
+    Friend OptionsUpdated As Boolean = False
+End Class

@@ -1,0 +1,3 @@
+Public Class SensorToolkitForm
+
+End Class

@@ -1,0 +1,3 @@
+Public Class ShortcutKeysForm
+
+End Class

@@ -1,0 +1,4 @@
+Public Class ShowQueueForm
+    Friend Sub UpdateCommsList()
+    End Sub
+End Class

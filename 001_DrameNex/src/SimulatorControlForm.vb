@@ -1,0 +1,3 @@
+Public Class SimulatorControlForm
+
+End Class

@@ -1,0 +1,3 @@
+Public Class SimulatorSettingsForm
+
+End Class

@@ -1,0 +1,4 @@
+Public Class TempHistForm
+    Friend Sub TempHistRead()
+    End Sub
+End Class

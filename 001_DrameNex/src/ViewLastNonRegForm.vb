@@ -1,0 +1,4 @@
+Partial Class ViewLastNonRegForm
+    Friend Sub SignalInfoReceived()
+    End Sub
+End Class

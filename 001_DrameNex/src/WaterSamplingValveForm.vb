@@ -1,0 +1,6 @@
+Public Class WaterSamplingValveForm
+    Friend Sub Process()
+    End Sub
+    Friend Sub ReadStatus()
+    End Sub
+End Class
