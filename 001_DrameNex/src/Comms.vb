@@ -2,6 +2,7 @@ Friend Module Comms
     Friend Enum LoggerProtocol As Integer
         C4
         N4
+        None
     End Enum
     Friend CurrentProtocol As LoggerProtocol
 

@@ -71,7 +71,7 @@ Partial Friend Class EditNotepadForm
         ResizeFTFobj.Location = p
     End Sub
 
-    Private Sub OutputOffsetValueInfoPictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OutputOffsetValueInfoPictureBox_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OutputOffsetValueInfoPictureBox.Click, SEOutputOffsetValueInfoPictureBox.Click
         Dim HFobj As New HelpForm
         ' FormInUse is held True only while the help dialog is open modally.
         Form1a.FormInUse = True
@@ -457,7 +457,7 @@ Partial Friend Class EditNotepadForm
         End Select
     End Function
 
-    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
         If Channel <> -1 Then 'Not Notes
             Dim s As String = ""
             For i As Integer = 1 To 5
@@ -479,12 +479,12 @@ Partial Friend Class EditNotepadForm
         Close()
     End Sub
 
-    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
         DialogResult = System.Windows.Forms.DialogResult.Cancel
         Close()
     End Sub
 
-    Private Sub EditNotepadForm_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub EditNotepadForm_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' The floating size label is a form of its own, so it is closed here to keep it from
         ' staying open after the dialog.
         ResizeFTFobj.Close()

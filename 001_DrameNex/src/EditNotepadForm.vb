@@ -3,7 +3,7 @@ Partial Friend Class EditNotepadForm
 
 #Region "Form Designer Code"
 
-    Private Sub EditNotepadForm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EditNotepadForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '**********************************************************************
         '  set current editing state colours
@@ -242,7 +242,7 @@ Partial Friend Class EditNotepadForm
 
     End Sub
 
-    Private Sub ScaleCountComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ScaleCountComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ScaleCountComboBox.SelectedIndexChanged
 
         ' Index 0 shows the event count panel and index 1 shows the input/output range panel.
         Select Case ScaleCountComboBox.SelectedIndex
@@ -262,7 +262,7 @@ Partial Friend Class EditNotepadForm
 
     End Sub
 
-    Private Sub OutputOffsetValueComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OutputOffsetValueComboBox_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles OutputOffsetValueComboBox.SelectedIndexChanged, SEOutputOffsetValueComboBox.SelectedIndexChanged
 
         If ValuesEditable Then
             UpdateStatusLabels(StatusLabel.Scaling)
@@ -270,7 +270,7 @@ Partial Friend Class EditNotepadForm
 
     End Sub
 
-    Private Sub ScalingPromptTextBoxes_TextChanged(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.EventArgs)
+    Private Sub ScalingPromptTextBoxes_TextChanged(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.EventArgs) Handles MeasurandPromptTextBox.TextChanged, OutputRangePromptTextBox.TextChanged, OutputOffsetPromptTextBox.TextChanged, InputRangePromptTextBox.TextChanged, InputOffsetPromptTextBox.TextChanged, SEOutputRangePromptTextBox.TextChanged, SEOutputOffsetPromptTextBox.TextChanged, StateHighPromptTextBox.TextChanged, StateLowPromptTextBox.TextChanged, PulseSigPromptTextBox.TextChanged, PulseRateNamePromptTextBox.TextChanged, TimeUnitPromptTextBox.TextChanged, TotalNamePromptTextBox.TextChanged
 
         If ValuesEditable Then
 
@@ -286,7 +286,7 @@ Partial Friend Class EditNotepadForm
 
     End Sub
 
-    Private Sub ScalingValueTextBoxes_TextChanged(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.EventArgs)
+    Private Sub ScalingValueTextBoxes_TextChanged(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.EventArgs) Handles MeasurandValueTextBox.TextChanged, OutputRangeValueTextBox.TextChanged, OutputOffsetValueTextBox.TextChanged, InputRangeValueTextBox.TextChanged, InputOffsetValueTextBox.TextChanged, SEOutputRangeValueTextBox.TextChanged, SEOutputOffsetValueTextBox.TextChanged, StateHighValueTextBox.TextChanged, StateLowValueTextBox.TextChanged, PulseSigValueTextBox.TextChanged, PulseRateNameValueTextBox.TextChanged, TimeUnitValueTextBox.TextChanged, TotalNameValueTextBox.TextChanged
 
         If ValuesEditable Then
 
@@ -303,7 +303,7 @@ Partial Friend Class EditNotepadForm
 
     End Sub
 
-    Private Sub InfoPromptTextBoxes_TextChanged(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.EventArgs)
+    Private Sub InfoPromptTextBoxes_TextChanged(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.EventArgs) Handles InfoPromptTextBox1.TextChanged, InfoPromptTextBox2.TextChanged, InfoPromptTextBox3.TextChanged, InfoPromptTextBox4.TextChanged, InfoPromptTextBox5.TextChanged, InfoPromptTextBox6.TextChanged, InfoPromptTextBox7.TextChanged
 
         If ValuesEditable Then
 
@@ -319,7 +319,7 @@ Partial Friend Class EditNotepadForm
     ''' <summary>
     ''' Info value edits only strip "!" and do not update any status label.
     ''' </summary>
-    Private Sub InfoValueTextBoxes_TextChanged(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.EventArgs)
+    Private Sub InfoValueTextBoxes_TextChanged(ByVal sender As System.Windows.Forms.TextBox, ByVal e As System.EventArgs) Handles InfoValueTextBox1.TextChanged, InfoValueTextBox2.TextChanged, InfoValueTextBox3.TextChanged, InfoValueTextBox4.TextChanged, InfoValueTextBox5.TextChanged, InfoValueTextBox6.TextChanged, InfoValueTextBox7.TextChanged
 
         If ValuesEditable Then
             If sender.Text.StartsWith("!") Then
@@ -330,7 +330,7 @@ Partial Friend Class EditNotepadForm
 
     End Sub
 
-    Private Sub TextBoxContextMenuStrip_Opening(ByVal sender As System.Windows.Forms.ContextMenuStrip, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub TextBoxContextMenuStrip_Opening(ByVal sender As System.Windows.Forms.ContextMenuStrip, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxContextMenuStrip.Opening
 
         Dim tagnum As Short = CShort(sender.SourceControl.Tag)
 
@@ -380,7 +380,7 @@ Partial Friend Class EditNotepadForm
 
     End Sub
 
-    Private Sub EditableToolStripMenuItem_Click(ByVal sender As System.Windows.Forms.ToolStripMenuItem, ByVal e As System.EventArgs)
+    Private Sub EditableToolStripMenuItem_Click(ByVal sender As System.Windows.Forms.ToolStripMenuItem, ByVal e As System.EventArgs) Handles EditableToolStripMenuItem.Click
 
         Dim tagnum As Short = CShort(CType(sender.Owner, System.Windows.Forms.ContextMenuStrip).SourceControl.Tag)
         SetPairType(tagnum, NotepadClass.FieldType.Editable, True)
@@ -388,7 +388,7 @@ Partial Friend Class EditNotepadForm
 
     End Sub
 
-    Private Sub ReadOnlyToolStripMenuItem_Click(ByVal sender As System.Windows.Forms.ToolStripMenuItem, ByVal e As System.EventArgs)
+    Private Sub ReadOnlyToolStripMenuItem_Click(ByVal sender As System.Windows.Forms.ToolStripMenuItem, ByVal e As System.EventArgs) Handles ReadOnlyToolStripMenuItem.Click
 
         Dim tagnum As Short = CShort(CType(sender.Owner, System.Windows.Forms.ContextMenuStrip).SourceControl.Tag)
         SetPairType(tagnum, NotepadClass.FieldType.Read_Only, True)
@@ -396,7 +396,7 @@ Partial Friend Class EditNotepadForm
 
     End Sub
 
-    Private Sub HiddenToolStripMenuItem_Click(ByVal sender As System.Windows.Forms.ToolStripMenuItem, ByVal e As System.EventArgs)
+    Private Sub HiddenToolStripMenuItem_Click(ByVal sender As System.Windows.Forms.ToolStripMenuItem, ByVal e As System.EventArgs) Handles HiddenToolStripMenuItem.Click
 
         Dim tagnum As Short = CShort(CType(sender.Owner, System.Windows.Forms.ContextMenuStrip).SourceControl.Tag)
         SetPairType(tagnum, NotepadClass.FieldType.Hidden, True)
@@ -418,21 +418,21 @@ Partial Friend Class EditNotepadForm
 
     End Sub
 
-    Private Sub InsertToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub InsertToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertToolStripMenuItem.Click
 
         Dim index As Short = ((CShort(CType(sender.Owner, System.Windows.Forms.ContextMenuStrip).SourceControl.Tag) And FIELDMASK) - 1) \ 2
         InsertInfoPair(index)
 
     End Sub
 
-    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DeleteToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
 
         Dim index As Short = ((CShort(CType(sender.Owner, System.Windows.Forms.ContextMenuStrip).SourceControl.Tag) And FIELDMASK) - 1) \ 2
         DeleteInfoPair(index)
 
     End Sub
 
-    Private Sub MoveUpToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MoveUpToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoveUpToolStripMenuItem.Click
 
         Dim tmptb As New TextBox
         Dim index As Short = ((CShort(CType(sender.Owner, System.Windows.Forms.ContextMenuStrip).SourceControl.Tag) And FIELDMASK) - 1) \ 2
@@ -451,7 +451,7 @@ Partial Friend Class EditNotepadForm
 
     End Sub
 
-    Private Sub MoveDownToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MoveDownToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MoveDownToolStripMenuItem.Click
 
         Dim tmptb As New TextBox
         Dim index As Short = ((CShort(CType(sender.Owner, System.Windows.Forms.ContextMenuStrip).SourceControl.Tag) And FIELDMASK) - 1) \ 2
@@ -468,13 +468,13 @@ Partial Friend Class EditNotepadForm
         tmptb.Dispose()
 
     End Sub
-    Private Sub GroupBoxContextMenuStrip_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub GroupBoxContextMenuStrip_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles GroupBoxContextMenuStrip.Opening
 
         AddToolStripMenuItem.Enabled = InfoPairCount < 7
 
     End Sub
 
-    Private Sub AddInfoPair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AddInfoPair_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddToolStripMenuItem.Click, PlusButton.Click
 
         InsertInfoPair(InfoPairCount)
 

@@ -15,7 +15,7 @@ Partial Friend Class Form1
 #Region " Form1: Declarations "
 
     Dim LPPCapableChannels As List(Of Int16)
-    Private RemoteCommsModes() As String
+    Private RemoteCommsModes() As String = {"CSD", "SMS", "GPRS", "TCP", "Satellite"}   'indexed by RemoteCommsMode
     Private LastRemoteCommsMode As RemoteCommsMode
 
     Friend WithEvents C4_SubDailyRxCheckBox As System.Windows.Forms.CheckBox

@@ -122,11 +122,11 @@ Partial Friend Class Form1
             Next
             N4_ChannelsTab_UnitComboBoxes(c).Tag = c
 
-            For Each rate In AvailableRates
+            For Each rate As Integer In AvailableRates
                 N4_ChannelsTab_RateComboBoxes(c).Items.Add(RateToString(CUInt(rate)))
             Next
             ' The N4-only rates are appended after the common rates, for every channel.
-            For Each rate In AdditionalRates_N4
+            For Each rate As Integer In AdditionalRates_N4
                 N4_ChannelsTab_RateComboBoxes(c).Items.Add(RateToString(CUInt(rate)))
             Next
             N4_ChannelsTab_RateComboBoxes(c).Tag = c

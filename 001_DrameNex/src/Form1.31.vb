@@ -108,7 +108,7 @@ Partial Friend Class Form1
                         Case LVCCType.AllLogged
                             adddetails = Scaling(channel).IsLogged
                         Case LVCCType.AllEnabled
-                            adddetails = Scaling(channel).ChannelType <> ChType.Disabled
+                            adddetails = Scaling(channel).ChannelType <> ChType.Unused
                         Case LVCCType.AllCount
                             Select Case Scaling(channel).ChannelType
                                 Case ChType.Index_Only, ChType.Count
@@ -255,7 +255,7 @@ Partial Friend Class Form1
                 End Select
             Case LVColumnType.Rate
                 Select Case SType
-                    Case ChType.Disabled, ChType.Index_Only, ChType.CSO_Echo, ChType.GSM_Cells, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+                    Case ChType.Unused, ChType.Index_Only, ChType.CSO_Echo, ChType.GSM_Cells, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
                         'nothing
                     Case ChType.State_Alarm
                         Return "1 min"
@@ -379,7 +379,7 @@ Partial Friend Class Form1
                 Return Scaling(channel).Unit
             Case LVColumnType.ThresholdAlarmHighValue
                 Select Case SType
-                    Case ChType.Disabled, ChType.Index_Only, ChType.Transient, ChType.CSO_Echo, ChType.GSM_Cells, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+                    Case ChType.Unused, ChType.Index_Only, ChType.Transient, ChType.CSO_Echo, ChType.GSM_Cells, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
                         'nothing
                     Case ChType.State_Alarm, ChType.State
                         Return Scaling(channel).StateHigh
@@ -398,7 +398,7 @@ Partial Friend Class Form1
                 If (C4_Memory(513 + channel) And &H8) > 0 Then Return "●"
             Case LVColumnType.ThresholdAlarmLowValue
                 Select Case SType
-                    Case ChType.Disabled, ChType.Index_Only, ChType.Transient, ChType.CSO_Echo, ChType.GSM_Cells, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+                    Case ChType.Unused, ChType.Index_Only, ChType.Transient, ChType.CSO_Echo, ChType.GSM_Cells, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
                         'nothing
                     Case ChType.State_Alarm, ChType.State
                         Return Scaling(channel).StateLow

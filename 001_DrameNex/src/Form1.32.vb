@@ -184,7 +184,7 @@ Partial Friend Class Form1
                 Case Keys.D0 To Keys.D9
                         'Set the chain ID
                         Select Case Comms.CurrentProtocol
-                            Case Comms.LoggerProtocol.None
+                            Case Comms.LoggerProtocol.C4
                                 If Not Comms.LoggerAttached Then
                                     Logger_C4_Protocol.C4_InitialChainID = CByte(e.KeyValue - Keys.D0)
                                 Else

@@ -180,7 +180,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
 
     Private Sub N4_GeneralTab_N4_MRT()
         Const LoggerUserID_Column As Integer = 66
-        With N4_Tables(0)
+        With CType(N4_Tables(0), IList(Of Byte))
             ' Versions are kept in hundredths, so 123 shows as "1.23".
             N4_LoggerVersionLabel.Text = CurrentFeatures_N4.Logger_Name & " " & FormatNumber(CurrentFeatures_N4.Logger_Version / 100, 2)
             N4_LoggerVersionPictureBox.Visible = CurrentFeatures_N4.Logger_MkIII_OrLater
@@ -230,7 +230,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
         N4_ParseLoggerClock(7)
     End Sub
     Private Sub N4_ParseLoggerClock(ByVal packetlength As Short)
-        With N4_Tables(0)
+        With CType(N4_Tables(0), IList(Of Byte))
             ' Date.FromBinary(0) is 1 Jan 0001, so adding 1999 years gives 1 Jan 2000, and the
             ' year byte counts from there. Day and month bytes are 1-based, hence the -1. Bytes
             ' 30,15,8,5,3,24 give 5 Mar 2024 08:15:30.
@@ -265,7 +265,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
         N4_GeneralTab_ScratchpadGroupBox.Enabled = True
     End Sub
     Private Sub N4_GeneralTab_N4_EM()
-        With N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        With CType(N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), IList(Of Byte))
             N4_EMVersionLabel.Text = CurrentFeatures_N4.EM_Name & " " & FormatNumber(CurrentFeatures_N4.EM_Version / 100, 2)
             ' Four big-endian bytes, shown zero-padded to nine digits.
             N4_EMSerialNumberTextBox.Text = (.Item(7) * &H1000000I + .Item(8) * &H10000 + .Item(9) * &H100 + .Item(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)).ToString("D9")
@@ -299,7 +299,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
         N4_ParseEMClock(7)
     End Sub
     Private Sub N4_ParseEMClock(ByVal packetlength As Short)
-        With N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        With CType(N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), IList(Of Byte))
             Dim EM_Clock As Date = Date.FromBinary(0).AddYears(1999)
             EM_Clock = EM_Clock.AddSeconds(.Item(48))
             EM_Clock = EM_Clock.AddMinutes(.Item(49))
@@ -442,7 +442,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
         CommsQueue_AddCommand(Nothing, CommsEvent.N4_MRT_Status, 1)
     End Sub
     Private Sub N4_SetLoggerClock(ByVal pcclock As Date)
-        With N4_Tables(0)
+        With CType(N4_Tables(0), IList(Of Byte))
             .Item(59) = CType(pcClock.Second, Byte)                 ' SECOND, 1 byte
             .Item(60) = CType(pcClock.Minute, Byte)                 ' MINUTE, 1 byte
             .Item(61) = CType(pcClock.Hour, Byte)                   ' HOUR, 1 byte
@@ -458,7 +458,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
         End With
     End Sub
     Private Sub N4_SetEMClock(ByVal pcclock As Date)
-        With N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        With CType(N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), IList(Of Byte))
             .Item(48) = CType(pcClock.Second, Byte)                 ' SECOND, 1 byte
             .Item(49) = CType(pcClock.Minute, Byte)                 ' MINUTE, 1 byte
             .Item(50) = CType(pcClock.Hour, Byte)                   ' HOUR, 1 byte

@@ -27,6 +27,10 @@ Module Logger_C4_Protocol
         DR3_VAM = &HF
         CP = &H10
         HART = &H11
+        CR4 = &H12
+        SDI12 = &H13
+        GS4_TRANS = &H14
+        GS8 = &H15
     End Enum
 
     Public Enum MapHW As Byte
@@ -43,6 +47,7 @@ Module Logger_C4_Protocol
 
     Friend Enum ChType As Integer
         Unused = 0
+        Disabled = 0
         Event_LoRes = 1
         State_Alarm = 2
         State = 3

@@ -83,6 +83,7 @@ Module Logger_N4_Protocol
         InvalidResponse = -2
         NoResponse = -1
         OK = 0
+        NoError = 0
         InvalidCommand = 1
         StartAddressOutOfRange = 2
         LengthParameterOutOfRange = 3
@@ -96,6 +97,7 @@ Module Logger_N4_Protocol
         TemporaryBufferFull = 11
         InternalHardwareFault = 128
         LoggerNotConnected = 129
+        LoggerNotInCMO = 129 'the logger behind the EM/IP is not in comms
         FirmwareInvalid = 130
         FirmwareUpdating = 131
     End Enum

@@ -235,6 +235,11 @@ Module Options
         CreateMCRKey = 1024 '1.37
         ConfigureEdit = 2048 '1.40
     End Enum
+    ''' <summary>Older names of Options2 bits.</summary>
+    Friend Enum OPT2
+        HardwareInfo = Options2.ReguloOptions
+        MCR = Options2.CreateMCRKey
+    End Enum
 
     Friend Enum GraphFileChoiceType
         NoParam = 0
@@ -403,8 +408,8 @@ Module Options
         '   AND
         '       key in AllUsersKey
         'thus
-        If Registry.GetValue(HKCU_SW_VB_TECHWINGPS & "\" & FILESGROUP_S, DATAFILEDIR_S, "") Is Nothing Then
-            temp = Registry.GetValue(HKCU_SW_DRAMENEX & "\" & MISCGROUP_S, ALLUSERS_S, -1)
+        If GetValueOfKey(HKCU_SW_VB_TECHWINGPS & "\" & FILESGROUP_S, DATAFILEDIR_S, "") Is Nothing Then
+            temp = GetValueOfKey(HKCU_SW_DRAMENEX & "\" & MISCGROUP_S, ALLUSERS_S, -1)
             'if all users, and admin rights existed when installing, then...
             If (temp Is Nothing OrElse (temp = 1)) And (InstallType >= 0) Then
                 CurrentOptions.AllUsers = True
@@ -443,9 +448,9 @@ Module Options
         PmComDefaultDirKey = HKLM_SW_PMCOM
         ' As above, Nothing means the key is absent. PmComDefaultDirKey is "" when neither view
         ' has it.
-        If Registry.GetValue(PmComDefaultDirKey, PMCOMDEFAULTDIR_S, "") Is Nothing Then
+        If GetValueOfKey(PmComDefaultDirKey, PMCOMDEFAULTDIR_S, "") Is Nothing Then
             PmComDefaultDirKey = HKLM_SW_WOW64_PMCOM
-            If Registry.GetValue(PmComDefaultDirKey, PMCOMDEFAULTDIR_S, "") Is Nothing Then
+            If GetValueOfKey(PmComDefaultDirKey, PMCOMDEFAULTDIR_S, "") Is Nothing Then
                 PmComDefaultDirKey = ""
             End If
         End If
@@ -777,6 +782,18 @@ Module Options
         options.FlowTimeUnit = CStr(MyRegistryGetValue(subkey, FCPTIMEUNIT_S, "/h"))
 
     End Sub
+
+    ''' <summary>
+    ''' Registry.GetValue as on Windows: Nothing when the key is missing. Mono returns the default
+    ''' then, which sent InitialiseOptions into the legacy branch.
+    ''' </summary>
+    Private Function GetValueOfKey(ByVal keyname As String, ByVal valuename As String, ByVal defaultvalue As Object) As Object
+        Dim hive As RegistryKey = If(keyname.StartsWith("HKEY_LOCAL_MACHINE"), Registry.LocalMachine, Registry.CurrentUser)
+        Using key As RegistryKey = hive.OpenSubKey(keyname.Substring(keyname.IndexOf("\"c) + 1))
+            If key Is Nothing Then Return Nothing
+        End Using
+        Return Registry.GetValue(keyname, valuename, defaultvalue)
+    End Function
 
     ''' <summary>
     ''' Registry.GetValue returns Nothing, not the default, when the key itself is missing. This
