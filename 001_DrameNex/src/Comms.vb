@@ -103,7 +103,7 @@ Friend Module Comms
     Private Const NORMALRETRIES As Integer = 1
     Friend SavedModemRx As String = ""
 
-    Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort
+    Friend WithEvents SerialPort1 As PosixSerialPort
     Friend WithEvents CommsTimer As Windows.Forms.Timer
     Friend WithEvents RxLogBufferTimer As System.Timers.Timer
     'Total critical time in logged-on mode

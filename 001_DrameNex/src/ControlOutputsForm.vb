@@ -83,13 +83,13 @@ Partial Public Class ControlOutputsForm
     Friend WithEvents Label18 As Label
 
     ''' <summary>
-    ''' Friend, so any code in the same assembly can read or replace these four fields. Each array
-    ''' is Nothing until it is assigned.
+    ''' Friend, so any code in the same assembly can read or replace these four fields. ConfigMemory
+    ''' is Nothing until it is assigned; ChannelTypes and ChannelNames hold eight entries.
     ''' </summary>
     Friend ConfigMemory() As Byte
     Friend Expansion As Logger_C4_Protocol.C4S_EXP
-    Friend ChannelTypes() As Logger_C4_Protocol.ChType
-    Friend ChannelNames() As String
+    Friend ChannelTypes(7) As Logger_C4_Protocol.ChType
+    Friend ChannelNames(7) As String
 
     ''' <summary>
     ''' Defaults to False until something sets it.

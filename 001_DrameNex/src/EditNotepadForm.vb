@@ -358,6 +358,7 @@ Partial Friend Class EditNotepadForm
                 ShadowToolStripMenuItem.Visible = True
 
                 ShadowNoneToolStripMenuItem.Checked = True
+                UpdateShadowChecks(tagnum)
 
         End Select
         '******************************************************************************
@@ -405,17 +406,45 @@ Partial Friend Class EditNotepadForm
     End Sub
 
     Private Sub ShadowToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShadowToolStripMenuItem.Click
-
+        ShadowToolStripMenuItem.ShowDropDown()
     End Sub
 
     Private Sub ShadowNoneToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShadowNoneToolStripMenuItem.Click
-
+        SetShadow(0)
     End Sub
 
     Private Sub ShadowChannelsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShadowChannel1ToolStripMenuItem.Click, _
         ShadowChannel2ToolStripMenuItem.Click, ShadowChannel3ToolStripMenuItem.Click, ShadowChannel4ToolStripMenuItem.Click, ShadowChannel5ToolStripMenuItem.Click, ShadowChannel6ToolStripMenuItem.Click, _
         ShadowChannel7ToolStripMenuItem.Click, ShadowChannel8ToolStripMenuItem.Click
+        SetShadow(Array.IndexOf(ShadowChannelMenuItems(), sender) + 1)
+    End Sub
 
+    Private Function ShadowChannelMenuItems() As ToolStripMenuItem()
+        Return New ToolStripMenuItem() {ShadowChannel1ToolStripMenuItem, ShadowChannel2ToolStripMenuItem, ShadowChannel3ToolStripMenuItem, ShadowChannel4ToolStripMenuItem, _
+                                        ShadowChannel5ToolStripMenuItem, ShadowChannel6ToolStripMenuItem, ShadowChannel7ToolStripMenuItem, ShadowChannel8ToolStripMenuItem}
+    End Function
+
+    ' A hidden scaling value "@n" takes that column's scaling from channel n (Notepad.vb ScanLine).
+    Private Sub UpdateShadowChecks(ByVal tagnum As Short)
+        Dim vatb As TextBox = GetTextBoxFromTagNum(tagnum, FieldPairType.Value)
+        Dim sch As Integer = 0
+        If (tagnum And INFOMASK) = 0 AndAlso vatb.Text.Trim.StartsWith("@") Then sch = CInt(Val(Mid(vatb.Text.Trim, 2)))
+        ShadowToolStripMenuItem.Visible = (tagnum And INFOMASK) = 0
+        ShadowNoneToolStripMenuItem.Checked = (sch < 1 Or sch > 8)
+        Dim items() As ToolStripMenuItem = ShadowChannelMenuItems()
+        For n As Integer = 0 To 7
+            items(n).Checked = (sch = n + 1)
+            items(n).Enabled = (n <> Channel)
+        Next
+    End Sub
+
+    ' Shadows the field the menu was opened on from channel 'sch' (1-8), or removes the shadow (0).
+    Private Sub SetShadow(ByVal sch As Integer)
+        Dim tagnum As Short = CShort(TextBoxContextMenuStrip.SourceControl.Tag)
+        Dim vatb As TextBox = GetTextBoxFromTagNum(tagnum, FieldPairType.Value)
+        vatb.Text = If(sch = 0, "", "@" & sch)
+        UpdateShadowChecks(tagnum)
+        UpdateStatusLabels(StatusLabel.Status)
     End Sub
 
     Private Sub InsertToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles InsertToolStripMenuItem.Click

@@ -207,7 +207,7 @@ Partial Friend Class Form1
         CO1Phase2EndDateTimePicker.Value = Time(0, 0)
     End Sub
 
-    Private Sub CO1TestONButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CO1TestONButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO1TestONButton.Click
         ' Test mode must start before the pickers change, so the saved times are the user's and
         ' not the test values.
         CO1StartTestMode()
@@ -219,7 +219,7 @@ Partial Friend Class Form1
         CO1Phase2EndDateTimePicker.Value = Time(0, 0)
     End Sub
 
-    Private Sub CO1TestOFFButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CO1TestOFFButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO1TestOFFButton.Click
         CO1StartTestMode()
         CO1Phase1StartDateTimePicker.Value = Time(0, 0)
         CO1Phase1EndDateTimePicker.Value = Time(0, 0)
@@ -227,7 +227,7 @@ Partial Friend Class Form1
         CO1Phase2EndDateTimePicker.Value = Time(0, 0)
     End Sub
 
-    Private Sub CO1TestFinishButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CO1TestFinishButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO1TestFinishButton.Click
         CO1StopTestMode()
     End Sub
 

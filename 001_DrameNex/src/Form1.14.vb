@@ -61,7 +61,7 @@ Partial Friend Class Form1
         CO2Phase2EndDateTimePicker.Value = Time(0, 0)
     End Sub
 
-    Private Sub CO2TestONButton_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CO2TestONButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO2TestONButton.Click
         ' Test mode must start before the pickers are changed, so the saved times hold the user's
         ' phases and not the test values.
         CO2StartTestMode()
@@ -72,7 +72,7 @@ Partial Friend Class Form1
         CO2Phase2EndDateTimePicker.Value = Time(0, 0)
     End Sub
 
-    Private Sub CO2TestOFFButton_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CO2TestOFFButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO2TestOFFButton.Click
         CO2StartTestMode()
 
         CO2Phase1StartDateTimePicker.Value = Time(0, 0)
@@ -81,7 +81,7 @@ Partial Friend Class Form1
         CO2Phase2EndDateTimePicker.Value = Time(0, 0)
     End Sub
 
-    Private Sub CO2TestFinishButton_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CO2TestFinishButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO2TestFinishButton.Click
         CO2StopTestMode()
     End Sub
 

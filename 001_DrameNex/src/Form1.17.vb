@@ -483,7 +483,7 @@ Partial Friend Class Form1
         End If
     End Sub
 
-    Private Sub NewBatteryButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub NewBatteryButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles NewBatteryButton.Click
         NewBattery()
     End Sub
 

@@ -475,7 +475,7 @@ FlowComplete:
 
     End Sub
 
-    Private Sub C4_StartStopControlButton_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub C4_StartStopControlButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles C4_StartStopControlButton.Click
         ' Disabling the button blocks repeat clicks while the start/stop write is pending.
         C4_StartStopControlButton.Enabled = False
         If C4_Controlling Then

@@ -290,7 +290,7 @@ Partial Class Form1
 		End With
 	End Sub
 
-	Private Sub Daily1to2DateTimePicker_ValueChanged(sender As Object, e As EventArgs)
+	Private Sub Daily1to2DateTimePicker_ValueChanged(sender As Object, e As EventArgs) Handles Daily1to2DateTimePicker.ValueChanged
 		With Daily1to2DateTimePicker
 			If MemoryAndDateTimeDiff(316, .Value) Then
 				SetDateTimeToMemory(316, .Value)
@@ -299,7 +299,7 @@ Partial Class Form1
 		End With
 	End Sub
 
-	Private Sub Daily2to1CheckBox_CheckedChanged(sender As Object, e As EventArgs)
+	Private Sub Daily2to1CheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles Daily2to1CheckBox.CheckedChanged
 		With Daily2to1CheckBox
 			If (((C4_Memory(322) And &H80) = 0) <> .Checked) Then
 				C4_Memory(322) = CByte(C4_Memory(322) And &H7F) Or CByte(IIf(.Checked, 0, &H80))

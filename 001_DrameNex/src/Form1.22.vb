@@ -84,10 +84,10 @@ Partial Friend Class Form1
     End Sub
 
     'Reservoir Full Scale
-    Private Sub SaveFSButton_MouseEnter(sender As Object, e As System.EventArgs)
+    Private Sub SaveFSButton_MouseEnter(sender As Object, e As System.EventArgs) Handles SaveFSButton.MouseEnter
         ToolTip1.SetToolTip(SaveFSButton, "Save full scale for " & IIf(CurrentOptions.AllUsers, "all users", "current user (" & Environment.UserName & ")"))
     End Sub
-    Private Sub SaveFSButton_Click(sender As Object, e As System.EventArgs)
+    Private Sub SaveFSButton_Click(sender As Object, e As System.EventArgs) Handles SaveFSButton.Click
         CurrentOptions.ReservoirFullScale = ReservoirFullScaleComboBox.Text
         SaveOptions(SaveOptionsMasks.ReservoirFullScale)
         ' Stays disabled until the text changes away from the value just saved.

@@ -301,7 +301,7 @@ Partial Friend Class Form1
     ''' Only one editor window exists at a time. Unlike the handlers below, this one just activates
     ''' an open editor without changing its profile.
     ''' </summary>
-    Private Sub EditControlProfile(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EditControlProfile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditControlProfileToolStripMenuItem.Click
         'Show the Control Profile editor
 
         If EditCP_ParentObj IsNot Nothing Then

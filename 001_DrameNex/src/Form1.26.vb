@@ -343,7 +343,7 @@ Partial Friend Class Form1
         C4_SubDailyRxCheckBox.Text = Rx & " sub-daily every..."
     End Sub
 
-    Private Sub C4_SubDailyDataIntervalComboBox_SelectedIndexChanged(sender As Object, e As System.EventArgs)
+    Private Sub C4_SubDailyDataIntervalComboBox_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles C4_SubDailyDataIntervalComboBox.SelectedIndexChanged
         If C4_SubDailyDataIntervalComboBox.Enabled Then
             ' 125 clears the 128 and 2 unit bits of byte 521; 143 clears the code bits of 527.
             Dim IntervalCommData As Byte = C4_Memory(521) And 125
@@ -444,7 +444,7 @@ Partial Friend Class Form1
             C4_CQAddWrite(664, 1, CommsEvent.None, 1)
         End If
     End Sub
-    Private Sub IndexCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub IndexCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IndexCheckBox.CheckedChanged
         If IndexCheckBox.Enabled = True Then
             'sends index message
             C4_Memory(664) = (C4_Memory(664) And 191) + IIf(IndexCheckBox.Checked, CByte(64), 0)
@@ -471,7 +471,7 @@ Partial Friend Class Form1
         End If
     End Sub
 
-    Private Sub ErrorLogCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ErrorLogCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ErrorLogCheckBox.CheckedChanged
         If ErrorLogCheckBox.Enabled = True Then
             ' Bit 8 of byte 664, clear of the mode bits 16 and 128.
             C4_Memory(664) = (C4_Memory(664) And 247) + IIf(ErrorLogCheckBox.Checked, CByte(8), 0)

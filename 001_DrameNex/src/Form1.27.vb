@@ -61,7 +61,7 @@ Partial Friend Class Form1
         End If
     End Sub
 
-    Private Sub SubDailyRxMsgCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SubDailyRxMsgCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles C4_SubDailyRxCheckBox.CheckedChanged
         If C4_SubDailyRxCheckBox.Enabled Then
             If C4_SubDailyRxCheckBox.Checked Xor (C4_Memory(527) And &H7) > 0 Then
                 If C4_SubDailyRxCheckBox.Checked Then
@@ -81,7 +81,7 @@ Partial Friend Class Form1
         End If
     End Sub
 
-    Private Sub SubDailyRxMsgIntervalComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SubDailyRxMsgIntervalComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles C4_SubDailyRxMsgIntervalComboBox.SelectedIndexChanged
         If C4_SubDailyRxMsgIntervalComboBox.Enabled Then
 
             ' Clearing bits 0 and 6 of 521 and the low three bits of 527 resets the interval. An
@@ -134,7 +134,7 @@ Partial Friend Class Form1
         End If
     End Sub
 
-    Private Sub SubDailyRxMsgSyncComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SubDailyRxMsgSyncComboBox_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SubDailyRxMsgSyncComboBox.SelectedIndexChanged
         If SubDailyRxMsgSyncComboBox.Enabled Then
             ' Only bit 3 of 527 changes here, and the interval code keeps it when it masks with
             ' &HF8. Index 1 sets it, any other index clears it.
@@ -251,7 +251,7 @@ Partial Friend Class Form1
         End If
     End Sub
 
-    Private Sub MSISDNContextMenuStrip_Opening(ByVal sender As ContextMenuStrip, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub MSISDNContextMenuStrip_Opening(ByVal sender As ContextMenuStrip, ByVal e As System.ComponentModel.CancelEventArgs) Handles MSISDNContextMenuStrip.Opening
         Dim CanWriteToLPP As Boolean
 
         ' Items are disabled in WITS mode or when neither alarm feature is present. They are still
@@ -297,26 +297,26 @@ Partial Friend Class Form1
 
     End Sub
 
-    Private Sub CutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CutToolStripMenuItem.Click
         CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox).Cut()
 
     End Sub
 
-    Private Sub CopyToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CopyToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem1.Click
         CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox).Copy()
 
     End Sub
 
-    Private Sub PasteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PasteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasteToolStripMenuItem.Click
         CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox).Paste()
 
     End Sub
 
-    Private Sub SMStoControllerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SMStoControllerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SMStoControllerToolStripMenuItem.Click
         SetLPPCommsMode("", CType(CType(sender.Owner, ContextMenuStrip).SourceControl, System.Windows.Forms.TextBox))
     End Sub
 
-    Private Sub TCPtoServer1ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TCPtoServer1ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TCPtoServer1ToolStripMenuItem.Click
         ' Server 1 mode uses only the first pager field, so the others are emptied.
         If CurrentFeatures_C4._5PagerSMSNums Then
             PagerSMS2TextBox.Text = ""
@@ -328,20 +328,20 @@ Partial Friend Class Form1
         PagerSMS1TextBox.Text = LPPGPRS
     End Sub
 
-    Private Sub UDPtoServer2ToolStripMenuItem_Click(ByVal sender As ToolStripMenuItem, ByVal e As System.EventArgs)
+    Private Sub UDPtoServer2ToolStripMenuItem_Click(ByVal sender As ToolStripMenuItem, ByVal e As System.EventArgs) Handles UDPtoServer2ToolStripMenuItem.Click
         SetLPPCommsMode("U", CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox))
     End Sub
 
-    Private Sub UDPtoServer2AndCSDToolStripMenuItem_Click(ByVal sender As ToolStripMenuItem, ByVal e As System.EventArgs)
+    Private Sub UDPtoServer2AndCSDToolStripMenuItem_Click(ByVal sender As ToolStripMenuItem, ByVal e As System.EventArgs) Handles UDPtoServer2AndCSDToolStripMenuItem.Click
         SetLPPCommsMode("u", CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox))
     End Sub
 
 
-    Private Sub TCPtoServer2ToolStripMenuItem_Click(ByVal sender As ToolStripMenuItem, ByVal e As System.EventArgs)
+    Private Sub TCPtoServer2ToolStripMenuItem_Click(ByVal sender As ToolStripMenuItem, ByVal e As System.EventArgs) Handles TCPtoServer2ToolStripMenuItem.Click
         SetLPPCommsMode("T", CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox))
     End Sub
 
-    Private Sub TCPtoServer2AndCSDToolStripMenuItem_Click(ByVal sender As ToolStripMenuItem, ByVal e As System.EventArgs)
+    Private Sub TCPtoServer2AndCSDToolStripMenuItem_Click(ByVal sender As ToolStripMenuItem, ByVal e As System.EventArgs) Handles TCPtoServer2AndCSDToolStripMenuItem.Click
         SetLPPCommsMode("t", CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox))
     End Sub
 

@@ -530,7 +530,7 @@ Partial Friend Class Form1
                                 End If
                             Next i
                         Case StartupOptions.ChoiceType.Terminal
-                            SerialPort1 = New SerialPort
+                            SerialPort1 = New PosixSerialPort
                             SerialPort1.PortName = .CommPort
                             SerialPort1.BaudRate = CurrentOptions.InitialCommsRate
 
@@ -563,7 +563,7 @@ Partial Friend Class Form1
         MainTabControl.Enabled = True
 
         'Prepare comms
-        SerialPort1 = New SerialPort
+        SerialPort1 = New PosixSerialPort
         SerialPort1.BaudRate = 1
         SerialPort1.PortName = "-"
         CommsInitialise()
@@ -602,6 +602,76 @@ Partial Friend Class Form1
             End If
         Next
 
+    End Sub
+
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        Close()
+    End Sub
+
+    ''' <summary>
+    ''' With a logger attached the window closes only once the session has finished: RequestClose
+    ''' makes FinishComms close it again (Comms). Options1 Disconnect offers the choice first.
+    ''' </summary>
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        If Not FormClosingEnable Then Exit Sub
+
+        If LoggerAttached Then
+            Dim disconnect As Boolean = True
+            If (CurrentOptions.OptionsList1 And Options.Options1.Disconnect) > 0 Then
+                FormInUse = True
+                Select Case MsgBox("A logger is connected." & vbCr & "Disconnect from the logger before exiting?", MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel)
+                    Case MsgBoxResult.Cancel
+                        FormInUse = False
+                        e.Cancel = True
+                        Exit Sub
+                    Case MsgBoxResult.No
+                        disconnect = False
+                End Select
+                FormInUse = False
+            End If
+            If disconnect Then
+                RequestClose = True
+                TryDisconnect()
+                e.Cancel = True
+                Exit Sub
+            End If
+        End If
+
+        CommsTimer.Enabled = False
+        Close_Comms()
+        If GeoWatcher IsNot Nothing Then GeoWatcher.Stop()
+        If ShowCommsObj IsNot Nothing Then ShowCommsObj.Close()
+        If ShowQueueObj IsNot Nothing Then ShowQueueObj.Close()
+        If SimulatorControlObj IsNot Nothing Then SimulatorControlObj.Close()
+        If EditCP_ParentObj IsNot Nothing Then EditCP_ParentObj.Close()
+    End Sub
+
+    Private Sub Form1_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs) Handles Me.DragEnter, MainTabControl.DragEnter
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A dropped configuration file (CFG for C4, N4C for N4) is loaded into the attached logger as
+    ''' by Load CFG/N4C File; a dropped Logger Info file is loaded into the simulator when no logger
+    ''' is attached. BeginInvoke lets the drop finish before the dialog opens.
+    ''' </summary>
+    Private Sub Form1_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles Me.DragDrop, MainTabControl.DragDrop
+        Dim files() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
+        If files Is Nothing OrElse files.Length = 0 Then Exit Sub
+        Dim file As String = files(0)
+        Select Case UCase(Path.GetExtension(file))
+            Case ".CFG", ".N4C"
+                If LoggerAttached AndAlso Not FormInUse AndAlso LoadConfigFileToolStripMenuItem.Enabled AndAlso
+                   (UCase(Path.GetExtension(file)) = ".CFG") = (CurrentProtocol = LoggerProtocol.C4) Then
+                    BeginInvoke(ConfigureDelegate, file)
+                End If
+            Case ".TXT"
+                If Not LoggerAttached AndAlso Not FormInUse Then BeginInvoke(LoadLoggerInfoFileDelegate, file, True)
+        End Select
     End Sub
 
 #End Region

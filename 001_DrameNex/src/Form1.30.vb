@@ -439,6 +439,147 @@ Partial Class Form1
             ShowQueueObj.Close()
         End If
     End Sub
+
+    Private Sub DiagnosticsToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles DiagnosticsToolStripMenuItem.DropDownOpening
+        ' Show Comms and Show Queue are toggles; their ticks follow whether the window is open.
+        ShowCommsToolStripMenuItem.Checked = ShowCommsObj IsNot Nothing
+        ShowQueueToolStripMenuItem.Checked = ShowQueueObj IsNot Nothing
+    End Sub
+
+    Private Sub SaveLoggerInfoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveLoggerInfoToolStripMenuItem.Click
+        SaveLoggerInfoObj = New SaveLoggerInfoForm
+        FormInUse = True
+        SaveLoggerInfoObj.ShowDialog()
+        SaveLoggerInfoObj = Nothing
+        FormInUse = False
+    End Sub
+
+    Private Sub MemoryTestToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MemoryTestToolStripMenuItem.Click
+        MemoryTestObj = New MemoryTestForm
+        FormInUse = True
+        MemoryTestObj.ShowDialog()
+        MemoryTestObj = Nothing
+        FormInUse = False
+    End Sub
+
+    Private Sub MagneticSensorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MagneticSensorToolStripMenuItem.Click
+        ' While FormInUse is set the keep-awake polls the sensor through MagSenseObj.
+        MagSenseObj = New MagSenseForm
+        FormInUse = True
+        MagSenseObj.ShowDialog()
+        MagSenseObj = Nothing
+        FormInUse = False
+    End Sub
+
+    Private Sub OrientationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OrientationToolStripMenuItem.Click
+        OrientationObj = New OrientationForm
+        FormInUse = True
+        OrientationObj.ShowDialog()
+        OrientationObj = Nothing
+        FormInUse = False
+    End Sub
+
+    Private Sub TempHistToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TempHistToolStripMenuItem.Click
+        TempHistObj = New TempHistForm
+        FormInUse = True
+        TempHistObj.ShowDialog()
+        TempHistObj = Nothing
+        FormInUse = False
+    End Sub
+
+    Private Sub WaterSamplingValveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WaterSamplingValveToolStripMenuItem.Click
+        WaterSamplingValveObj = New WaterSamplingValveForm
+        FormInUse = True
+        WaterSamplingValveObj.ShowDialog()
+        WaterSamplingValveObj = Nothing
+        FormInUse = False
+    End Sub
+
+    Private Sub DigitalOutputsValvesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DigitalOutputsValvesToolStripMenuItem.Click
+        DigitalOutputsValves_N4_Obj = New DigitalOutputsValvesForm_N4
+        FormInUse = True
+        DigitalOutputsValves_N4_Obj.ShowDialog()
+        DigitalOutputsValves_N4_Obj = Nothing
+        FormInUse = False
+    End Sub
+
+    Private Sub ShowTablesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowTablesToolStripMenuItem.Click
+        ' Shows the N4 tables read by the table scan.
+        Dim dlg As New ShowTablesForm_N4
+        FormInUse = True
+        dlg.ShowDialog()
+        dlg = Nothing
+        FormInUse = False
+    End Sub
+
+    Private Sub NotepadToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NotepadToolStripMenuItem.Click
+        ' Edits a copy of the logger notepad. Accepted changes go to the displayed notepad and are
+        ' written to the logger with Save changes, like any other notepad edit.
+        Dim notepadform As New EditNotepadForm
+        notepadform.Channel = -1
+        C4_LoggerNotepad.CopyTo(notepadform.ENF_Notepad)
+        FormInUse = True
+        If notepadform.ShowDialog = Windows.Forms.DialogResult.OK Then
+            notepadform.ENF_Notepad.CopyTo(C4_LoggerNotepad)
+            DisplayNotepadLine(1)
+            DisplayNotepadLine(2)
+            ScalingChanged(-1S, True)
+            For i As Integer = 1 To Math.Max(C4_LoggerNotepad.Count, C4_SavedNotepadCount)
+                If C4_LoggerNotepad.Lines(i) <> C4_SavedNotepadLines(i) Then
+                    IndicateNotepadChanged()
+                    Exit For
+                End If
+            Next
+        End If
+        notepadform = Nothing
+        FormInUse = False
+    End Sub
+
+    Private Sub CheckConfigurationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckConfigurationToolStripMenuItem.Click
+        CheckConfiguration()
+    End Sub
+
+    Private Sub CheckConfiguration()
+        CheckConfigObj = New CheckConfigForm
+        FormInUse = True
+        CheckConfigObj.ShowDialog()
+        CheckConfigObj = Nothing
+        FormInUse = False
+    End Sub
+
+    Private Sub ScanHeadersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ScanHeadersToolStripMenuItem.Click
+        ScanHeadersObj = New ScanHeadersForm
+        FormInUse = True
+        ScanHeadersObj.ShowDialog()
+        ScanHeadersObj = Nothing
+        FormInUse = False
+    End Sub
+
+    Private Sub TerminalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TerminalToolStripMenuItem.Click
+        RequestInterpretModemComms = False
+        WhatWeAreWaitingFor = ""
+        OpenTerminalForm()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the terminal on the comms port, either from Tools > Terminal or when a session that
+    ''' asked for the modem comms to be interpreted has ended (Comms Detect). Comms stop while it
+    ''' is open; its FormClosing restarts them and shows this window again.
+    ''' </summary>
+    Friend Sub OpenTerminalForm()
+        CommsTimer.Enabled = False
+        If Not SerialPort1.IsOpen AndAlso Not OpenSerialPort(True) Then
+            RequestInterpretModemComms = False
+            StartComms(False)
+            Exit Sub
+        End If
+        TerminalObj = New TerminalForm
+        TerminalObj.StandAlone = False
+        If RequestInterpretModemComms Then TerminalObj.CharTextBox.AppendText(WhatWeAreWaitingFor)
+        WhatWeAreWaitingFor = ""
+        TerminalObj.Show()
+        Hide()
+    End Sub
     Private Sub MainTabControl_Selected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles MainTabControl.Selected
         If MainTabControl.SelectedTab IsNot Nothing Then
             ' Any tab change cancels input in progress, including a change to the General tab.
@@ -568,6 +709,14 @@ Partial Class Form1
             TryDisconnect()
         End If
     End Sub
+    ' The status labels act as buttons, so the pointer shows a hand over them.
+    Private Sub StatusLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActivityToolStripStatusLabel.MouseEnter, ConnectedToolStripStatusLabel.MouseEnter, PortToolStripStatusLabel.MouseEnter, ChainIDToolStripStatusLabel.MouseEnter
+        StatusStrip1.Cursor = Cursors.Hand
+    End Sub
+    Private Sub StatusLabel_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ActivityToolStripStatusLabel.MouseLeave, ConnectedToolStripStatusLabel.MouseLeave, PortToolStripStatusLabel.MouseLeave, ChainIDToolStripStatusLabel.MouseLeave
+        StatusStrip1.Cursor = Cursors.Default
+    End Sub
+
     Private Sub TryDisconnect()
         ' If no logger is attached or critical comms are under way, the click is silently ignored.
         If LoggerAttached And CriticalComms = 0 Then

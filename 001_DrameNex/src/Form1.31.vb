@@ -20,18 +20,18 @@ Partial Friend Class Form1
         ChainIDToolStripStatusLabel.Text = "CID=" & C4_ChainID
     End Sub
 
-    Private Sub ViewToolStripMenuItem_DropDownOpening(sender As Object, e As EventArgs)
+    Private Sub ViewToolStripMenuItem_DropDownOpening(sender As Object, e As EventArgs) Handles ViewToolStripMenuItem.DropDownOpening
         ' This is re-checked every time the menu opens, so the item follows the graph program
         ' being installed or removed.
         GraphAndValuesToolStripMenuItem.Enabled = CheckGraphProgram()
     End Sub
 
-    Private Sub GraphAndValuesToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GraphAndValuesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GraphAndValuesToolStripMenuItem.Click
         ChooseFileAndGraph()
     End Sub
 
 
-    Private Sub OpenDataFilesDirectoryToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub OpenDataFilesDirectoryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenDataFilesDirectoryToolStripMenuItem.Click
         System.Diagnostics.Process.Start(CurrentOptions.DataFileDir)
     End Sub
 
@@ -63,7 +63,7 @@ Partial Friend Class Form1
         End Select
     End Sub
 
-    Private Sub SnapshotToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub SnapshotToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SnapshotToolStripMenuItem.Click
         FormInUse = True
         Dim ReportForm As New ReportForm
         ReportForm.ReportMode = ReportForm.ReportType.Snapshot

@@ -341,7 +341,7 @@ Partial Friend Class Form1
         FormInUse = False
     End Sub
 
-    Private Sub NewBatteryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NewBatteryToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewBatteryToolStripMenuItem.Click
         NewBattery()
     End Sub
 
@@ -582,7 +582,7 @@ Partial Friend Class Form1
         FormInUse = False
     End Sub
 
-    Private Sub LoadNWLFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LoadNWLFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadNWLFileToolStripMenuItem.Click
         LoadNWLFileObj = New LoadNWLFileForm
         FormInUse = True
         LoadNWLFileObj.ShowDialog()

@@ -105,8 +105,9 @@ Partial Friend Class Form1
 
 #Region " Fields "
 
-    'Comms event dispatch: one handler per CommsEvent (built by BuildCommsEventHandlers)
-    Private CommsEventHandlers As Func(Of Boolean)()
+    'Comms event dispatch (FormProcessPacketReceivedEvents): every CommsEvent mapped to its
+    'CommsEventHandler_<name> function, or to CommsEventHandler_None where there is none
+    Private ReadOnly CommsEventHandlers As Dictionary(Of CommsEvent, Func(Of Boolean)) = BuildCommsEventHandlers()
 
     'False only on the start-up-choice exit path (Form1_Load), where closing needs no checks
     Private FormClosingEnable As Boolean = True
@@ -214,6 +215,100 @@ Partial Friend Class Form1
     Private LastIoFStartMinute As Integer
     Private LastIofEndMinute As Integer
     Private N4_WeekdayProfileMode As Boolean
+
+#End Region
+
+#Region " Helpers "
+
+    Private Function BuildCommsEventHandlers() As Dictionary(Of CommsEvent, Func(Of Boolean))
+        Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim table As New Dictionary(Of CommsEvent, Func(Of Boolean))
+        Dim none As MethodInfo = GetType(Form1).GetMethod("CommsEventHandler_None", flags)
+        For Each ce As CommsEvent In [Enum].GetValues(GetType(CommsEvent))
+            Dim handler As MethodInfo = GetType(Form1).GetMethod("CommsEventHandler_" & ce.ToString(), flags, Nothing, Type.EmptyTypes, Nothing)
+            If handler Is Nothing OrElse handler.ReturnType IsNot GetType(Boolean) Then handler = none
+            table(ce) = CType([Delegate].CreateDelegate(GetType(Func(Of Boolean)), Me, handler), Func(Of Boolean))
+        Next
+        Return table
+    End Function
+
+    'Alarm indicator picture boxes show their colour through the transparent indicator image
+    Private Sub SetIndicator(ByVal pb As PictureBox, ByVal mode As IndicatorMode)
+        Select Case mode
+            Case IndicatorMode.Red : pb.BackColor = Color.Red
+            Case IndicatorMode.Green : pb.BackColor = Color.LimeGreen
+            Case Else : pb.BackColor = Color.Transparent
+        End Select
+    End Sub
+
+    'Copies the list (column headers, then one line per row) to the clipboard, tab separated
+    Private Sub CopyLVtoClipboard(ByVal lv As ListView)
+        Dim sb As New System.Text.StringBuilder
+        Dim cells As New List(Of String)
+        For Each col As ColumnHeader In lv.Columns
+            cells.Add(col.Text)
+        Next
+        sb.AppendLine(String.Join(vbTab, cells))
+        For Each item As ListViewItem In lv.Items
+            cells.Clear()
+            For Each subitem As ListViewItem.ListViewSubItem In item.SubItems
+                cells.Add(subitem.Text.Trim)
+            Next
+            sb.AppendLine(String.Join(vbTab, cells))
+        Next
+        Clipboard.SetText(sb.ToString)
+    End Sub
+
+    'e.g. 45 -> "45s", 120 -> "2m 00s", 3725 -> "1h 02m 05s"
+    Private Function TimeAsHourMinSec(ByVal seconds As Double) As String
+        Dim ts As TimeSpan = TimeSpan.FromSeconds(seconds)
+        Dim secs As String = (ts.Seconds + ts.Milliseconds / 1000.0).ToString(CStr(IIf(ts.TotalMinutes >= 1, "00.#", "0.#"))) & "s"
+        If ts.TotalHours >= 1 Then Return Math.Floor(ts.TotalHours) & "h " & ts.Minutes.ToString("00") & "m " & secs
+        If ts.TotalMinutes >= 1 Then Return ts.Minutes & "m " & secs
+        Return secs
+    End Function
+
+    'Logger day numbers: 0 = Sunday .. 6 = Saturday
+    Private Function DayOfWeekToString(ByVal day As Integer) As String
+        Return CType(day, DayOfWeek).ToString()
+    End Function
+
+    'Day of the month as an ordinal: 1st, 2nd, 3rd, 4th ... 21st ... 31st
+    Private Function DayOfMonthToString(ByVal day As Integer) As String
+        Select Case If(day Mod 100 >= 11 And day Mod 100 <= 13, 0, day Mod 10)
+            Case 1 : Return day & "st"
+            Case 2 : Return day & "nd"
+            Case 3 : Return day & "rd"
+            Case Else : Return day & "th"
+        End Select
+    End Function
+
+    'The digits of an index reading as a number, ignoring separators, decimal point and spaces
+    Private Function OnlySignificantDigits(ByVal text As String) As UInt32
+        Dim digits As String = New String(text.Where(Function(c) Char.IsDigit(c)).ToArray())
+        If digits.Length > 9 Then digits = digits.Substring(digits.Length - 9)
+        If digits = "" Then Return 0UI
+        Return CUInt(digits)
+    End Function
+
+    'Position of text in list (0 when absent, so the first entry is the default)
+    Private Function GetIndexFromText(ByVal text As String, ByVal list() As String) As Integer
+        Return Math.Max(0, Array.IndexOf(list, text))
+    End Function
+
+    'True when the graph program set in Options is installed
+    Private Function CheckGraphProgram() As Boolean
+        Return CurrentOptions.GraphProgramFile <> "" AndAlso My.Computer.FileSystem.FileExists(CurrentOptions.GraphProgramFile)
+    End Function
+
+    Private Sub RunGraphProgram(ByVal argument As String)
+        If Not CheckGraphProgram() Then Exit Sub
+        Try
+            Process.Start(CurrentOptions.GraphProgramFile, CStr(IIf(argument = "", "", """" & argument & """")))
+        Catch ex As Exception
+            MsgBox("Unable to start " & CurrentOptions.GraphProgramFile & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
 
 #End Region
 

@@ -14,7 +14,7 @@ Partial Class TerminalForm
     Dim IMC_CumulativeMONI As String
     Dim IMC_Connected As Boolean
 
-    Private Sub TerminalTimer_Tick(sender As Object, e As System.EventArgs)
+    Private Sub TerminalTimer_Tick(sender As Object, e As System.EventArgs) Handles TerminalTimer.Tick
 
         ' Skip the tick while N4 comms are running so this form does not consume bytes meant for
         ' them.
@@ -408,7 +408,7 @@ Partial Class TerminalForm
 
     Private Const TRYMODEMCOMMS As Integer = 30
 
-    Private Sub TerminalForm_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TerminalForm_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
 
         Me.ToolTip1.RemoveAll()
 

@@ -506,7 +506,7 @@ Partial Friend Class TerminalForm
 
 #Region " Menus "
 
-    Private Sub TerminalForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TerminalForm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' Any key press stops a running test.
         AbortTest = True
         ' F11 with no modifier closes the window. The other keys need Ctrl or Shift and no modem
@@ -642,7 +642,7 @@ Partial Friend Class TerminalForm
         End If
     End Sub
 
-    Private Sub IMToolStripStatusLabel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub IMToolStripStatusLabel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles IMToolStripStatusLabel.Click
         ' A click stops output only while a string is being sent; the send loop checks the flag
         ' after each step.
         If OutputtingFnKeyString Then
@@ -650,20 +650,20 @@ Partial Friend Class TerminalForm
         End If
     End Sub
 
-    Private Sub ContextMenuStrip_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ContextMenuStrip_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         ToolTip1.RemoveAll()
         CopyToolStripMenuItem.Enabled = (CharTextBox.SelectionLength > 0)
         CopyToolTipToolStripMenuItem.Enabled = CopiedToolTip.Length > 0
         PasteToolStripMenuItem.Enabled = Clipboard.ContainsText
     End Sub
 
-    Private Sub EditToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EditToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles EditToolStripMenuItem.DropDownOpening
         Edit_CopyToolStripMenuItem.Enabled = (CharTextBox.SelectionLength > 0)
         Edit_CopyToolTipToolStripMenuItem.Enabled = CopiedToolTip.Length > 0
         Edit_PasteToolStripMenuItem.Enabled = Clipboard.ContainsText
     End Sub
 
-    Private Sub PortToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PortToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles PortToolStripMenuItem.DropDownOpening
         Dim x As Integer = SerialPort1.BaudRate
         R1200ToolStripMenuItem.Checked = (x = 1200)
         R2400ToolStripMenuItem.Checked = (x = 2400)
@@ -687,7 +687,7 @@ Partial Friend Class TerminalForm
         Newlog4TerminalToolStripMenuItem.Enabled = no_i_am_not_studying And Not InterpretModemComms
     End Sub
 
-    Private Sub ModemToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ModemToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles ModemToolStripMenuItem.DropDownOpening
         Dim no_i_am_not_studing As Boolean = Not InterpretModemComms And Not OutputtingFnKeyString And Not N4_Terminal And Not InModemCommsSession
         RecallLowLevelCommsToolStripMenuItem.Enabled = no_i_am_not_studing And SavedModemRx.Length > 0
         NetworksAndRegistrationToolStripMenuItem.Enabled = no_i_am_not_studing

@@ -18,7 +18,7 @@ Partial Friend Class TerminalForm
     Friend WithEvents Password_TextBox As System.Windows.Forms.TextBox
     Friend WithEvents PortToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
-    Private Sub WITSToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub WITSToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles WITSToolStripMenuItem.DropDownOpening
         ' WITS key programming is offered only when no modem interpretation, function-key output,
         ' newer-logger terminal mode or modem session is active.
         Dim enab As Boolean = Not InterpretModemComms And Not OutputtingFnKeyString And Not N4_Terminal And Not InModemCommsSession
@@ -26,7 +26,7 @@ Partial Friend Class TerminalForm
         VerifyWITSKeyToolStripMenuItem.Enabled = enab
     End Sub
 
-    Private Sub OptionsToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OptionsToolStripMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles OptionsToolStripMenuItem.DropDownOpening
         FunctionKeysToollStripMenuItem.Checked = (Form1a.FunctionKeysObj IsNot Nothing)
         ShowCommsToolStripMenuItem.Checked = (Form1a.ShowCommsObj IsNot Nothing)
     End Sub
@@ -35,56 +35,56 @@ Partial Friend Class TerminalForm
         SerialPort1.BaudRate = newrate
         RateToolStripStatusLabel.Text = CStr(newrate) & " bps"
     End Sub
-    Private Sub R1200ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub R1200ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles R1200ToolStripMenuItem.Click
         SetRate(1200)
     End Sub
-    Private Sub R2400ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub R2400ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles R2400ToolStripMenuItem.Click
         SetRate(2400)
     End Sub
-    Private Sub R4800ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub R4800ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles R4800ToolStripMenuItem.Click
         SetRate(4800)
     End Sub
-    Private Sub R9600ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub R9600ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles R9600ToolStripMenuItem.Click
         SetRate(9600)
     End Sub
 
-    Private Sub R19200ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub R19200ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles R19200ToolStripMenuItem.Click
         SetRate(19200)
     End Sub
 
-    Private Sub R38400ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub R38400ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles R38400ToolStripMenuItem.Click
         SetRate(38400)
     End Sub
 
-    Private Sub R57600ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub R57600ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles R57600ToolStripMenuItem.Click
         SetRate(57600)
     End Sub
 
-    Private Sub R115200ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub R115200ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles R115200ToolStripMenuItem.Click
         SetRate(115200)
     End Sub
 
-    Private Sub CopyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Edit_CopyToolStripMenuItem.Click
+    Private Sub CopyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Edit_CopyToolStripMenuItem.Click, CopyToolStripMenuItem.Click
         If CharTextBox.SelectionLength > 0 Then Clipboard.SetText(CharTextBox.SelectedText)
     End Sub
 
-    Private Sub CopyToolTipToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Edit_CopyToolTipToolStripMenuItem.Click
+    Private Sub CopyToolTipToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Edit_CopyToolTipToolStripMenuItem.Click, CopyToolTipToolStripMenuItem.Click
         If CopiedToolTip.Length > 0 Then Clipboard.SetText(CopiedToolTip)
     End Sub
 
-    Private Sub PasteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Edit_PasteToolStripMenuItem.Click
+    Private Sub PasteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Edit_PasteToolStripMenuItem.Click, PasteToolStripMenuItem.Click
         LoggedSerialStringWrite(Clipboard.GetText)
     End Sub
 
-    Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Edit_SelectAllToolStripMenuItem.Click
+    Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Edit_SelectAllToolStripMenuItem.Click, SelectAllToolStripMenuItem.Click
         CharTextBox.SelectAll()
     End Sub
 
-    Private Sub ClearToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Edit_ClearAllToolStripMenuItem.Click
+    Private Sub ClearToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Edit_ClearAllToolStripMenuItem.Click, ClearAllToolStripMenuItem.Click
         CharTextBox.Clear()
     End Sub
 
-    Private Sub CharTextBox_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub CharTextBox_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CharTextBox.MouseUp
         If e.Button <> System.Windows.Forms.MouseButtons.Left Then Exit Sub
         Dim TipString As String = CharTextBox.SelectedText
         TipString = ParseTechnicalStuff(TipString, CopiedToolTip)
@@ -96,7 +96,7 @@ Partial Friend Class TerminalForm
         ToolTip1.Show(TipString, CharTextBox)
     End Sub
 
-    Private Sub ToolTip1_Draw(ByVal sender As ToolTip, ByVal e As System.Windows.Forms.DrawToolTipEventArgs)
+    Private Sub ToolTip1_Draw(ByVal sender As ToolTip, ByVal e As System.Windows.Forms.DrawToolTipEventArgs) Handles ToolTip1.Draw
         e.Graphics.FillRectangle(New SolidBrush(sender.BackColor), e.Bounds)
         e.Graphics.DrawRectangle(Pens.Black, e.Bounds)
         TextRenderer.DrawText( _
@@ -104,14 +104,14 @@ Partial Friend Class TerminalForm
             sender.ForeColor, TextFormatFlags.Default)
     End Sub
 
-    Private Sub ToolStripStatusLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripStatusLabel_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles RateToolStripStatusLabel.MouseEnter, IMToolStripStatusLabel.MouseEnter
         Cursor = Cursors.Hand
     End Sub
-    Private Sub ToolStripStatusLabel_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripStatusLabel_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles RateToolStripStatusLabel.MouseLeave, IMToolStripStatusLabel.MouseLeave
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub RTSToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RTSToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RTSToolStripMenuItem.Click
         SetRTS(Not SerialPort1.RtsEnable)   'Note that changing this state toggles the corresponding state in the GPRS modem
     End Sub
 
@@ -121,7 +121,7 @@ Partial Friend Class TerminalForm
         RTSToolStripStatusLabel.BackColor = IIf(newrts, Color.LightGreen, Color.Orange)
     End Sub
 
-    Private Sub DTRToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DTRToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DTRToolStripMenuItem.Click
         SetDTR(Not SerialPort1.DtrEnable)
     End Sub
 
@@ -131,7 +131,7 @@ Partial Friend Class TerminalForm
         DTRToolStripStatusLabel.BackColor = IIf(newdtr, Color.LightGreen, Color.Orange)
     End Sub
 
-    Private Sub RateToolStripStatusLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RateToolStripStatusLabel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RateToolStripStatusLabel.Click
         PortToolStripMenuItem.ShowDropDown()
     End Sub
 
@@ -428,7 +428,7 @@ GetAtLeast2SecondsAfterPasswordWasRequested:
         CharTextBox.AppendText("** No response from modem **" & CrLf)
         Return 1
     End Function
-    Private Sub WakeModemToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub WakeModemToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WakeModemToolStripMenuItem.Click
         ShowModemInfo(False)
     End Sub
 

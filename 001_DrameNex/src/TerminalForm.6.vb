@@ -4,12 +4,6 @@ Partial Friend Class TerminalForm
 
 #Region "Constants and global vars"
 
-    ''' <summary>
-    ''' Sentinel for "no 4G bands": BandInfo4G skips decoding a mask equal to this value, so all
-    ''' bits set never shows as bands 1 to 32.
-    ''' </summary>
-    Friend Const NO4GBANDS = UInteger.MaxValue
-
     Friend CurrentModem As Modem
 
 #End Region ' Constants and global vars
@@ -393,7 +387,7 @@ Partial Friend Class TerminalForm
     End Function
 
 
-    Private Sub SignalInformationToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SignalInformationToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SignalInformationToolStripMenuItem.Click
         CharTextBox.AppendText(vbCrLf)                              ' Go to next line
 
         ContinuousCellInfo(False)

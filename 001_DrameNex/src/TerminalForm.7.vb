@@ -12,7 +12,7 @@ Partial Friend Class TerminalForm
     Friend Const NO4GBANDS As UInt32 = &HFFFFFFFFUI     '32-bit value used to indicate that no active 4G bands are present
 
 #Region "Interpret Modem Comms"
-    Private Sub InterpretModemCommsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub InterpretModemCommsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InterpretModemCommsToolStripMenuItem.Click
         ' Each toggle resets all interpretation state below, so a new interpretation never carries
         ' over a partial line, registration state or MONI text from the last one.
         InterpretModemComms = Not (InterpretModemComms)

@@ -211,7 +211,7 @@ ExitCommsSession:
         StopKeepModemAwakeTimer()
         CharTextBox.Enabled = True
     End Sub
-    Private Sub Box_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Box_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PIN_TextBox.KeyPress, Password_TextBox.KeyPress, WITSkey_TextBox.KeyPress
         If e.KeyChar = vbCr Then
             BoxResult = MsgBoxResult.Ok
             ' Handled stops Enter and Esc from being typed into the box.

@@ -45,7 +45,7 @@ Partial Friend Class TerminalForm
     Friend StandAlone As Boolean
     Friend AbortModemComms As Boolean
 
-    Private Sub TerminalForm_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub TerminalForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Me.Text = My.Application.Info.ProductName + " - Terminal"
         Call UpdateShortcutKeyMenuItems()
 
@@ -90,7 +90,7 @@ Partial Friend Class TerminalForm
     ''' <summary>
     ''' Closing stops modem comms and the timer before the port is changed and closed.
     ''' </summary>
-    Private Sub TerminalForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+    Private Sub TerminalForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
         If FunctionKeysObj IsNot Nothing Then FunctionKeysObj.Close()
         AbortModemComms = True
         TerminalTimer.Enabled = False
@@ -123,7 +123,7 @@ Partial Friend Class TerminalForm
     ''' <summary>
     ''' Puts the caret at the end of the text and scrolls there, so the latest output is in view.
     ''' </summary>
-    Private Sub TerminalForm_Shown(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub TerminalForm_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         Dim CharTextBox1 As TextBox = CharTextBox
         CharTextBox1.Focus()
         CharTextBox1.SelectionStart = Len(CharTextBox1.Text)
