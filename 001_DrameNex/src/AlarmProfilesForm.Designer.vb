@@ -2,9 +2,6 @@
 Partial Class AlarmProfilesForm
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-    Private components As System.ComponentModel.IContainer
-
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
@@ -17,10 +14,182 @@ Partial Class AlarmProfilesForm
         End Try
     End Sub
 
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Me.Text = "AlarmProfilesForm"
+        Me.ChannelLabel = New System.Windows.Forms.Label()
+        Me.ChannelComboBox = New System.Windows.Forms.ComboBox()
+        Me.PositionLabel = New System.Windows.Forms.Label()
+        Me.GraphPictureBox = New System.Windows.Forms.PictureBox()
+        Me.ValueLabel = New System.Windows.Forms.Label()
+        Me.ValueNUD = New System.Windows.Forms.NumericUpDown()
+        Me.UnitsLabel = New System.Windows.Forms.Label()
+        Me.ApplyButton = New System.Windows.Forms.Button()
+        Me.RestoreButton = New System.Windows.Forms.Button()
+        Me.StatusLabel = New System.Windows.Forms.Label()
+        Me.WriteButton = New System.Windows.Forms.Button()
+        Me.CloseButton1 = New System.Windows.Forms.Button()
+        Me.SuspendLayout()
+        '
+        'ChannelLabel
+        '
+        Me.ChannelLabel.Location = New System.Drawing.Point(12, 15)
+        Me.ChannelLabel.Size = New System.Drawing.Size(50, 16)
+        Me.ChannelLabel.TabIndex = 0
+        Me.ChannelLabel.Text = "Channel:"
+        Me.ChannelLabel.Name = "ChannelLabel"
+        '
+        'ChannelComboBox
+        '
+        Me.ChannelComboBox.Location = New System.Drawing.Point(64, 12)
+        Me.ChannelComboBox.Size = New System.Drawing.Size(170, 21)
+        Me.ChannelComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ChannelComboBox.TabIndex = 1
+        Me.ChannelComboBox.Enabled = False
+        Me.ChannelComboBox.Name = "ChannelComboBox"
+        '
+        'PositionLabel
+        '
+        Me.PositionLabel.Location = New System.Drawing.Point(250, 15)
+        Me.PositionLabel.Size = New System.Drawing.Size(402, 16)
+        Me.PositionLabel.TabIndex = 2
+        Me.PositionLabel.Text = ""
+        Me.PositionLabel.Name = "PositionLabel"
+        '
+        'GraphPictureBox
+        '
+        Me.GraphPictureBox.Location = New System.Drawing.Point(12, 40)
+        Me.GraphPictureBox.Size = New System.Drawing.Size(640, 280)
+        Me.GraphPictureBox.BackColor = System.Drawing.Color.White
+        Me.GraphPictureBox.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.GraphPictureBox.Cursor = System.Windows.Forms.Cursors.Cross
+        Me.GraphPictureBox.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.GraphPictureBox.TabIndex = 3
+        Me.GraphPictureBox.TabStop = False
+        Me.GraphPictureBox.Name = "GraphPictureBox"
+        '
+        'ValueLabel
+        '
+        Me.ValueLabel.Location = New System.Drawing.Point(12, 333)
+        Me.ValueLabel.Size = New System.Drawing.Size(90, 16)
+        Me.ValueLabel.TabIndex = 4
+        Me.ValueLabel.Text = "Set selection to:"
+        Me.ValueLabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.ValueLabel.Name = "ValueLabel"
+        '
+        'ValueNUD
+        '
+        Me.ValueNUD.Location = New System.Drawing.Point(104, 331)
+        Me.ValueNUD.Size = New System.Drawing.Size(80, 20)
+        Me.ValueNUD.TabIndex = 5
+        Me.ValueNUD.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.ValueNUD.Name = "ValueNUD"
+        '
+        'UnitsLabel
+        '
+        Me.UnitsLabel.Location = New System.Drawing.Point(188, 333)
+        Me.UnitsLabel.Size = New System.Drawing.Size(60, 16)
+        Me.UnitsLabel.TabIndex = 6
+        Me.UnitsLabel.Text = ""
+        Me.UnitsLabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.UnitsLabel.Name = "UnitsLabel"
+        '
+        'ApplyButton
+        '
+        Me.ApplyButton.Location = New System.Drawing.Point(252, 329)
+        Me.ApplyButton.Size = New System.Drawing.Size(75, 23)
+        Me.ApplyButton.TabIndex = 7
+        Me.ApplyButton.Text = "Apply"
+        Me.ApplyButton.UseVisualStyleBackColor = True
+        Me.ApplyButton.Enabled = False
+        Me.ApplyButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.ApplyButton.Name = "ApplyButton"
+        '
+        'RestoreButton
+        '
+        Me.RestoreButton.Location = New System.Drawing.Point(333, 329)
+        Me.RestoreButton.Size = New System.Drawing.Size(75, 23)
+        Me.RestoreButton.TabIndex = 8
+        Me.RestoreButton.Text = "Restore"
+        Me.RestoreButton.UseVisualStyleBackColor = True
+        Me.RestoreButton.Enabled = False
+        Me.RestoreButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.RestoreButton.Name = "RestoreButton"
+        '
+        'StatusLabel
+        '
+        Me.StatusLabel.Location = New System.Drawing.Point(12, 368)
+        Me.StatusLabel.Size = New System.Drawing.Size(400, 16)
+        Me.StatusLabel.TabIndex = 9
+        Me.StatusLabel.Text = ""
+        Me.StatusLabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.StatusLabel.Name = "StatusLabel"
+        '
+        'WriteButton
+        '
+        Me.WriteButton.Location = New System.Drawing.Point(496, 365)
+        Me.WriteButton.Size = New System.Drawing.Size(75, 23)
+        Me.WriteButton.TabIndex = 10
+        Me.WriteButton.Text = "Write"
+        Me.WriteButton.UseVisualStyleBackColor = True
+        Me.WriteButton.Enabled = False
+        Me.WriteButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.WriteButton.Name = "WriteButton"
+        '
+        'CloseButton1
+        '
+        Me.CloseButton1.Location = New System.Drawing.Point(577, 365)
+        Me.CloseButton1.Size = New System.Drawing.Size(75, 23)
+        Me.CloseButton1.TabIndex = 11
+        Me.CloseButton1.Text = "Close"
+        Me.CloseButton1.UseVisualStyleBackColor = True
+        Me.CloseButton1.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.CloseButton1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.CloseButton1.Name = "CloseButton1"
+        '
+        'AlarmProfilesForm
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.CancelButton = Me.CloseButton1
+        Me.ClientSize = New System.Drawing.Size(664, 400)
+        Me.Controls.Add(Me.ChannelLabel)
+        Me.Controls.Add(Me.ChannelComboBox)
+        Me.Controls.Add(Me.PositionLabel)
+        Me.Controls.Add(Me.GraphPictureBox)
+        Me.Controls.Add(Me.ValueLabel)
+        Me.Controls.Add(Me.ValueNUD)
+        Me.Controls.Add(Me.UnitsLabel)
+        Me.Controls.Add(Me.ApplyButton)
+        Me.Controls.Add(Me.RestoreButton)
+        Me.Controls.Add(Me.StatusLabel)
+        Me.Controls.Add(Me.WriteButton)
+        Me.Controls.Add(Me.CloseButton1)
+        Me.MinimumSize = New System.Drawing.Size(520, 340)
+        Me.Name = "AlarmProfilesForm"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Edit Alarm Profile"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
     End Sub
 
+    Friend WithEvents ChannelLabel As System.Windows.Forms.Label
+    Friend WithEvents ChannelComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents PositionLabel As System.Windows.Forms.Label
+    Friend WithEvents GraphPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents ValueLabel As System.Windows.Forms.Label
+    Friend WithEvents ValueNUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents UnitsLabel As System.Windows.Forms.Label
+    Friend WithEvents ApplyButton As System.Windows.Forms.Button
+    Friend WithEvents RestoreButton As System.Windows.Forms.Button
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents WriteButton As System.Windows.Forms.Button
+    Friend WithEvents CloseButton1 As System.Windows.Forms.Button
+
 End Class
+

@@ -51,7 +51,7 @@ Partial Class EditChannelForm
         '
         'PeriodNUD
         '
-        Me.PeriodNUD.Location = New System.Drawing.Point(170, 36)
+        Me.PeriodNUD.Location = New System.Drawing.Point(185, 36)
         Me.PeriodNUD.Size = New System.Drawing.Size(55, 20)
         Me.PeriodNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.PeriodNUD.Name = "PeriodNUD"
@@ -60,7 +60,7 @@ Partial Class EditChannelForm
         'PeriodValueLabel
         '
         Me.PeriodValueLabel.AutoSize = True
-        Me.PeriodValueLabel.Location = New System.Drawing.Point(232, 38)
+        Me.PeriodValueLabel.Location = New System.Drawing.Point(247, 38)
         Me.PeriodValueLabel.Name = "PeriodValueLabel"
         Me.PeriodValueLabel.TabIndex = 3
         '
@@ -74,7 +74,7 @@ Partial Class EditChannelForm
         '
         'ThresholdNUD
         '
-        Me.ThresholdNUD.Location = New System.Drawing.Point(170, 62)
+        Me.ThresholdNUD.Location = New System.Drawing.Point(185, 62)
         Me.ThresholdNUD.Size = New System.Drawing.Size(55, 20)
         Me.ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.ThresholdNUD.Name = "ThresholdNUD"
@@ -83,7 +83,7 @@ Partial Class EditChannelForm
         'ThresholdValueLabel
         '
         Me.ThresholdValueLabel.AutoSize = True
-        Me.ThresholdValueLabel.Location = New System.Drawing.Point(232, 64)
+        Me.ThresholdValueLabel.Location = New System.Drawing.Point(247, 64)
         Me.ThresholdValueLabel.Name = "ThresholdValueLabel"
         Me.ThresholdValueLabel.TabIndex = 6
         '
@@ -98,7 +98,7 @@ Partial Class EditChannelForm
         'DebounceCheckBox
         '
         Me.DebounceCheckBox.AutoSize = True
-        Me.DebounceCheckBox.Location = New System.Drawing.Point(170, 90)
+        Me.DebounceCheckBox.Location = New System.Drawing.Point(185, 90)
         Me.DebounceCheckBox.Text = "Input debounce"
         Me.DebounceCheckBox.Name = "DebounceCheckBox"
         Me.DebounceCheckBox.TabIndex = 8

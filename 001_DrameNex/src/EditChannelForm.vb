@@ -68,13 +68,15 @@ Public Class EditChannelForm
         If ConfigureMode Then
             Mem = Form1a.ConfigureEditObj.ConfigMemory
             NP = Form1a.ConfigureEditObj.ConfigNotepad
+        Else
+            Mem = C4_Memory
+            NP = C4_LoggerNotepad
+        End If
+        If Not ValuesGiven Then
             _Period = Mem(64 + index2)
             _Threshold = Mem(384 + index2)
             _PullUp = Mem(194)
             _Debounce = Mem(195)
-        Else
-            Mem = C4_Memory
-            NP = C4_LoggerNotepad
         End If
 
         ChannelLabel.Text = C4_GetMeasurand(Channel) & " (channel " & CStr(Channel + 1) & ")"

@@ -46,7 +46,7 @@ Partial Class EditTransientSettingsForm
         '
         'RateNUD
         '
-        Me.RateNUD.Location = New System.Drawing.Point(190, 36)
+        Me.RateNUD.Location = New System.Drawing.Point(200, 36)
         Me.RateNUD.Size = New System.Drawing.Size(55, 20)
         Me.RateNUD.Maximum = New Decimal(New Integer() {254, 0, 0, 0})
         Me.RateNUD.Name = "RateNUD"

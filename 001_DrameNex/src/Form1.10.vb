@@ -318,10 +318,10 @@ Partial Class Form1
 #Region "General"
     Private CTabChannelsAvailable As Boolean
 
-    Private LiveInputPersistTimer() As Short
+    Private LiveInputPersistTimer(7) As Short
     Private Const LIVEINPUTPERSISTTIME As Integer = 40
     Private HiResEventWindowValid As Boolean
-    Private AutomaticLiveInput() As Short
+    Private AutomaticLiveInput(7) As Short
 
     Private Sub Clear_C4_ChannelsTab()
 

@@ -7,9 +7,9 @@ Partial Class Form1
     Inherits System.Windows.Forms.Form
     Implements IMessageFilter
 
-    Dim ChannelsToOffset() As Boolean                                          'array of channels to be zeroed/offset
+    Dim ChannelsToOffset(7) As Boolean                                          'array of channels to be zeroed/offset
     Dim SaveTransientRate As Byte                                              'used to pass value from StartTransient subroutine to CQ command
-    Dim CTabLiveMeter() As String
+    Dim CTabLiveMeter(7) As String
 
     Const LV_MEASURAND As String = "Channel"
     Const LV_RANGE As String = "Range"

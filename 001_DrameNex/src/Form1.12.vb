@@ -521,7 +521,7 @@ Partial Friend Class Form1
         Call ReadData()
     End Sub
 
-    Private Sub SensorToolkitButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SensorToolkitButton.Click
+    Private Sub SensorToolkitButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SensorToolkitButton.Click, SensorToolkitToolStripMenuItem.Click
         Dim mySensorToolkitForm As New SensorToolkitForm()
         mySensorToolkitForm.ShowDialog()
     End Sub

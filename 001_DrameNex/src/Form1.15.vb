@@ -569,6 +569,86 @@ Partial Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' Marks the notepad (C4) or scratchpad (N4) as edited but not yet written: the Save/Undo bar
+    ''' appears and, through NotepadChanged, the status strip turns red (Comms.UpdateStatusStrip).
+    ''' </summary>
+    Private Sub IndicateNotepadChanged()
+        NotepadChanged = True
+        NpChangesPanel.BackColor = Color.Red
+        NpChangesLabel.Text = CStr(IIf(CurrentProtocol = LoggerProtocol.N4, "Scratchpad", "Notepad")) & " changes not saved to logger"
+        NpChangesLabel.Visible = True
+        NpSaveButton.Visible = True
+        NpUndoButton.Visible = True
+        GTabNpChangesLabel.Text = NpChangesLabel.Text
+        ' Forces the status strip to be redrawn on the next comms tick.
+        CurrentConnectedMode = ConnectedMode.Unknown
+    End Sub
+
+    Private Sub IndicateNotepadUnchanged()
+        NotepadChanged = False
+        NpChangesPanel.BackColor = SystemColors.Control
+        NpChangesLabel.Visible = False
+        NpSaveButton.Visible = False
+        NpUndoButton.Visible = False
+        GTabNpChangesLabel.Text = ""
+        CurrentConnectedMode = ConnectedMode.Unknown
+    End Sub
+
+    Private Sub NpSaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NpSaveButton.Click
+        Select Case CurrentProtocol
+            Case LoggerProtocol.C4
+                ' Only line 1 is queued here; each WriteNotepad reply queues the next line
+                ' (Logger_C4_Protocol), so the whole notepad is written in order.
+                If C4_LoggerNotepad.Count > 0 Then
+                    Dim cmd As Byte() = {CByte(C4_Cmd.WriteNotepad), 0}
+                    cmd = cmd.Concat(System.Text.Encoding.Default.GetBytes(C4_LoggerNotepad.Lines(1) & vbCr)).ToArray
+                    CommsQueue_AddCommand(cmd, EventHandlerTypes.CommsEvent.None, 1)
+                End If
+                Array.Clear(C4_SavedNotepadLines, 0, C4_SavedNotepadLines.Length)
+                For i As Integer = 1 To C4_LoggerNotepad.Count
+                    C4_SavedNotepadLines(i) = C4_LoggerNotepad.Lines(i)
+                Next
+                C4_SavedNotepadCount = C4_LoggerNotepad.Count
+                C4_LoggerNotepad.Changed = False
+            Case LoggerProtocol.N4
+                ' The scratchpad text fills the Scratchpad table from byte 4 (as read in
+                ' N4_GeneralTab_N4_Scratchpad) and is written in blocks of at most &H80 bytes.
+                Dim tablenumber As Short = N4_FindTableFromStrategy(N4_Strategy.Scratchpad)
+                Dim table As Byte() = N4_Tables(tablenumber)
+                Dim text As String = N4_ScratchpadTextBox.Text.PadRight(N4_ScratchpadTextBox.MaxLength)
+                Dim bytes As Byte() = System.Text.Encoding.Default.GetBytes(text)
+                Dim count As Integer = Math.Min(bytes.Length, N4_ScratchpadTextBox.MaxLength)
+                Buffer.BlockCopy(bytes, 0, table, 4, count)
+                Dim address As Integer = 4
+                While count > 0
+                    Dim len As Integer = Math.Min(count, &H80)
+                    N4_CQAddWrite(tablenumber, address, len, EventHandlerTypes.CommsEvent.None, 1)
+                    address += len
+                    count -= len
+                End While
+                N4_SavedScratchpad = text
+        End Select
+        IndicateNotepadUnchanged()
+    End Sub
+
+    Private Sub NpUndoButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NpUndoButton.Click
+        Select Case CurrentProtocol
+            Case LoggerProtocol.C4
+                ' Rebuilds the notepad from the lines last read from (or written to) the logger.
+                C4_LoggerNotepad.Clear()
+                For i As Integer = 1 To C4_SavedNotepadCount
+                    C4_LoggerNotepad.Add(C4_SavedNotepadLines(i))
+                Next
+                DisplayNotepadLine(1)
+                DisplayNotepadLine(2)
+                ScalingChanged(-1S, True)
+            Case LoggerProtocol.N4
+                N4_ScratchpadTextBox.Text = N4_SavedScratchpad
+        End Select
+        IndicateNotepadUnchanged()
+    End Sub
+
     ' main notepad select value event on got focus
     Private Sub TextBox_Enter1(sender As Object, e As EventArgs) Handles NpMainValueTextBox1.Enter, NpMainValueTextBox2.Enter, NpMainValueTextBox3.Enter, NpMainValueTextBox4.Enter, NpMainValueTextBox5.Enter, NpMainValueTextBox6.Enter, NpMainValueTextBox7.Enter
         ' also handles NpMainValueTextBoxes(*).Enter

@@ -13,13 +13,13 @@ Partial Friend Class Form1
 
 #Region " Index tab handling "
 
-    Private ITabSavedValue() As UInt32
+    Private ITabSavedValue(7) As UInt32
     Private ITabIndexTextBox() As TextBox
     Private LastEnteredIndexTextBox As TextBox
 
-    Private ITabIndex() As UInt32				'Current value values
-    Private ITabOffset() As UInt32				'Offsets (wrapping kept in mind)
-    Private ITabOffsetb31() As Byte				'Sign of offset (1=negative)
+    Private ITabIndex(7) As UInt32				'Current value values
+    Private ITabOffset(7) As UInt32				'Offsets (wrapping kept in mind)
+    Private ITabOffsetb31(7) As Byte				'Sign of offset (1=negative)
 
     '_____________________________________________________________________________
     '

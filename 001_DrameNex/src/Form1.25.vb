@@ -14,7 +14,7 @@ Partial Friend Class Form1
 
 #Region " Form1: Declarations "
 
-    Dim LPPCapableChannels As List(Of Int16)
+    Dim LPPCapableChannels As New List(Of Int16)
     Private RemoteCommsModes() As String = {"CSD", "SMS", "GPRS", "TCP", "Satellite"}   'indexed by RemoteCommsMode
     Private LastRemoteCommsMode As RemoteCommsMode
 

@@ -312,6 +312,47 @@ Partial Friend Class Form1
 
     End Sub
 
+    ' CopyContextMenuStrip serves read-only boxes (serial number, ICCID, IMSI), so the whole text
+    ' is copied.
+    Private Sub CopyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToolStripMenuItem.Click
+        Dim tb As TextBox = CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox)
+        If tb.Text <> "" Then Clipboard.SetText(tb.Text)
+    End Sub
+
+    Private Sub TextBoxContextMenuStrip_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles TextBoxContextMenuStrip.Opening
+        Dim tb As TextBox = TryCast(TextBoxContextMenuStrip.SourceControl, TextBox)
+        If tb Is Nothing Then
+            e.Cancel = True
+            Exit Sub
+        End If
+        Dim editable As Boolean = tb.Enabled And Not tb.ReadOnly
+        TBCutToolStripMenuItem.Enabled = editable And tb.SelectionLength > 0
+        TBCopyToolStripMenuItem.Enabled = tb.SelectionLength > 0
+        TBPasteToolStripMenuItem.Enabled = editable And Clipboard.ContainsText
+        TBDeleteToolStripMenuItem.Enabled = editable And tb.SelectionLength > 0
+        TBSelectAllToolStripMenuItem.Enabled = tb.TextLength > 0
+    End Sub
+
+    Private Sub TBCutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBCutToolStripMenuItem.Click
+        CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox).Cut()
+    End Sub
+
+    Private Sub TBCopyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBCopyToolStripMenuItem.Click
+        CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox).Copy()
+    End Sub
+
+    Private Sub TBPasteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBPasteToolStripMenuItem.Click
+        CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox).Paste()
+    End Sub
+
+    Private Sub TBDeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBDeleteToolStripMenuItem.Click
+        CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox).SelectedText = ""
+    End Sub
+
+    Private Sub TBSelectAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBSelectAllToolStripMenuItem.Click
+        CType(CType(sender.Owner, ContextMenuStrip).SourceControl, TextBox).SelectAll()
+    End Sub
+
     Private Sub SMStoControllerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SMStoControllerToolStripMenuItem.Click
         SetLPPCommsMode("", CType(CType(sender.Owner, ContextMenuStrip).SourceControl, System.Windows.Forms.TextBox))
     End Sub

@@ -637,8 +637,11 @@ Partial Friend Class Form1
             End If
         End If
 
-        CommsTimer.Enabled = False
-        Close_Comms()
+        ' Comms exist once Form1_Load has reached CommsInitialise.
+        If CommsTimer IsNot Nothing Then
+            CommsTimer.Enabled = False
+            Close_Comms()
+        End If
         If GeoWatcher IsNot Nothing Then GeoWatcher.Stop()
         If ShowCommsObj IsNot Nothing Then ShowCommsObj.Close()
         If ShowQueueObj IsNot Nothing Then ShowQueueObj.Close()

@@ -274,6 +274,62 @@ Partial Friend Class Form1
         End If
     End Sub
 
+    ''' <summary>
+    ''' Refreshes what the logger reports for a channel (live value, stored points, alarm states
+    ''' and times) from its data table: bytes 19/20 hold the active and enabled alarm bits, 22
+    ''' and 27 the high and low alarm times.
+    ''' </summary>
+    Private Sub Update_N4_ChannelsTab_Status(ByVal channel As Short)
+        Dim table() As Byte = N4_Tables(N4_ChannelDataTables(channel))
+
+        Update_N4_ChannelsTab_LiveValue(channel)
+        Update_N4_ChannelsTab_StoredPoints(channel)
+
+        For sub_c As Integer = 0 To 7
+            If N4_ChannelsTab_AlarmStatusPictureBoxes(channel, sub_c) IsNot Nothing Then
+                Dim bit As Byte = CByte(1 << sub_c)
+                SetIndicator(N4_ChannelsTab_AlarmStatusPictureBoxes(channel, sub_c),
+                             CType(IIf((table(N4_AnalogData.AlarmStatus) And bit) > 0, IndicatorMode.Red, IIf((table(N4_AnalogData.AlarmEnable) And bit) > 0, IndicatorMode.Green, IndicatorMode.Blank)), IndicatorMode))
+            End If
+        Next
+
+        N4_ChannelsTab_High_AlarmTimeLabels(channel).Text = N4_TimeToText(table, N4_AnalogData.AlarmHighTime)
+        N4_ChannelsTab_Low_AlarmTimeLabels(channel).Text = N4_TimeToText(table, N4_AnalogData.AlarmLowTime)
+    End Sub
+
+    ''' <summary>
+    ''' Empties the channels tab before a logger's tables are scanned: channel tabs are taken off
+    ''' (N4_ChannelsTab_N4_ScanTables_End adds back those with a data table) and every value
+    ''' cleared. Each tab page is disabled first, so the change handlers queue no writes.
+    ''' </summary>
+    Private Sub Clear_N4_ChannelsTab()
+        N4_ChannelsTab_ListView.Items.Clear()
+        N4_Channels_TabControl.SelectedTab = C4_Channels_SummaryTab
+        For c As Integer = 0 To 8
+            N4_ChannelsTab_TabPages(c).Enabled = False
+            N4_Channels_TabControl.TabPages.Remove(N4_ChannelsTab_TabPages(c))
+            N4_ChannelsTab_RangeTextBoxes(c).Text = ""
+            N4_ChannelsTab_UnitComboBoxes(c).SelectedIndex = -1
+            N4_ChannelsTab_RateComboBoxes(c).SelectedIndex = -1
+            N4_ChannelsTab_LiveLabels(c).Text = ""
+            N4_ChannelsTab_StoredPointsLabels(c).Text = ""
+            If c < 4 Then N4_ChannelsTab_OffsetUnitLabels(c).Text = ""
+            N4_ChannelsTab_High_ThresholdUnitLabels(c).Text = ""
+            N4_ChannelsTab_Low_ThresholdUnitLabels(c).Text = ""
+            N4_ChannelsTab_High_AlarmTimeLabels(c).Text = ""
+            N4_ChannelsTab_Low_AlarmTimeLabels(c).Text = ""
+            For sub_c As Integer = 0 To 7
+                If N4_ChannelsTab_AlarmEnableCheckBoxes(c, sub_c) IsNot Nothing Then
+                    N4_ChannelsTab_AlarmEnableCheckBoxes(c, sub_c).Checked = False
+                    N4_ChannelsTab_DialOnAlarmCheckBoxes(c, sub_c).Checked = False
+                    SetIndicator(N4_ChannelsTab_AlarmStatusPictureBoxes(c, sub_c), IndicatorMode.Blank)
+                End If
+            Next
+        Next
+        N4_CalibrateButton.Enabled = False
+        N4_ReadDataButton.Enabled = False
+    End Sub
+
     Private Sub Update_N4_ChannelsTab_Name(ByVal channel As Short)
         Form1a.MyForm1.LVUpdateColumn(N4_ChannelsTab_ListView, 0, Form1a.LVColumnType.Measurand, channel, True)
         N4_ChannelsTab_TabPages(channel).Text = N4_GetMeasurand(channel)

@@ -10,7 +10,7 @@ Partial Friend Class Form1
 
     Private Const COTIMETICK As Integer = 20
 
-    Private ITabSnapshot() As UInteger
+    Private ITabSnapshot(7) As UInteger
 
     Friend Sub UpdateRateToolStripStatusLabel()
         RateToolStripStatusLabel.Text = SerialPort1.BaudRate & " bps"

@@ -492,6 +492,52 @@ Partial Friend Class Form1
         FormInUse = False
     End Sub
 
+    Private Sub FirmwareUpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FirmwareUpdateToolStripMenuItem.Click
+        FirmwareUpdate_N4_Obj = New FirmwareUpdateForm_N4
+        FormInUse = True
+        FirmwareUpdate_N4_Obj.ShowDialog()
+        FirmwareUpdate_N4_Obj = Nothing
+        FormInUse = False
+    End Sub
+
+    Private Sub HardwareBuildToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HardwareBuildToolStripMenuItem.Click
+        FormInUse = True
+        Select Case CurrentProtocol
+            Case LoggerProtocol.C4
+                HardwareBuildC4Obj = New HardwareBuildForm_C4
+                HardwareBuildC4Obj.ShowDialog()
+                HardwareBuildC4Obj = Nothing
+            Case LoggerProtocol.N4
+                HardwareBuildN4Obj = New HardwareBuildForm_N4
+                HardwareBuildN4Obj.ShowDialog()
+                HardwareBuildN4Obj = Nothing
+        End Select
+        FormInUse = False
+    End Sub
+
+    ''' <summary>
+    ''' A unit with a Regulo expansion board runs as a Cello or as a Regulo, chosen by bit 0 of
+    ''' HWCFG byte 90 (the Regulo mode of the hardware build: 0 Cello, 1 Regulo). The byte is
+    ''' written with C4_HWCFGWR, so the HWCFG CRC is rewritten after it, then the session ends so
+    ''' the logger comes back under its new name.
+    ''' </summary>
+    Private Sub CelloReguloToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CelloReguloToolStripMenuItem.Click
+        Dim isregulo As Boolean = (C4_Memory(HWCFG + 90) And 1) > 0
+        Dim newname As String = CStr(IIf(isregulo, S_CELLO, S_REGULO))
+
+        FormInUse = True
+        If Logging Then
+            MsgBox("Cannot change the hardware build while logging.", MsgBoxStyle.Information)
+        ElseIf MsgBox("Change this logger to a " & newname & "?" & vbCr &
+                      "The logger will be disconnected; reconnect to use it as a " & newname & ".",
+                      MsgBoxStyle.Question Or MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+            C4_Memory(HWCFG + 90) = C4_Memory(HWCFG + 90) Xor CByte(1)
+            C4_CQAddWrite(HWCFG + 90, 1, EventHandlerTypes.CommsEvent.C4_HWCFGWR, 1)
+            C4_QuitCommsSession(EventHandlerTypes.CommsEvent.FinishedComms, 1)
+        End If
+        FormInUse = False
+    End Sub
+
     Private Sub DisconnectToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DisconnectToolStripMenuItem.Click
         TryDisconnect()
     End Sub

@@ -129,10 +129,10 @@ Partial Friend Class Form1
     Private CO2Savedtimes As SaveTimes
     Private HoveredCO1 As C4_ClockedOutputs
     Private HoveredCO2 As C4_ClockedOutputs
-    Private CO1GraphBitmap As Bitmap
-    Private CO1GraphGreyBitmap As Bitmap
-    Private CO2GraphBitmap As Bitmap
-    Private CO2GraphGreyBitmap As Bitmap
+    Private CO1GraphBitmap As Bitmap = DrawCOGraphBitmap(SystemColors.ControlText)
+    Private CO1GraphGreyBitmap As Bitmap = DrawCOGraphBitmap(SystemColors.GrayText)
+    Private CO2GraphBitmap As Bitmap = DrawCOGraphBitmap(SystemColors.ControlText)
+    Private CO2GraphGreyBitmap As Bitmap = DrawCOGraphBitmap(SystemColors.GrayText)
 
     'C4 alarms tab icon tooltips
     Private IconsHighToolTipIndex As Int16 = -1
@@ -232,6 +232,25 @@ Partial Friend Class Form1
         Return table
     End Function
 
+    'Background of a clocked output graph (picture box size 515 x 62): the 24-hour time axis under
+    'the OFF row, COGRAPHWIDTH wide from COGRAPHLEFT. The paint handlers draw the rest on top.
+    Private Function DrawCOGraphBitmap(ByVal axiscolour As Color) As Bitmap
+        Dim bmp As New Bitmap(515, 62)
+        Dim y As Integer = 5 + COGRAPHHEIGHT + 4
+        Using g As Graphics = Graphics.FromImage(bmp), pen As New Pen(axiscolour), brush As New SolidBrush(axiscolour), font As New Font("Microsoft Sans Serif", 6.75F)
+            g.DrawLine(pen, COGRAPHLEFT, y, COGRAPHLEFT + COGRAPHWIDTH, y)
+            For hour As Integer = 0 To 24
+                Dim x As Integer = COGRAPHLEFT + COGRAPHWIDTH * hour \ 24
+                g.DrawLine(pen, x, y, x, y + CInt(IIf(hour Mod 6 = 0, 4, 2)))
+                If hour Mod 3 = 0 Then
+                    Dim s As String = hour.ToString("00")
+                    g.DrawString(s, font, brush, x - g.MeasureString(s, font).Width / 2, y + 3)
+                End If
+            Next
+        End Using
+        Return bmp
+    End Function
+
     'Alarm indicator picture boxes show their colour through the transparent indicator image
     Private Sub SetIndicator(ByVal pb As PictureBox, ByVal mode As IndicatorMode)
         Select Case mode
@@ -290,6 +309,13 @@ Partial Friend Class Form1
         If digits = "" Then Return 0UI
         Return CUInt(digits)
     End Function
+
+    'Puts the network table (Subroutines.Networks, private to its module) in prefix order, each
+    'country entry before its operators
+    Private Sub SortNetworkTable()
+        Dim table As Network() = CType(GetType(Subroutines).GetField("Networks", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), Network())
+        Array.Sort(table, Function(a, b) String.CompareOrdinal(a.Prefix, b.Prefix))
+    End Sub
 
     'Position of text in list (0 when absent, so the first entry is the default)
     Private Function GetIndexFromText(ByVal text As String, ByVal list() As String) As Integer

@@ -66,7 +66,7 @@ Partial Class FunctionKeysForm
         Me.KeysTableLayoutPanel.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.KeysTableLayoutPanel.Location = New System.Drawing.Point(12, 42)
         Me.KeysTableLayoutPanel.Name = "KeysTableLayoutPanel"
-        Me.KeysTableLayoutPanel.Size = New System.Drawing.Size(470, 270)
+        Me.KeysTableLayoutPanel.Size = New System.Drawing.Size(470, 262)
         Me.KeysTableLayoutPanel.TabIndex = 2
         '
         'HelpLabel

@@ -12,6 +12,8 @@ Partial Class LicenceKeyForm
     ' Set on the receive thread, shown by ShowResult on the UI thread.
     Private ReplyLength As Byte
     Private ReplyStatus As Byte
+    ' Notices a session that ends (no answer) while the key is out.
+    Private WithEvents ReplyWaitTimer As New Timer With {.Interval = 500}
 
     Private Function KeyBytes() As Byte()
         Dim hex As String = KeyTextBox.Text.Replace(" ", "").Replace("-", "").Replace(vbCr, "").Replace(vbLf, "")
@@ -36,6 +38,14 @@ Partial Class LicenceKeyForm
         ResultLabel.Text = "Sending key..."
         Dim cmd As Byte() = New Byte() {CByte(C4_Cmd.LicenceKey), LICENCEKEYRECORDS}.Concat(KeyBytes()).ToArray
         CommsQueue_AddCommand(cmd, EventHandlerTypes.CommsEvent.C4_LicenceKey, 1)
+        ReplyWaitTimer.Start()
+    End Sub
+
+    Private Sub ReplyWaitTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles ReplyWaitTimer.Tick
+        If Not Comms.LoggerAttached Then
+            ReplyWaitTimer.Stop()
+            ResultLabel.Text = "Communication with the logger ended without an answer to the key."
+        End If
     End Sub
 
     Friend Sub RxThread_Result()
@@ -44,6 +54,7 @@ Partial Class LicenceKeyForm
     End Sub
 
     Friend Sub ShowResult()
+        ReplyWaitTimer.Stop()
         KeyTextBox.ReadOnly = False
         If ReplyLength = 2 Then
             ResultLabel.Text = "The logger has accepted the licence key." & vbCrLf & "Click OK to reconnect and read its features."

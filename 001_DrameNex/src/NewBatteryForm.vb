@@ -39,8 +39,8 @@ Partial Class NewBatteryForm
 
         ' A cell record whose length bytes are erased (&HFF) is not present.
         s = ""
-        If C4_Memory(HWLI + 1) < &HFF And C4_Memory(HWLI + 4) > 0 Then s = MemoryArrayToString(HWLI + 4, 28) & ", " & CStr(C4_Memory(HWLI + 34) / 10) & "Ah"
-        If C4_Memory(HWALK + 1) < &HFF And C4_Memory(HWALK + 4) > 0 Then s &= CStr(IIf(s = "", "", vbCrLf)) & MemoryArrayToString(HWALK + 4, 28) & ", " & CStr(C4_Memory(HWALK + 34) / 10) & "Ah"
+        If C4_Memory(HWLI + 1) < &HFF And C4_Memory(HWLI + 4) > 0 Then s = MemoryArrayToString(HWLI + 4, 30) & ", " & CStr(C4_Memory(HWLI + 34) / 10) & "Ah"
+        If C4_Memory(HWALK + 1) < &HFF And C4_Memory(HWALK + 4) > 0 Then s &= CStr(IIf(s = "", "", vbCrLf)) & MemoryArrayToString(HWALK + 4, 30) & ", " & CStr(C4_Memory(HWALK + 34) / 10) & "Ah"
         CellLabel.Text = CStr(IIf(s = "", "None", s))
 
         IntBattCheckBox.Enabled = True

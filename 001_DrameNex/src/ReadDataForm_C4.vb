@@ -242,6 +242,11 @@ Partial Class ReadDataForm_C4
         closebutton.Text = "Close"
     End Sub
 
+    Private Sub ReadDataForm_C4_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        ' A read left unfinished asks for no further block.
+        Reading = False
+    End Sub
+
     Private Sub ShowFilesButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ShowFilesButton.Click
         ShowFilesInExplorer(SavedFiles)
     End Sub

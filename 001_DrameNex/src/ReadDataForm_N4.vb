@@ -156,8 +156,14 @@ Partial Class ReadDataForm_N4
     ''' <summary>The unit ID from the MRT, the name the N4 data files take.</summary>
     Private Function UnitID() As String
         Dim mrt() As Byte = N4_Tables(N4_Table.Logger_MRT)
+        If mrt Is Nothing Then Return CurrentFeatures_N4.EM_Name
         Return CStr(mrt(N4_MRT.UnitID) * 256 + mrt(N4_MRT.UnitID + 1))
     End Function
+
+    Private Sub ReadDataForm_N4_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        ' A read left unfinished asks for no further block.
+        Reading = False
+    End Sub
 
     Private Sub ShowFilesButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ShowFilesButton.Click
         ReadDataForm_C4.ShowFilesInExplorer(SavedFiles)

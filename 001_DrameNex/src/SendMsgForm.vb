@@ -21,6 +21,11 @@ Public Class SendMsgForm
         Me.Close()
     End Sub
 
+    Private Sub SendMsgForm_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Closing while a message is being sent aborts the modem exchange.
+        If Not SendButton.Enabled AndAlso Form1a.TerminalObj IsNot Nothing Then Form1a.TerminalObj.AbortModemComms = True
+    End Sub
+
     Private Sub SendMsgForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         If Form1a.TerminalObj IsNot Nothing Then Form1a.TerminalObj.SendMsgObj = Nothing
     End Sub

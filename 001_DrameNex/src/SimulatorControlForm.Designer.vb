@@ -60,7 +60,7 @@ Partial Class SimulatorControlForm
         '
         'EventColumn
         '
-        Me.EventColumn.HeaderText = "Event every (s)"
+        Me.EventColumn.HeaderText = "Event (s)"
         Me.EventColumn.Name = "EventColumn"
         Me.EventColumn.Width = 85
         '
@@ -72,7 +72,7 @@ Partial Class SimulatorControlForm
         '
         'FrequencyColumn
         '
-        Me.FrequencyColumn.HeaderText = "Frequency (0.01 Hz)"
+        Me.FrequencyColumn.HeaderText = "Freq (0.01 Hz)"
         Me.FrequencyColumn.Name = "FrequencyColumn"
         Me.FrequencyColumn.Width = 105
         '

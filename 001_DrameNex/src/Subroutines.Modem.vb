@@ -269,7 +269,7 @@ Partial Module Subroutines
     End Function
 
     ' MCC (country) or MCC+MNC (operator) prefixes of an IMSI or PLMN, with the operator's usual APN.
-    Private ReadOnly Networks() As Network = {
+    Private Networks() As Network = {
         NewNetwork("234", "", "UK"),
         NewNetwork("23410", "O2", "UK", "mobile.o2.co.uk", "o2web", "password"),
         NewNetwork("23415", "Vodafone", "UK", "internet", "web", "web"),
@@ -297,7 +297,7 @@ Partial Module Subroutines
     End Function
 
     ' ICCID prefixes: "89", the country calling code, then the issuer.
-    Private ReadOnly SIMIssuers() As SIMIssuer = {
+    Private SIMIssuers() As SIMIssuer = {
         NewSIMIssuer("8944", "", "UK"),
         NewSIMIssuer("894410", "Vodafone", "UK"),
         NewSIMIssuer("894411", "O2", "UK"),
@@ -315,28 +315,41 @@ Partial Module Subroutines
         Return Regex.Replace(s, "[^0-9]", "")
     End Function
 
+    Private NetworkTableSorted As Boolean
+
+    ''' <summary>
+    ''' Orders the network and SIM issuer tables longest prefix first, so that the first prefix an
+    ''' IMSI or ICCID starts with is the most specific one. Called at start-up, or by the first
+    ''' look-up.
+    ''' </summary>
+    Friend Sub SortNetworkTable()
+        Array.Sort(Networks, Function(a As Network, b As Network) If(a.Prefix.Length <> b.Prefix.Length, b.Prefix.Length - a.Prefix.Length, String.CompareOrdinal(a.Prefix, b.Prefix)))
+        Array.Sort(SIMIssuers, Function(a As SIMIssuer, b As SIMIssuer) If(a.Prefix.Length <> b.Prefix.Length, b.Prefix.Length - a.Prefix.Length, String.CompareOrdinal(a.Prefix, b.Prefix)))
+        NetworkTableSorted = True
+    End Sub
+
     ''' <summary>
     ''' The operator (or only the country) of an IMSI or PLMN ("23415"), by its longest known
     ''' prefix. Unknown numbers give an empty Network.
     ''' </summary>
     Friend Function FindNetworkFromIMSI(ByVal imsi As String) As Network
+        If Not NetworkTableSorted Then SortNetworkTable()
         Dim d As String = DigitsOf(imsi)
-        Dim best As Network = NewNetwork("", "", "")
-        If d.Length < 3 Then Return best
-        For Each n As Network In Networks
-            If d.StartsWith(n.Prefix) AndAlso n.Prefix.Length > best.Prefix.Length Then best = n
-        Next
-        Return best
+        If d.Length >= 3 Then
+            For Each n As Network In Networks
+                If d.StartsWith(n.Prefix) Then Return n
+            Next
+        End If
+        Return NewNetwork("", "", "")
     End Function
 
     Friend Function FindSIMIssuerFromICCID(ByVal iccid As String) As SIMIssuer
+        If Not NetworkTableSorted Then SortNetworkTable()
         Dim d As String = DigitsOf(iccid)
-        Dim best As SIMIssuer = NewSIMIssuer("", "", "")
-        If Not d.StartsWith("89") Then Return best
         For Each i As SIMIssuer In SIMIssuers
-            If d.StartsWith(i.Prefix) AndAlso i.Prefix.Length > best.Prefix.Length Then best = i
+            If d.StartsWith(i.Prefix) Then Return i
         Next
-        Return best
+        Return NewSIMIssuer("", "", "")
     End Function
 
 #End Region

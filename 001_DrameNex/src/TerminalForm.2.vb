@@ -408,7 +408,9 @@ Partial Class TerminalForm
 
     Private Const TRYMODEMCOMMS As Integer = 30
 
-    Private Sub TerminalForm_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+    ' Joined to the text box, not to the form: with KeyPreview the form would swallow the keys
+    ' typed into the password, PIN and WITS key boxes during a modem session.
+    Private Sub TerminalForm_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles CharTextBox.KeyPress
 
         Me.ToolTip1.RemoveAll()
 

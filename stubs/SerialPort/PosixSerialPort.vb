@@ -139,7 +139,7 @@ Public Class PosixSerialPort
     End Function
 
     Public Sub Write(text As String)
-        Dim bytes = Text.Encoding.ASCII.GetBytes(text)
+        Dim bytes = System.Text.Encoding.ASCII.GetBytes(text)
         Write(bytes, 0, bytes.Length)
     End Sub
 
