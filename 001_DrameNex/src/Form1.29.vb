@@ -332,7 +332,7 @@ Partial Friend Class Form1
         inreadsection = False
 
         'Determine location of PMAC/PMACLite directory
-        infdir = Path.Combine(Environment.GetEnvironmentVariable("windir"), "WIN.INI")
+        infdir = Path.Combine(If(Environment.GetEnvironmentVariable("windir"), ""), "WIN.INI")
         Try
             If My.Computer.FileSystem.FileExists(infdir) Then
                 reader = My.Computer.FileSystem.OpenTextFileReader(infdir)

@@ -50,18 +50,23 @@ Public Class ReportForm
         OpenFolderButton.Enabled = (FolderOfReport() <> "")
     End Sub
 
+    ''' <summary>
+    ''' The window's image as on screen; without a window, the whole screen.
+    ''' </summary>
     Private Function CaptureWindow(ByVal target As Form) As Bitmap
-        If target Is Nothing OrElse target.Width <= 0 OrElse target.Height <= 0 Then Return Nothing
-        Dim bmp As New Bitmap(target.Width, target.Height)
+        Dim bounds As Rectangle = If(target IsNot Nothing AndAlso target.Visible, target.Bounds, Screen.PrimaryScreen.Bounds)
+        If bounds.Width <= 0 OrElse bounds.Height <= 0 Then Return Nothing
+        Dim bmp As New Bitmap(bounds.Width, bounds.Height)
         Try
             Using g As Graphics = Graphics.FromImage(bmp)
-                g.CopyFromScreen(target.Location, Point.Empty, target.Size)
+                g.CopyFromScreen(bounds.Location, Point.Empty, bounds.Size)
             End Using
         Catch ex As Exception
-            ' Where the screen cannot be read, the form draws itself.
+            ' Where the screen cannot be read, the window draws itself.
             Try
-                target.DrawToBitmap(bmp, New Rectangle(Point.Empty, target.Size))
+                target.DrawToBitmap(bmp, New Rectangle(Point.Empty, bounds.Size))
             Catch ex2 As Exception
+                ' Also when there is no window to draw (target is Nothing).
                 bmp.Dispose()
                 Return Nothing
             End Try

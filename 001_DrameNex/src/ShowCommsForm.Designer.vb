@@ -30,6 +30,7 @@ Partial Class ShowCommsForm
         '
         'CommsRichTextBox
         '
+        Me.CommsRichTextBox.BackColor = System.Drawing.SystemColors.Window
         Me.CommsRichTextBox.Dock = System.Windows.Forms.DockStyle.Fill
         Me.CommsRichTextBox.Font = New System.Drawing.Font("Courier New", 8.25!)
         Me.CommsRichTextBox.Name = "CommsRichTextBox"

@@ -52,7 +52,7 @@ Partial Class ShowQueueForm
         'PriorityColumnHeader
         '
         Me.PriorityColumnHeader.Text = "Priority"
-        Me.PriorityColumnHeader.Width = 50
+        Me.PriorityColumnHeader.Width = 55
         '
         'EventColumnHeader
         '
@@ -102,7 +102,7 @@ Partial Class ShowQueueForm
         '
         'DelayNumericUpDown
         '
-        Me.DelayNumericUpDown.Location = New System.Drawing.Point(350, 6)
+        Me.DelayNumericUpDown.Location = New System.Drawing.Point(370, 6)
         Me.DelayNumericUpDown.Maximum = New Decimal(New Integer() {60, 0, 0, 0})
         Me.DelayNumericUpDown.Name = "DelayNumericUpDown"
         Me.DelayNumericUpDown.Size = New System.Drawing.Size(50, 20)

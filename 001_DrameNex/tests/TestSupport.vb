@@ -1,0 +1,54 @@
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's main window as the program does (its Load starts options and comms), and pumps its
+''' messages until a condition holds. Tests run with their own registry store and home folder (test.sh).
+''' </summary>
+Friend Module TestSupport
+
+    ''' <summary>Pumps the UI until cond holds; fails after many rounds (a bound on rounds, not on time).</summary>
+    Friend Sub PumpUntil(cond As Func(Of Boolean), Optional what As String = "condition")
+        For i = 1 To 6000
+            Application.DoEvents()
+            If cond() Then Return
+            Thread.Sleep(10)
+        Next
+        Throw New Xunit.Sdk.XunitException("Never reached: " & what)
+    End Sub
+
+    Friend Sub Pump(rounds As Integer)
+        For i = 1 To rounds
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Next
+    End Sub
+
+    ''' <summary>Starts Form1 with the given Options1 bits (user options, not licensed ones).</summary>
+    Friend Function StartMainWindow(Optional options1 As Integer = Options.Options1.SimuMenu Or Options.Options1.DiagMenu) As Form1
+        Dim f As New Form1
+        f.Show()
+        Pump(5)
+        Options.CurrentOptions.OptionsList1 = Options.CurrentOptions.OptionsList1 Or options1
+        Return f
+    End Function
+
+    ''' <summary>Simulator > Run, then Communicate: waits until the simulated C4 logger is logged on and idle.</summary>
+    Friend Sub ConnectToSimulator(f As Form1)
+        If Not Simulator_C4.Simu_Running Then f.SimulatorRunToolStripMenuItem.PerformClick()
+        f.CommunicateButton.PerformClick()
+        PumpUntil(Function() Comms.LoggerAttached AndAlso f.MainTabControl.TabPages.Contains(f.C4_GeneralTab), "logon to the simulator")
+        PumpUntil(Function() Queues.CQRequests.Count = 0, "first reads done")
+    End Sub
+
+    Friend Sub CloseMainWindow(f As Form1)
+        If Comms.LoggerAttached Then
+            Form1a.RequestClose = True
+        End If
+        f.Close()
+        Pump(20)
+        f.Dispose()
+        If Simulator_C4.Simu_Running Then Simulator_C4.Simu_Running = False
+    End Sub
+End Module
