@@ -1,0 +1,44 @@
+''' <summary>
+''' Answers the modal dialogs and message boxes that a job opens: the action runs from the UI loop while the
+''' dialog is shown, as a user's clicks would.
+''' </summary>
+Friend Module DialogSupport
+
+    ''' <summary>Runs act on the next visible form of type T.</summary>
+    Friend Sub WhenDialogOpens(Of T As Form)(act As Action(Of T))
+        Dim tm As New Timer With {.Interval = 20}
+        AddHandler tm.Tick, Sub()
+                                For Each fm As Form In Application.OpenForms
+                                    If TypeOf fm Is T AndAlso fm.Visible Then
+                                        tm.Stop()
+                                        tm.Dispose()
+                                        act(DirectCast(fm, T))
+                                        Return
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ''' <summary>Answers the next message box with result, handing its text to seen.</summary>
+    Friend Sub WhenMessageBoxOpens(result As DialogResult, Optional seen As Action(Of String) = Nothing)
+        Dim tm As New Timer With {.Interval = 20}
+        AddHandler tm.Tick, Sub()
+                                For Each fm As Form In Application.OpenForms
+                                    If fm.GetType().Name = "MessageBoxForm" AndAlso fm.Visible Then
+                                        tm.Stop()
+                                        tm.Dispose()
+                                        If seen IsNot Nothing Then seen(MessageText(fm))
+                                        fm.DialogResult = result
+                                        Return
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    Private Function MessageText(fm As Form) As String
+        Dim fld = fm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return If(fld Is Nothing, fm.Text, CStr(fld.GetValue(fm)))
+    End Function
+End Module
