@@ -310,13 +310,6 @@ Partial Friend Class Form1
         Return CUInt(digits)
     End Function
 
-    'Puts the network table (Subroutines.Networks, private to its module) in prefix order, each
-    'country entry before its operators
-    Private Sub SortNetworkTable()
-        Dim table As Network() = CType(GetType(Subroutines).GetField("Networks", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), Network())
-        Array.Sort(table, Function(a, b) String.CompareOrdinal(a.Prefix, b.Prefix))
-    End Sub
-
     'Position of text in list (0 when absent, so the first entry is the default)
     Private Function GetIndexFromText(ByVal text As String, ByVal list() As String) As Integer
         Return Math.Max(0, Array.IndexOf(list, text))

@@ -1,0 +1,230 @@
+Imports System.IO
+
+''' <summary>
+''' Tools, Simulator, View and Help jobs (J29, J36, J37, J52, J53, J55, J56, J58, J59) and the
+''' Diagnostics windows that watch comms (J50, J51), run as the user runs them from the main window.
+''' </summary>
+Public Class ToolsJobsTests
+
+    ''' <summary>Grants licensed Options2 bits in this call only and lets the main window show its menus for them.</summary>
+    Private Shared Sub License(f As Form1, bits As Options.Options2)
+        Options.CurrentOptions.LicensedOptions = Options.CurrentOptions.LicensedOptions Or CULng(bits)
+        Options.CurrentOptions.OptionsList2 = Options.CurrentOptions.OptionsList2 Or CULng(bits)
+        GetType(Form1).GetMethod("UpdateMenusOnOptions", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+    End Sub
+
+    <Fact>
+    Public Sub J58_ShortcutKeysListsMenuShortcutsAndKeyboardKeys()
+        Dim f = StartMainWindow()
+        Try
+            Dim rows As New List(Of String)
+            WhenDialogOpens(Of ShortcutKeysForm)(Sub(d)
+                                                    For Each it As ListViewItem In d.KeysListView.Items
+                                                        rows.Add(it.SubItems(0).Text & "|" & it.SubItems(1).Text)
+                                                    Next
+                                                    d.OKButton.PerformClick()
+                                                End Sub)
+            f.ShortcutKeysToolStripMenuItem.PerformClick()
+            Assert.Contains(rows, Function(r) r.StartsWith("Ctrl+O|") AndAlso r.Contains("Options"))
+            Assert.Contains(rows, Function(r) r.StartsWith("F10|"))
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J59_AboutShowsProductAndVersion()
+        Dim f = StartMainWindow()
+        Try
+            Dim version As String = Nothing, product As String = Nothing
+            WhenDialogOpens(Of AboutBox)(Sub(d)
+                                            version = d.LabelVersion.Text
+                                            product = d.LabelProductName.Text
+                                            d.OKButton.PerformClick()
+                                        End Sub)
+            f.AboutToolStripMenuItem.PerformClick()
+            Assert.Equal("Version " & GetType(Form1).Assembly.GetName().Version.ToString, version)
+            Assert.False(String.IsNullOrEmpty(product))
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J29_SensorToolkitConvertsBetweenSensorOutputAndValue()
+        Dim f = StartMainWindow()
+        Try
+            ConnectToSimulator(f)
+            Dim value As String = Nothing, back As String = Nothing
+            WhenDialogOpens(Of SensorToolkitForm)(Sub(d)
+                                                     ' 4..20 mA over 0..10 bar: 12 mA is 5 bar
+                                                     d.InputValueTextBox.Text = "12"
+                                                     d.ToValueButton.PerformClick()
+                                                     value = d.OutputValueTextBox.Text
+                                                     d.OutputValueTextBox.Text = "2.5"
+                                                     d.ToInputButton.PerformClick()
+                                                     back = d.InputValueTextBox.Text
+                                                     d.Close_Button.PerformClick()
+                                                 End Sub)
+            f.SensorToolkitToolStripMenuItem.PerformClick()
+            Assert.Equal("5", value)
+            Assert.Equal("8", back)
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J36_SimulatorSettingsOkStoresSettingsAndRebuildsSimulator()
+        Dim f = StartMainWindow()
+        Dim saved = Options.CurrentOptions.SimuModemAlwaysOn
+        Try
+            WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
+                                                         d.ModemAlwaysOnCheckBox.Checked = Not saved
+                                                         d.OK_Button.PerformClick()
+                                                     End Sub)
+            f.SimulatorSettingsToolStripMenuItem.PerformClick()
+            Assert.Equal(Not saved, Options.CurrentOptions.SimuModemAlwaysOn)
+            ' stored in the registry store: a fresh load reads it back
+            Dim stored As New Options.OptionsStruct
+            Options.LoadOptions(If(Options.CurrentOptions.AllUsers, Options.LoadOptionsMode.AllUsers, Options.LoadOptionsMode.CurrentUser), stored, False)
+            Assert.Equal(Not saved, stored.SimuModemAlwaysOn)
+        Finally
+            Options.CurrentOptions.SimuModemAlwaysOn = saved
+            Options.SaveOptions(Options.SaveOptionsMasks.Simulator)
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J36_SimulatorSettingsRefusesAnUnknownVersion()
+        Dim f = StartMainWindow()
+        Dim version = Options.CurrentOptions.SimuVersion
+        Try
+            Dim msg As String = Nothing, stillOpen As Boolean
+            WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
+                                                         d.VersionTextBox.Text = "ZZ99"
+                                                         WhenMessageBoxOpens(DialogResult.OK, Sub(t) msg = t)
+                                                         d.OK_Button.PerformClick()
+                                                         PumpUntil(Function() msg IsNot Nothing, "version refused")
+                                                         stillOpen = d.Visible
+                                                         d.Cancel_Button.PerformClick()
+                                                     End Sub)
+            f.SimulatorSettingsToolStripMenuItem.PerformClick()
+            Assert.Contains("ZZ99", msg)
+            Assert.True(stillOpen)
+            Assert.Equal(version, Options.CurrentOptions.SimuVersion)
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J37_SimulatorControlSetsLiveInputsAndCable()
+        Dim f = StartMainWindow()
+        Dim volts = Options.CurrentOptions.SimuControlVoltage(0)
+        Try
+            f.SimulatorControlToolStripMenuItem.PerformClick()
+            Dim d = Form1a.SimulatorControlObj
+            Assert.NotNull(d)
+            Pump(5)
+            d.InputsDataGridView.Rows(0).Cells(d.VoltageColumn.Index).Value = "1234"
+            Assert.Equal(CUShort(1234), Options.CurrentOptions.SimuControlVoltage(0))
+            d.CableCheckBox.Checked = False
+            Assert.False(Simulator_C4.Simu_CommsCableAttached)
+            d.CableCheckBox.Checked = True
+            f.SimulatorControlToolStripMenuItem.PerformClick()  ' second click closes it
+            Pump(5)
+            Assert.Null(Form1a.SimulatorControlObj)
+            Assert.True(d.IsDisposed OrElse Not d.Visible)
+        Finally
+            Options.CurrentOptions.SimuControlVoltage(0) = volts
+            Options.SaveOptions(Options.SaveOptionsMasks.SimulatorControl)
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J50_ShowCommsShowsTheTrafficWithTheSimulator()
+        Dim f = StartMainWindow()
+        Try
+            ConnectToSimulator(f)
+            f.ShowCommsToolStripMenuItem.PerformClick()
+            Dim d = Form1a.ShowCommsObj
+            Assert.NotNull(d)
+            Assert.Contains("SIMULATOR", d.Text.ToUpper)
+            PumpUntil(Function() d.CommsRichTextBox.Text.Contains(" TX ") AndAlso d.CommsRichTextBox.Text.Contains(" RX "), "traffic shown")
+            f.ShowCommsToolStripMenuItem.PerformClick()
+            Pump(5)
+            Assert.Null(Form1a.ShowCommsObj)
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J51_ShowQueueListsAndSingleStepsTheCommsQueue()
+        Dim f = StartMainWindow()
+        Try
+            ConnectToSimulator(f)
+            License(f, Options.Options2.ShowQueue)
+            f.ShowQueueToolStripMenuItem.PerformClick()
+            Dim d = Form1a.ShowQueueObj
+            Assert.NotNull(d)
+            d.SingleStepCheckBox.Checked = True
+            PumpUntil(Function() d.QueueListView.Items.Count > 0 AndAlso d.StepButton.Enabled, "a command held in the queue")
+            Dim held = Queues.CQRequests.Count
+            d.StepButton.PerformClick()
+            f.ShowQueueToolStripMenuItem.PerformClick()
+            Pump(5)
+            Assert.Null(Form1a.ShowQueueObj)
+            Assert.False(Queues.CQSingleStep)
+            PumpUntil(Function() Queues.CQRequests.Count = 0, "queue runs on once the view is closed")
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J52_GraphAndValuesFollowsWhetherTheGraphProgramExists()
+        Dim f = StartMainWindow()
+        Dim prog = Options.CurrentOptions.GraphProgramFile
+        Try
+            f.ViewToolStripMenuItem.ShowDropDown()
+            Pump(2)
+            f.ViewToolStripMenuItem.HideDropDown()
+            Assert.False(f.GraphAndValuesToolStripMenuItem.Enabled)
+            Options.CurrentOptions.GraphProgramFile = GetType(Form1).Assembly.Location
+            f.ViewToolStripMenuItem.ShowDropDown()
+            Pump(2)
+            f.ViewToolStripMenuItem.HideDropDown()
+            Assert.True(f.GraphAndValuesToolStripMenuItem.Enabled)
+        Finally
+            Options.CurrentOptions.GraphProgramFile = prog
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J55_SnapshotSavesStateAndWindowImage()
+        Dim f = StartMainWindow()
+        Try
+            ConnectToSimulator(f)
+            Dim info As String = Nothing
+            WhenDialogOpens(Of ReportForm)(Sub(d)
+                                              info = d.InfoLabel.Text
+                                              d.Close_Button.PerformClick()
+                                          End Sub)
+            f.SnapshotToolStripMenuItem.PerformClick()
+            Dim dir = Options.CurrentOptions.ExceptionsFileDir
+            Dim state = Directory.GetFiles(dir, "Snapshot*.txt").OrderBy(Function(p) File.GetLastWriteTime(p)).Last
+            Assert.Contains("State saved to " & state, info)
+            Dim text = File.ReadAllText(state)
+            Assert.Contains("DrameNex Snapshot", text)
+            Assert.Contains("attached (C4)", text)
+            Assert.True(File.Exists(Path.ChangeExtension(state, ".png")))
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
+End Class
