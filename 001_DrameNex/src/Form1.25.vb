@@ -200,9 +200,9 @@ Partial Friend Class Form1
         With RemoteCommsModeComboBox.Items
             .Add(RemoteCommsModes(RemoteCommsMode.SMS))
 
-            If C4_GPRScapable Then .Add(RemoteCommsModes(RemoteCommsMode.GPRS))
+            If C4_GPRScapable Then .Add(RemoteCommsModes(RemoteCommsMode.GPRS_IP))
 
-            If C4_GPRScapable AndAlso C4_WITScapable Then .Add(RemoteCommsModes(RemoteCommsMode.TCP))
+            If C4_GPRScapable AndAlso C4_WITScapable Then .Add(RemoteCommsModes(RemoteCommsMode.WITS))
 
             If CurrentFeatures_C4.Satellite Then .Add(RemoteCommsModes(RemoteCommsMode.Satellite))
         End With
@@ -212,7 +212,7 @@ Partial Friend Class Form1
         ' 144 cannot be shown and falls back.
         Select Case C4_Memory(664) And 144
             Case 0
-                RemoteCommsModeComboBox.SelectedItem = RemoteCommsModes(RemoteCommsMode.None)
+                RemoteCommsModeComboBox.SelectedItem = RemoteCommsModes(RemoteCommsMode.CSD)
             Case 16
                 If CurrentFeatures_C4.Satellite AndAlso (C4_Memory(718) And 64) > 0 Then
                     RemoteCommsModeComboBox.SelectedItem = RemoteCommsModes(RemoteCommsMode.Satellite)
@@ -222,9 +222,9 @@ Partial Friend Class Form1
             Case 128
                 If C4_GPRScapable Then
                     If (C4_WITScapable AndAlso (C4_Memory(109) And 4) > 0) Then
-                        RemoteCommsModeComboBox.SelectedItem = RemoteCommsModes(RemoteCommsMode.TCP)
+                        RemoteCommsModeComboBox.SelectedItem = RemoteCommsModes(RemoteCommsMode.WITS)
                     Else
-                        RemoteCommsModeComboBox.SelectedItem = RemoteCommsModes(RemoteCommsMode.GPRS)
+                        RemoteCommsModeComboBox.SelectedItem = RemoteCommsModes(RemoteCommsMode.GPRS_IP)
                     End If
                 Else
                     RemoteCommsModeComboBox.Enabled = True
@@ -240,7 +240,7 @@ Partial Friend Class Form1
                 InCommsTimer = False 'stop the Comms Timer
                 RemoteCommsModeComboBox.Enabled = True
                 If C4_GPRScapable Then
-                    RemoteCommsModeComboBox.SelectedItem = RemoteCommsModes(RemoteCommsMode.GPRS)
+                    RemoteCommsModeComboBox.SelectedItem = RemoteCommsModes(RemoteCommsMode.GPRS_IP)
                     MsgBox("Logger was configured to use GPRS-EP comms but DrameNex does not support this mode." & vbCrLf & _
                            "Configuration changed to GPRS.", MsgBoxStyle.Exclamation)
                 Else

@@ -76,10 +76,6 @@ Partial Friend Class Form1
         GPRS_IP
         WITS
         Satellite
-        'Names the remote comms tab uses for the same modes (byte 664: 0 none/data call, 128 GPRS, TCP = WITS)
-        None = CSD
-        GPRS = GPRS_IP
-        TCP = WITS
     End Enum
     Enum PCSLine
         ''' <summary>

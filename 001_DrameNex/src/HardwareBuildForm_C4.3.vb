@@ -395,7 +395,7 @@ Partial Friend Class HardwareBuildForm_C4
     End Sub
 
     Private Sub ReguloOptionsCheckedComboBox_ItemCheck(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckEventArgs) Handles ReguloOptionsCheckedComboBox.ItemCheck
-        If (Options.CurrentOptions.OptionsList2 And Options.OPT2.HardwareInfo) = 0 Then ' option is not available for use so turn it off again
+        If (Options.CurrentOptions.OptionsList2 And Options.Options2.ReguloOptions) = 0 Then ' option is not available for use so turn it off again
             ReguloOptionsCheckedComboBox.SetItemChecked(e.Index, Not ReguloOptionsCheckedComboBox.Item(e.Index))
         End If
         ' On REGULO only item 5 may stay checked.
@@ -460,7 +460,7 @@ Partial Friend Class HardwareBuildForm_C4
 
     Private Sub MCRExcludeContextMenuStrip_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles MCRBypassContextMenuStrip.Opening
         ' The menu opens only when the MCR option bit is set.
-        e.Cancel = (Options.CurrentOptions.OptionsList2 And Options.OPT2.MCR) = 0
+        e.Cancel = (Options.CurrentOptions.OptionsList2 And Options.Options2.CreateMCRKey) = 0
     End Sub
 
     Private Sub CreateMCRLicenceKeyToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateMCRLicenceKeyToolStripMenuItem.Click

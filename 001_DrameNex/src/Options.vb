@@ -235,11 +235,6 @@ Module Options
         CreateMCRKey = 1024 '1.37
         ConfigureEdit = 2048 '1.40
     End Enum
-    ''' <summary>Older names of Options2 bits.</summary>
-    Friend Enum OPT2
-        HardwareInfo = Options2.ReguloOptions
-        MCR = Options2.CreateMCRKey
-    End Enum
 
     Friend Enum GraphFileChoiceType
         NoParam = 0
