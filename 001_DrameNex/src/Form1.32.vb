@@ -126,7 +126,7 @@ Partial Friend Class Form1
 
             End Select
         ElseIf Not e.Alt And Not e.Shift And e.Control Then
-            Select Case e.KeyValue
+            Select Case e.KeyCode
                 Case Keys.A
                     If MainTabControl.SelectedTab Is C4_ChannelsTab Then
                         CTabSelectAllContextMenuItem.PerformClick()
@@ -186,14 +186,14 @@ Partial Friend Class Form1
                         Select Case Comms.CurrentProtocol
                             Case Comms.LoggerProtocol.C4
                                 If Not Comms.LoggerAttached Then
-                                    Logger_C4_Protocol.C4_InitialChainID = CByte(e.KeyValue - Keys.D0)
+                                    Logger_C4_Protocol.C4_InitialChainID = CByte(e.KeyCode - Keys.D0)
                                 Else
                                     If Comms.WiFiEnabled Or Simulator_C4.Simu_Running Then 'ignore
                                     Else
                                         'Cause a logger detach and restart with a new ChainID
                                         LoggerDetached()
                                         Comms.DisableSerialPortReceive()
-                                        Logger_C4_Protocol.C4_ChainID = CByte(e.KeyValue - Keys.D0)
+                                        Logger_C4_Protocol.C4_ChainID = CByte(e.KeyCode - Keys.D0)
                                         UpdateChainID()
                                         Comms.CurrentCommsState = Comms.CommsState.Wakeup0
                                         Exit Sub
@@ -204,11 +204,11 @@ Partial Friend Class Form1
             End Select
         ElseIf e.Alt And Not e.Shift And Not e.Control Then
             'Select Tab
-            Select Case e.KeyValue
+            Select Case e.KeyCode
                 Case Keys.D1 To Keys.D9
                     'Select Tab
-                    If e.KeyValue - Keys.D1 < MainTabControl.TabPages.Count Then
-                        MainTabControl.SelectTab(e.KeyValue - Keys.D1)
+                    If e.KeyCode - Keys.D1 < MainTabControl.TabPages.Count Then
+                        MainTabControl.SelectTab(e.KeyCode - Keys.D1)
                         MainTabControl.Focus()
                     End If
                 Case Keys.F2
@@ -591,7 +591,7 @@ Partial Friend Class Form1
             If answer = vbCancel Then
                 Exit Sub
             ElseIf answer = vbYes Then
-                StopLogging()
+                If CurrentProtocol = LoggerProtocol.N4 Then N4_StopLogging() Else StopLogging()
                 ' This loop ends when logging stops or the logger detaches. DoEvents lets other
                 ' form events, including key and menu handlers, run while it waits.
                 While Comms.Logging And Comms.LoggerAttached

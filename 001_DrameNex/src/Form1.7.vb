@@ -320,7 +320,7 @@ Partial Friend Class Form1
 
 		Dim Table As Byte() = N4_Tables(PressureControlTableNumber)
 		If Table IsNot Nothing Then
-			N4_OutletTargetValueLabel.Text = ScaledValueToString(Scaling(0), Table(6), 1.0, True, True)
+			N4_OutletTargetValueLabel.Text = ScaledValueToString(Scaling(0), Table(N4_PressureControl.TargetPressure), 1.0, True, True)
 		End If
 
 	End Sub
@@ -395,7 +395,7 @@ Partial Friend Class Form1
 			.Maximum = CDec(254 * Resolution)
 			Dim Table As Byte() = N4_Tables(PressureControlTableNumber)
 			If Table IsNot Nothing Then
-				.Value = (CDec(Table(6) * Resolution))
+				.Value = (CDec(Table(N4_PressureControl.TargetPressure) * Resolution))
 			End If
 			.Enabled = True
 
@@ -423,10 +423,10 @@ Partial Friend Class Form1
 				Dim Table As Byte() = N4_Tables(PressureControlTableNumber)
 				' A write is queued only when the byte really changes, so typing a value that
 				' rounds to the same step costs no traffic.
-				If Table(6) <> NewPressureByte Then
+				If Table(N4_PressureControl.TargetPressure) <> NewPressureByte Then
 					DiscardReadInFlight = True
-					Table(6) = NewPressureByte
-					N4_CQAddWrite(PressureControlTableNumber, 6, 1, CommsEvent.None, 3)
+					Table(N4_PressureControl.TargetPressure) = NewPressureByte
+					N4_CQAddWrite(PressureControlTableNumber, N4_PressureControl.TargetPressure, 1, CommsEvent.None, 3)
 				End If
 			End If
 		End With

@@ -221,7 +221,7 @@ Partial Friend Class Form1
 #Region " Helpers "
 
     Private Function BuildCommsEventHandlers() As Dictionary(Of CommsEvent, Func(Of Boolean))
-        Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Const flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.IgnoreCase
         Dim table As New Dictionary(Of CommsEvent, Func(Of Boolean))
         Dim none As MethodInfo = GetType(Form1).GetMethod("CommsEventHandler_None", flags)
         For Each ce As CommsEvent In [Enum].GetValues(GetType(CommsEvent))

@@ -86,7 +86,8 @@ Public Class ToolsJobsTests
             f.SimulatorSettingsToolStripMenuItem.PerformClick()
             Assert.Equal(Not saved, Options.CurrentOptions.SimuModemAlwaysOn)
             ' stored in the registry store: a fresh load reads it back
-            Dim stored As New Options.OptionsStruct
+            Dim stored = Options.CurrentOptions
+            stored.SimuModemAlwaysOn = saved
             Options.LoadOptions(If(Options.CurrentOptions.AllUsers, Options.LoadOptionsMode.AllUsers, Options.LoadOptionsMode.CurrentUser), stored, False)
             Assert.Equal(Not saved, stored.SimuModemAlwaysOn)
         Finally

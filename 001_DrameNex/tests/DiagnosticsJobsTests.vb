@@ -1,0 +1,239 @@
+''' <summary>
+''' Diagnostics menu jobs against the built-in C4 simulator: memory test (J40), magnetic sensor (J41),
+''' orientation (J42), temperature histogram (J43), water sampling valve (J44), notepad (J47),
+''' check configuration (J48), scan data headers (J49).
+''' </summary>
+Public Class DiagnosticsJobsTests
+
+    Private Shared Sub License(f As Form1, bits As Options.Options2)
+        Options.CurrentOptions.LicensedOptions = Options.CurrentOptions.LicensedOptions Or CULng(bits)
+        Options.CurrentOptions.OptionsList2 = Options.CurrentOptions.OptionsList2 Or CULng(bits)
+        GetType(Form1).GetMethod("UpdateMenusOnOptions", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+    End Sub
+
+    ''' <summary>Simulator > Settings: picks the simulated logger version and expansion board (OK rebuilds the simulator).</summary>
+    Private Shared Sub SetSimulator(f As Form1, version As String, exp As Logger_C4_Protocol.C4S_EXP)
+        WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
+                                                     d.VersionTextBox.Text = version
+                                                     d.ExpansionComboBox.SelectedItem = exp.ToString
+                                                     d.OK_Button.PerformClick()
+                                                 End Sub)
+        f.SimulatorSettingsToolStripMenuItem.PerformClick()
+    End Sub
+
+    ''' <summary>Logger > Disconnect, then Simulator > Settings back to the given logger.</summary>
+    Private Shared Sub RestoreSimulator(f As Form1, version As String, exp As Logger_C4_Protocol.C4S_EXP)
+        If Comms.LoggerAttached Then
+            f.DisconnectToolStripMenuItem.PerformClick()
+            PumpUntil(Function() Not Comms.LoggerAttached, "disconnected")
+        End If
+        SetSimulator(f, version, exp)
+    End Sub
+
+    <Fact>
+    Public Sub J40_MemoryTestWritesReadsAndRestoresEachLocation()
+        Dim f = StartMainWindow()
+        Try
+            ConnectToSimulator(f)
+            PumpUntil(Function() f.MemoryTestToolStripMenuItem.Enabled, "memory size known")
+            Dim result As String = Nothing
+            WhenDialogOpens(Of MemoryTestForm)(Sub(d)
+                                                  d.StepComboBox.SelectedIndex = d.StepComboBox.Items.Count - 1
+                                                  d.StartButton.PerformClick()
+                                                  PumpUntil(Function() d.StartButton.Enabled, "memory test finished")
+                                                  result = d.ResultsTextBox.Text
+                                                  d.Close()
+                                              End Sub)
+            f.MemoryTestToolStripMenuItem.PerformClick()
+            Assert.Matches("(\d+) of \1 locations tested, no errors\.", result)
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J41_MagneticSensorSeesTheMagnetArriveAndGo()
+        Dim f = StartMainWindow()
+        Try
+            ConnectToSimulator(f)
+            PumpUntil(Function() f.MagneticSensorToolStripMenuItem.Enabled, "menu enabled by the logger's reads")
+            Dim passed As String = Nothing, changes As String = Nothing
+            WhenDialogOpens(Of MagSenseForm)(Sub(d)
+                                                WhenMessageBoxOpens(DialogResult.OK, Sub(t) passed = t)
+                                                PumpUntil(Function() passed IsNot Nothing, "magnet seen arriving and going")
+                                                changes = d.ChangesLabel.Text
+                                                d.Close()
+                                            End Sub)
+            f.MagneticSensorToolStripMenuItem.PerformClick()
+            Assert.Contains("arriving and going away", passed)
+            Assert.Contains("2 changes seen", changes)
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J42_OrientationShowsTheAccelerometerReading()
+        Dim f = StartMainWindow()
+        Dim version = Options.CurrentOptions.SimuVersion, exp = Options.CurrentOptions.SimuExpansion
+        Try
+            SetSimulator(f, "C440", exp)   ' a Cello with the full hardware build (accelerometer, temperature bins)
+            ConnectToSimulator(f)
+            PumpUntil(Function() f.OrientationToolStripMenuItem.Enabled, "menu enabled by the logger's reads")
+            Dim x As String = Nothing, readings As String = Nothing
+            WhenDialogOpens(Of OrientationForm)(Sub(d)
+                                                   PumpUntil(Function() d.ReadingsLabel.Text.Contains("readings"), "accelerometer read")
+                                                   x = d.XLabel.Text
+                                                   readings = d.ReadingsLabel.Text
+                                                   d.Close()
+                                               End Sub)
+            f.OrientationToolStripMenuItem.PerformClick()
+            Assert.Matches("^X: [+-]\d\.\d\d g$", x)
+            Assert.Matches("\|g\| = \d\.\d\d", readings)
+        Finally
+            RestoreSimulator(f, version, exp)
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J43_TemperatureHistogramReadsTheBins()
+        Dim f = StartMainWindow()
+        Dim version = Options.CurrentOptions.SimuVersion, exp = Options.CurrentOptions.SimuExpansion
+        Try
+            SetSimulator(f, "C440", exp)   ' a Cello with the full hardware build (accelerometer, temperature bins)
+            ConnectToSimulator(f)
+            PumpUntil(Function() f.TempHistToolStripMenuItem.Enabled, "menu enabled by the logger's reads")
+            Dim info As String = Nothing
+            WhenDialogOpens(Of TempHistForm)(Sub(d)
+                                                PumpUntil(Function() d.RefreshButton.Enabled, "histogram read")
+                                                info = d.InfoLabel.Text
+                                                d.Close()
+                                            End Sub)
+            f.TempHistToolStripMenuItem.PerformClick()
+            Assert.Matches("^(No temperature readings recorded\.|\d+ readings from)", info)
+        Finally
+            RestoreSimulator(f, version, exp)
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J44_WaterSamplingValveOpensTheValveInTheLogger()
+        Dim f = StartMainWindow()
+        Dim version = Options.CurrentOptions.SimuVersion, exp = Options.CurrentOptions.SimuExpansion
+        Try
+            SetSimulator(f, "C440", Logger_C4_Protocol.C4S_EXP.RS485_MODBUS)
+            ConnectToSimulator(f)
+            PumpUntil(Function() f.WaterSamplingValveToolStripMenuItem.Enabled, "menu enabled by the logger's reads")
+            Dim opened As String = Nothing
+            WhenDialogOpens(Of WaterSamplingValveForm)(Sub(d)
+                                                          PumpUntil(Function() d.OpenValveButton.Enabled, "valve status read")
+                                                          d.DurationNUD.Value = 30
+                                                          d.OpenValveButton.PerformClick()
+                                                          PumpUntil(Function() d.StatusLabel.Text = "Valve open", "valve open")
+                                                          opened = d.StatusLabel.Text
+                                                          d.CloseValveButton.PerformClick()
+                                                          PumpUntil(Function() d.StatusLabel.Text = "Valve closed", "valve closed")
+                                                          d.Close()
+                                                      End Sub)
+            f.WaterSamplingValveToolStripMenuItem.PerformClick()
+            Assert.Equal("Valve open", opened)
+            Assert.Equal(30, CInt(Simulator_C4.Simu_Memory(&H104)))
+            Assert.Equal(0, Simulator_C4.Simu_Memory(&H103) And &H60)
+        Finally
+            RestoreSimulator(f, version, exp)
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J48_CheckConfigurationReportsTheLoggerSetUp()
+        Dim f = StartMainWindow()
+        Try
+            ConnectToSimulator(f)
+            PumpUntil(Function() f.CheckConfigurationToolStripMenuItem.Enabled, "menu enabled by the logger's reads")
+            Dim first As String = Nothing, second As String = Nothing
+            Dim timebase = Simulator_C4.Simu_Memory(97)
+            WhenDialogOpens(Of CheckConfigForm)(Sub(d)
+                                                   PumpUntil(Function() d.RecheckButton.Enabled, "configuration checked")
+                                                   first = d.ResultsTextBox.Text
+                                                   ' the logger gets a timebase: the next check must read it and drop that error
+                                                   Simulator_C4.Simu_Memory(97) = 1
+                                                   d.RecheckButton.PerformClick()
+                                                   PumpUntil(Function() d.RecheckButton.Enabled, "configuration re-checked")
+                                                   second = d.ResultsTextBox.Text
+                                                   Simulator_C4.Simu_Memory(97) = timebase
+                                                   d.Close()
+                                               End Sub)
+            f.CheckConfigurationToolStripMenuItem.PerformClick()
+            ' the simulated logger starts with no channel set up and a zero timebase
+            Assert.Equal(0, CInt(timebase))
+            Assert.Contains("Error: The timebase is zero.", first)
+            Assert.Contains("Error: No channel is set to record.", first)
+            Assert.DoesNotContain("timebase is zero", second)
+            Assert.Contains("Error: No channel is set to record.", second)
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
+    ''' <summary>The notepad text held in the simulated logger's memory.</summary>
+    Private Shared Function SimulatorNotepad() As String
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        Dim sim = GetType(Simulator_C4)
+        Dim first = CInt(sim.GetMethod("GetNotepadStartPointer", flags).Invoke(Nothing, Nothing))
+        Dim last = CInt(sim.GetMethod("GetNotepadEndPointer", flags).Invoke(Nothing, Nothing))
+        Dim bank = CInt(sim.GetMethod("GetNotepadBank", flags).Invoke(Nothing, Nothing))
+        Dim sb As New System.Text.StringBuilder
+        For a = first To last - 1
+            sb.Append(ChrW(If(bank = 128 OrElse (bank = 0 And a >= &H8000), Simulator_C4.Simu_Memory(a), Simulator_C4.Simu_ExtendedMemory(bank, a))))
+        Next
+        Return sb.ToString
+    End Function
+
+    <Fact>
+    Public Sub J47_NotepadEditAddsAnInformationPairThatIsSavedToTheLogger()
+        Dim f = StartMainWindow()
+        Try
+            ConnectToSimulator(f)
+            PumpUntil(Function() f.NotepadToolStripMenuItem.Enabled, "notepad read")
+            WhenDialogOpens(Of EditNotepadForm)(Sub(d)
+                                                   d.PlusButton.PerformClick()
+                                                   Dim n = Enumerable.Range(1, 7).Last(Function(i) CType(d.Controls.Find("InfoPromptTextBox" & i, True)(0), TextBox).Visible)
+                                                   d.Controls.Find("InfoPromptTextBox" & n, True)(0).Text = "Site"
+                                                   d.Controls.Find("InfoValueTextBox" & n, True)(0).Text = "North"
+                                                   d.OKButton.PerformClick()
+                                               End Sub)
+            f.NotepadToolStripMenuItem.PerformClick()
+            Assert.Contains("Site", C4_LoggerNotepad.Lines(2))
+            Assert.Contains("North", C4_LoggerNotepad.Lines(2))
+            Assert.True(f.NpSaveButton.Visible)   ' changes not yet saved to the logger
+            f.NpSaveButton.PerformClick()
+            PumpUntil(Function() SimulatorNotepad().Contains("North"), "notepad written to the logger")
+            Assert.Contains("Site", SimulatorNotepad())
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J49_ScanDataHeadersReportsTheLoggersDataMemory()
+        Dim f = StartMainWindow()
+        Try
+            ConnectToSimulator(f)
+            License(f, Options.Options2.ScanHdrs)
+            PumpUntil(Function() f.ScanHeadersToolStripMenuItem.Enabled, "data pointers read")
+            Dim status As String = Nothing
+            WhenDialogOpens(Of ScanHeadersForm)(Sub(d)
+                                                   PumpUntil(Function() Not d.StatusLabel.Text.StartsWith("Scanning") AndAlso d.StatusLabel.Text <> "", "scan finished")
+                                                   status = d.StatusLabel.Text
+                                                   d.Close()
+                                               End Sub)
+            f.ScanHeadersToolStripMenuItem.PerformClick()
+            ' the simulated logger has no channel recording yet
+            Assert.Equal("No recorded data in the logger.", status)
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
+End Class

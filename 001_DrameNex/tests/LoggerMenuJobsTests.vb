@@ -1,0 +1,524 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' Logger menu jobs (J02, J05, J07-J12, J14, J18, J20, J24-J26, J28) run from the main window against the
+''' built-in C4 simulator; each reads back the result the job leaves (simulator memory, files, dialogs).
+''' </summary>
+Public Class LoggerMenuJobsTests
+
+    ' ---------- J02 Exit / close ----------
+
+    <Fact>
+    Public Sub ExitWithLoggerAttachedQuitsTheSessionThenCloses()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C401")
+            ConnectToSimulator(f)
+            Form1a.RequestClose = False
+            f.ExitToolStripMenuItem.PerformClick()
+            Assert.True(f.Visible AndAlso Comms.LoggerAttached, "the window waits for the session to end")
+            PumpUntil(Function() f.IsDisposed OrElse Not f.Visible, "window closed after the session")
+            Assert.False(Comms.LoggerAttached)
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ExitDisconnectChoiceCancelKeepsWindowAndLogger()
+        Dim f = StartMainWindow(Options.Options1.SimuMenu Or Options.Options1.Disconnect)
+        Try
+            UseSimulator(f, "C401")
+            ConnectToSimulator(f)
+            Form1a.RequestClose = False
+            Dim seen As String = Nothing
+            WhenMessageBoxOpens(DialogResult.Cancel, Sub(t) seen = t)
+            f.ExitToolStripMenuItem.PerformClick()
+            PumpUntil(Function() seen IsNot Nothing, "disconnect choice")
+            Pump(30)
+            Assert.Contains("Disconnect", seen)
+            Assert.True(f.Visible AndAlso Comms.LoggerAttached)
+            Assert.False(Form1a.RequestClose)
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J05 password, J07 Esc at the password box ----------
+
+    <Fact>
+    Public Sub PasswordEnteredLogsOnToProtectedLogger()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C401")
+            SimPassword = "abc12"
+            StartToPasswordPrompt(f)
+            f.PasswordTextBox.Text = "abc12"
+            PressKey(f.PasswordTextBox, Keys.Enter)
+            PumpUntil(Function() f.MainTabControl.TabPages.Contains(f.C4_GeneralTab), "logon after the password")
+            Assert.False(f.PasswordPanel.Visible)
+            Assert.False(String.IsNullOrEmpty(f.C4_SerialNumberTextBox.Text))
+        Finally
+            SimPassword = ""
+            EndTest(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordOrEscEndsTheSession()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C401")
+            SimPassword = "abc12"
+            StartToPasswordPrompt(f)
+            Dim seen As String = Nothing
+            WhenMessageBoxOpens(DialogResult.OK, Sub(t) seen = t)
+            f.PasswordTextBox.Text = "wrong"
+            PressKey(f.PasswordTextBox, Keys.Enter)
+            PumpUntil(Function() seen IsNot Nothing AndAlso Not Comms.LoggerAttached, "wrong password refused")
+            Assert.Contains("Incorrect password", seen)
+            Assert.False(f.MainTabControl.TabPages.Contains(f.C4_GeneralTab))
+        Finally
+            SimPassword = ""
+            EndTest(f)
+        End Try
+        f = StartMainWindow()
+        Try
+            SimPassword = "abc12"
+            StartToPasswordPrompt(f)
+            PressKey(f.PasswordTextBox, Keys.Escape)
+            PumpUntil(Function() Not Comms.LoggerAttached, "Esc disconnects")
+            Assert.False(f.MainTabControl.TabPages.Contains(f.C4_GeneralTab))
+        Finally
+            SimPassword = ""
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J07 Disconnect ----------
+
+    <Fact>
+    Public Sub DisconnectMenuDetachesAndSimulatorSleeps()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C401")
+            ConnectToSimulator(f)
+            Form1a.RequestClose = False
+            f.DisconnectToolStripMenuItem.PerformClick()
+            PumpUntil(Function() Not Comms.LoggerAttached, "detached")
+            Assert.False(f.MainTabControl.TabPages.Contains(f.C4_GeneralTab))
+            Assert.Equal("Sleep", SimField("CommsMode").ToString)
+            Assert.True(f.Visible)
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ActivityLabelClickDisconnects()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C401")
+            ConnectToSimulator(f)
+            Form1a.RequestClose = False
+            f.ActivityToolStripStatusLabel.PerformClick()
+            PumpUntil(Function() Not Comms.LoggerAttached, "detached")
+            Assert.Equal("Sleep", SimField("CommsMode").ToString)
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J08 Ctrl+0..9 chain ID ----------
+
+    <Fact>
+    Public Sub CtrlDigitSetsChainIdUsedToReachLogger()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C401")
+            Simulator_C4.Simu_Initialise()
+            Simulator_C4.Simu_Memory(&H6A) = 3          ' the simulated logger answers at chain address 3
+            PressKey(f.MainTabControl, Keys.Control Or Keys.D3)
+            ConnectToSimulator(f)
+            Assert.Equal("CID=3", f.ChainIDToolStripStatusLabel.Text)
+            Assert.Equal(3, CInt(Logger_C4_Protocol.C4_ChainID))
+        Finally
+            Simulator_C4.Simu_Memory(&H6A) = 0
+            Logger_C4_Protocol.C4_InitialChainID = 0
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J09 Read data ----------
+
+    <Fact>
+    Public Sub ReadDataSavesOneDatFilePerLoggedChannel()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C401")
+            ConnectToSimulator(f)
+            Options.CurrentOptions.DataFileFormat = 0
+            Dim dir As String = Options.SessionDataFileDir
+            If Directory.Exists(dir) Then Directory.Delete(dir, True)
+            Dim status As String = Nothing, channels As Integer
+            WhenDialogOpens(Of ReadDataForm_C4)(Sub(d)
+                                                     channels = d.ChannelsCheckedListBox.CheckedItems.Count
+                                                     WhenTrue(Function() d.CloseButton.Text = "Close", Sub()
+                                                                                                            status = d.StatusLabel.Text
+                                                                                                            d.Close()
+                                                                                                        End Sub)
+                                                     d.ReadButton.PerformClick()
+                                                 End Sub)
+            f.ReadDataToolStripMenuItem.PerformClick()
+            Note("J09 status: " & status & " channels " & channels & " dir " & dir)
+            Assert.StartsWith("Saved", status)
+            Dim files = Directory.GetFiles(dir, "*.dat")
+            Assert.Equal(channels, files.Length)
+            For Each fl In files
+                Note("J09 " & fl & " " & New FileInfo(fl).Length)
+                Assert.True(New FileInfo(fl).Length > 0)
+            Next
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J10 View logs ----------
+
+    <Fact>
+    Public Sub ViewLogsListsTheModemLog()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C440")
+            ConnectToSimulator(f)
+            Dim names As String = Nothing, text As String = Nothing
+            WhenDialogOpens(Of LogsForm)(Sub(d) WhenTrue(Function() d.StatusLabel.Text.EndsWith("read.") OrElse d.StatusLabel.Text.Contains("no log"), Sub()
+                                                                                                                                                    names = String.Join(",", d.LogComboBox.Items.Cast(Of Object).Select(Function(o) o.ToString))
+                                                                                                                                                    text = d.LogTextBox.Text
+                                                                                                                                                    d.Close()
+                                                                                                                                                End Sub))
+            f.ViewLogsToolStripMenuItem.PerformClick()
+            Note("J10 names=" & names & " text=" & text)
+            Assert.Contains("Modem log", names)
+            Assert.False(String.IsNullOrEmpty(text))
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J11 View last failed-to-register ----------
+
+    <Fact>
+    Public Sub ViewLastNonRegShowsTheRecord()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C440")
+            ConnectToSimulator(f)
+            Note("J11 enabled=" & f.ViewLastNonRegToolStripMenuItem.Enabled & " visible=" & f.ViewLastNonRegToolStripMenuItem.Available)
+            Dim text As String = Nothing
+            WhenDialogOpens(Of ViewLastNonRegForm)(Sub(d) WhenTrue(Function() d.StatusLabel.Text = "", Sub()
+                                                                                                         text = d.InfoTextBox.Text
+                                                                                                         d.Close()
+                                                                                                     End Sub))
+            f.ViewLastNonRegToolStripMenuItem.Enabled = True
+            f.ViewLastNonRegToolStripMenuItem.PerformClick()
+            Note("J11 text=" & text)
+            Assert.False(String.IsNullOrEmpty(text))
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J12 View alarms received ----------
+
+    <Fact>
+    Public Sub ViewAlarmsReceivedListsStoredMessages()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "R250")
+            Simulator_C4.Simu_Initialise()
+            Dim msg As String = "ALARM LOW PRESSURE"
+            For i = 0 To msg.Length - 1
+                Simulator_C4.Simu_Memory(1100 + i) = CByte(AscW(msg(i)))
+            Next
+            Simulator_C4.Simu_Memory(1100 + msg.Length) = 0
+            ConnectToSimulator(f)
+            Dim rows As New List(Of String)
+            WhenDialogOpens(Of AlarmsRxForm)(Sub(d) WhenTrue(Function() d.StatusLabel.Text.EndsWith("received."), Sub()
+                                                                                                                   For Each it As ListViewItem In d.AlarmsListView.Items
+                                                                                                                       rows.Add(it.Text & " " & it.SubItems(1).Text)
+                                                                                                                   Next
+                                                                                                                   d.Close()
+                                                                                                               End Sub))
+            Note("J12 enabled=" & f.ViewAlarmsRxToolStripMenuItem.Enabled & " modem=" & f.ModemToolStripMenuItem.Enabled)
+            InvokeClick(f.LowPoint1Label)
+            Note("J12 rows=" & String.Join("|", rows))
+            Assert.Contains("044C " & msg, rows)
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J14 Send burst of data updates ----------
+
+    <Fact>
+    Public Sub SendBurstWritesIntervalAndCountToLogger()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C440")
+            ConnectToSimulator(f)
+            f.MainTabControl.SelectedTab = f.C4_RemoteCommsTab
+            PumpUntil(Function() Queues.CQRequests.Count = 0 AndAlso f.SendBurstOfDataUpdatesToolStripMenuItem.Enabled, "remote comms tab read")
+            Dim info As String = Nothing
+            WhenDialogOpens(Of SendBurstOfDataUpdatesForm)(Sub(d)
+                                                                d.NoOfUpdatesNUD.Value = 4
+                                                                d.FirstIntervalNUD.Value = 7
+                                                                d.UpdateIntervalNUD.Value = d.UpdateIntervalNUD.Minimum * 2
+                                                                WhenMessageBoxOpens(DialogResult.OK, Sub(t) info = t)
+                                                                d.OK_Button.PerformClick()
+                                                            End Sub)
+            f.SendBurstOfDataUpdatesToolStripMenuItem.PerformClick()
+            PumpUntil(Function() info IsNot Nothing AndAlso Queues.CQRequests.Count = 0, "burst written")
+            Pump(20)
+            Dim m = Simulator_C4.Simu_Memory
+            Note("J14 666=" & m(666) & " 692=" & m(692) & " 693=" & m(693) & " 694=" & m(694))
+            Assert.Equal(CByte(4), m(692))
+            Assert.Equal(CByte(7), m(693))
+            Assert.Equal(CByte(&HFF), m(694))
+            Assert.Equal(Logger_C4_Protocol.C4_Memory(666), m(666))
+            Assert.True(m(666) > 0)
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J18 New battery ----------
+
+    <Fact>
+    Public Sub NewBatteryClearsTheBatteryStatusInLogger()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C440")
+            Simulator_C4.Simu_Initialise()
+            Simulator_C4.Simu_Memory(2789) = Simulator_C4.Simu_Memory(2789) Or CByte(&H40)   ' internal battery discharged
+            ConnectToSimulator(f)
+            Dim intlabel As String = Nothing
+            WhenDialogOpens(Of NewBatteryForm)(Sub(d) WhenTrue(Function() d.OK_Button.Enabled, Sub()
+                                                                                               intlabel = d.IntBattLabel.Text
+                                                                                               d.IntBattCheckBox.Checked = True
+                                                                                               d.OK_Button.PerformClick()
+                                                                                           End Sub))
+            f.NewBatteryToolStripMenuItem.PerformClick()
+            PumpUntil(Function() Queues.CQRequests.Count = 0, "battery written")
+            Pump(20)
+            Note("J18 label=" & intlabel & " mem=" & Simulator_C4.Simu_Memory(2789))
+            Assert.Contains("Discharged", intlabel)
+            Assert.Equal(0, Simulator_C4.Simu_Memory(2789) And &H60)
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J20 Load a CFG file ----------
+
+    <Fact>
+    Public Sub LoadCfgFileWritesItsConfigurationToLogger()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C401")
+            ConnectToSimulator(f)
+            ' The .CFG is the logger's configuration as the program reads it (LGRFile from the read memory),
+            ' with one configuration byte changed.
+            Const addr As Integer = 600
+            Dim cfg As New LGRFile
+            cfg.PopulateFromLogger_C4("Test site")
+            Dim newvalue As Byte = CByte(Simulator_C4.Simu_Memory(addr) Xor &H5A)
+            cfg.SetMemory(addr, newvalue)
+            Dim dir As String = Options.SessionConfigFileDir
+            Directory.CreateDirectory(dir)
+            Dim file As String = Path.Combine(dir, "TESTSITE.CFG")
+            Assert.True(cfg.SaveToFile(file, True))
+            Dim info As String = Nothing
+            WhenDialogOpens(Of ConfigureForm_C4)(Sub(d)
+                                                      d.FilesListBox.SelectedItem = "TESTSITE.CFG"
+                                                      info = d.InfoTextBox.Text
+                                                      WhenMessageBoxOpens(DialogResult.OK)
+                                                      d.LoadButton.PerformClick()
+                                                  End Sub)
+            f.LoadConfigFileToolStripMenuItem.PerformClick()
+            Note("J20 info=" & info)
+            PumpUntil(Function() Comms.LoggerAttached AndAlso f.MainTabControl.TabPages.Contains(f.C4_GeneralTab), "logged on again")
+            Assert.Equal(newvalue, Simulator_C4.Simu_Memory(addr))
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J24 Cello <-> Regulo ----------
+
+    <Fact>
+    Public Sub CelloReguloSwitchesTheUnitToRegulo()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C440", Logger_C4_Protocol.C4S_EXP.REGULO)
+            ConnectToSimulator(f)
+            Note("J24 enabled=" & f.CelloReguloToolStripMenuItem.Enabled & " 5059=" & Simulator_C4.Simu_Memory(&H5059) & " 505A=" & Simulator_C4.Simu_Memory(&H505A))
+            Dim seen As String = Nothing
+            WhenMessageBoxOpens(DialogResult.OK, Sub(t) seen = t)
+            Form1a.RequestClose = False
+            f.CelloReguloToolStripMenuItem.PerformClick()
+            PumpUntil(Function() Not Comms.LoggerAttached, "session ended")
+            Note("J24 msg=" & seen & " 505A=" & Simulator_C4.Simu_Memory(&H505A))
+            Assert.Equal(1, Simulator_C4.Simu_Memory(&H505A) And 1)
+            Assert.StartsWith("R", Simulator_C4.Simu_GetVirtualVersion(1))
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J25 Change password ----------
+
+    <Fact>
+    Public Sub ChangePasswordSetsTheLoggersPassword()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C401")
+            ConnectToSimulator(f)
+            WhenDialogOpens(Of ChangePasswordForm)(Sub(d)
+                                                        d.PasswordTextBox.Text = "new7"
+                                                        d.ConfirmTextBox.Text = "new7"
+                                                        d.OK_Button.PerformClick()
+                                                    End Sub)
+            f.ChangePasswordToolStripMenuItem.PerformClick()
+            PumpUntil(Function() Queues.CQRequests.Count = 0 AndAlso SimPassword = "new7", "password sent")
+            Assert.Equal("new7", SimPassword)
+        Finally
+            SimPassword = ""
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J26 Licence key ----------
+
+    <Fact>
+    Public Sub LicenceKeyShowsTheLoggersAnswer()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C440")
+            ConnectToSimulator(f)
+            Dim result As String = Nothing
+            WhenDialogOpens(Of LicenceKeyForm)(Sub(d)
+                                                    d.KeyTextBox.Text = "01 02 03 04 05 06 07 08 09 0A 0B 0C"
+                                                    WhenTrue(Function() d.ResultLabel.Text.StartsWith("The logger"), Sub()
+                                                                                                                      result = d.ResultLabel.Text
+                                                                                                                      d.Close()
+                                                                                                                  End Sub)
+                                                    d.SendButton.PerformClick()
+                                                End Sub)
+            f.LicenceKeyToolStripMenuItem.PerformClick()
+            Note("J26 result=" & result)
+            Assert.Contains("not valid", result)
+            Assert.True(Comms.LoggerAttached)
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- J28 Features ----------
+
+    <Fact>
+    Public Sub FeaturesListsTheLoggersFeatures()
+        Dim f = StartMainWindow()
+        Try
+            UseSimulator(f, "C440")
+            ConnectToSimulator(f)
+            Dim rows As New Dictionary(Of String, String), head As String = Nothing
+            WhenDialogOpens(Of FeaturesForm)(Sub(d)
+                                                  head = d.LoggerLabel.Text
+                                                  For Each it As ListViewItem In d.FeaturesListView.Items
+                                                      rows(it.Text) = it.SubItems(1).Text
+                                                  Next
+                                                  d.Close()
+                                              End Sub)
+            f.FeaturesToolStripMenuItem.PerformClick()
+            Note("J28 head=" & head)
+            Assert.StartsWith("Cello C440", head)
+            Assert.Equal("Yes", rows("GSMModem"))
+            Assert.Equal("Yes", rows("LicenceKey"))
+            Assert.Equal("No", rows("SystemLog"))
+        Finally
+            EndTest(f)
+        End Try
+    End Sub
+
+    ' ---------- helpers ----------
+
+    ''' <summary>Simulator > Settings (detached): the simulated logger's version and expansion.</summary>
+    Private Shared Sub UseSimulator(f As Form1, version As String, Optional expansion As Logger_C4_Protocol.C4S_EXP = Logger_C4_Protocol.C4S_EXP.NONE)
+        WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
+                                                       d.VersionTextBox.Text = version
+                                                       d.ExpansionComboBox.SelectedItem = expansion.ToString
+                                                       d.C4SModeComboBox.SelectedIndex = 0
+                                                       d.OK_Button.PerformClick()
+                                                   End Sub)
+        f.SimulatorSettingsToolStripMenuItem.PerformClick()
+    End Sub
+
+    Private Shared Sub StartToPasswordPrompt(f As Form1)
+        If Not Simulator_C4.Simu_Running Then f.SimulatorRunToolStripMenuItem.PerformClick()
+        f.CommunicateButton.PerformClick()
+        PumpUntil(Function() f.PasswordPanel.Visible, "password prompt")
+    End Sub
+
+    Private Shared Sub EndTest(f As Form1)
+        If f.IsDisposed Then
+            Simulator_C4.Simu_Running = False
+        Else
+            CloseMainWindow(f)
+        End If
+        Form1a.RequestClose = False
+    End Sub
+
+    Private Shared Sub PressKey(c As Control, k As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {New KeyEventArgs(k)})
+    End Sub
+
+    Private Shared Sub InvokeClick(c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function SimField(name As String) As Object
+        Return GetType(Simulator_C4).GetField(name, BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+    End Function
+
+    ''' <summary>The simulated logger's own password (set there as a user would at the logger's terminal).</summary>
+    Private Shared Property SimPassword As String
+        Get
+            Return CStr(SimField("Password"))
+        End Get
+        Set(value As String)
+            Simulator_C4.Simu_Initialise()
+            GetType(Simulator_C4).GetField("Password", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, value)
+        End Set
+    End Property
+
+    ''' <summary>Runs act on the UI loop once cond holds (used inside modal dialogs); after a bound of rounds, runs it anyway.</summary>
+    Private Shared Sub WhenTrue(cond As Func(Of Boolean), act As Action)
+        Dim tm As New Timer With {.Interval = 20}
+        Dim ticks As Integer = 0
+        AddHandler tm.Tick, Sub()
+                                ticks += 1
+                                If cond() OrElse ticks > 3000 Then
+                                    tm.Stop()
+                                    tm.Dispose()
+                                    act()
+                                End If
+                            End Sub
+        tm.Start()
+    End Sub
+
+    Private Shared Sub Note(s As String)
+        IO.File.AppendAllText("/tmp/tlogger/notes.txt", s & vbLf)
+    End Sub
+End Class
