@@ -61,19 +61,13 @@ Public Class StartOptionsJobsTests
         Assert.Equal(SITE, C4_LoggerNotepad.GetValueText(C4_LoggerNotepad.SiteNameField).Trim())
     End Sub
 
-    ''' <summary>StartMainWindow, clearing the close request an earlier test's CloseMainWindow leaves set (it would close this window at its next FinishComms).</summary>
-    Private Shared Function StartWindow() As Form1
-        Form1a.RequestClose = False
-        Return StartMainWindow()
-    End Function
-
     Private Shared Sub PressKey(f As Form1, keys As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.MainTabControl, {New KeyEventArgs(keys)})
     End Sub
 
     <Fact>
     Public Sub J01_LoggerInfoArgumentLoadsTheSimulatorAndLogsOn()
-        Dim f = StartWindow()
+        Dim f = StartMainWindow()
         Try
             Dim file = WriteLoggerInfoFile("j01.TXT")
             Simulator_C4.LoadLoggerInfoFile(file, False)      ' what Form1_Load does for a .TXT argument
@@ -86,7 +80,7 @@ Public Class StartOptionsJobsTests
 
     <Fact>
     Public Sub J38_SimulatorMenuLoadsALoggerInfoFile()
-        Dim f = StartWindow()
+        Dim f = StartMainWindow()
         Try
             Dim file = WriteLoggerInfoFile("j38.txt")
             WhenFileDialogOpens(file)
@@ -100,7 +94,7 @@ Public Class StartOptionsJobsTests
 
     <Fact>
     Public Sub J03_DroppingALoggerInfoFileLoadsTheSimulator()
-        Dim f = StartWindow()
+        Dim f = StartMainWindow()
         Try
             Dim file = WriteLoggerInfoFile("j03.txt")
             Dim data As New DataObject(DataFormats.FileDrop, New String() {file})
@@ -118,7 +112,7 @@ Public Class StartOptionsJobsTests
 
     <Fact>
     Public Sub J39_SaveLoggerInfoWritesAFileTheSimulatorLoadsBack()
-        Dim f = StartWindow()
+        Dim f = StartMainWindow()
         Try
             ConnectToSimulator(f)
             Dim serial = Enumerable.Range(&H2DD, 4).Select(Function(a) Simulator_C4.Simu_Memory(a)).ToArray()
@@ -149,7 +143,7 @@ Public Class StartOptionsJobsTests
 
     <Fact>
     Public Sub J06_ChainIDLabelOpensOptionsOnCommsAndSetsTheChainID()
-        Dim f = StartWindow()
+        Dim f = StartMainWindow()
         Try
             f.StatusStrip1.Cursor = Cursors.Default
             GetType(ToolStripItem).GetMethod("OnMouseEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.ChainIDToolStripStatusLabel, {EventArgs.Empty})
@@ -172,7 +166,7 @@ Public Class StartOptionsJobsTests
 
     <Fact>
     Public Sub J33_OptionsOkSavesTheChangedValueToTheRegistryStore()
-        Dim f = StartWindow()
+        Dim f = StartMainWindow()
         Try
             Dim newTimeout = If(Options.CurrentOptions.CommsTimeout = 9, 8, 9)
             WhenDialogOpens(Of OptionsForm)(Sub(o)
@@ -190,7 +184,7 @@ Public Class StartOptionsJobsTests
 
     <Fact>
     Public Sub J57_LicenceFormRefusesAKeyThatIsNotSigned()
-        Dim f = StartWindow()
+        Dim f = StartMainWindow()
         Try
             Dim before = Options.CurrentOptions.LicenceKey
             Dim unsigned(270) As Byte
@@ -215,7 +209,7 @@ Public Class StartOptionsJobsTests
 
     <Fact>
     Public Sub J61_CtrlYCopiesLicenceRequestInfo()
-        Dim f = StartWindow()
+        Dim f = StartMainWindow()
         Try
             Clipboard.SetText("-")
             Dim said As String = Nothing
@@ -232,7 +226,7 @@ Public Class StartOptionsJobsTests
 
     <Fact>
     Public Sub J63_AltF2DecodesTheClipboard()
-        Dim f = StartWindow()
+        Dim f = StartMainWindow()
         Try
             Clipboard.SetText("+CSQ: 20,0")
             Dim said As String = Nothing
