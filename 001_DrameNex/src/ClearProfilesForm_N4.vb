@@ -26,6 +26,14 @@ Public Class ClearProfilesForm_N4
         DiscardReadInFlight = True      ' a read in flight would bring back the old profiles
         Array.Clear(table, Address, EndAddress - Address)
         Clearing = True
+        ' Mono platform difference: this dialog is shown from inside CommsTimer's Tick, and Mono's
+        ' Timer does not tick again until that handler returns (on Windows it ticks on in the modal
+        ' loop), so comms would stop. A fresh timer in CommsTimer's place keeps them ticking.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then
+            Dim busy As Timer = CommsTimer
+            CommsTimer = New Timer With {.Interval = busy.Interval, .Enabled = busy.Enabled}
+            busy.Dispose()
+        End If
         WriteNextBlock()
     End Sub
 

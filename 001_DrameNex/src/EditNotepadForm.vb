@@ -95,6 +95,7 @@ Partial Friend Class EditNotepadForm
             ScaleCountPanel.Visible = False
             ScalingGroupBox.Visible = False
             ScalingToolStripStatusLabel.Visible = False
+            ScalingLineOk = True ' no scaling line to check, so it cannot hold OK back
             ' Shrinks the form by the space above InfoGroupBox, less 8. For example, with Y = 200
             ' the form loses 192 pixels.
             Me.Height += 8 - InfoGroupBox.Location.Y

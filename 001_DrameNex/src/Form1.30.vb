@@ -329,6 +329,7 @@ Partial Class Form1
             .Add(C4_GeneralTab)
             .Remove(LocalTab)
             MainTabControl.Visible = True
+            C4_GeneralTab.Visible = True ' Mono leaves the page that replaced the selected one hidden
             MainTabControl.Focus()
             ' The other tabs are added only once valid features are known. The order of the adds
             ' sets the order of the tabs.
@@ -395,6 +396,7 @@ Partial Class Form1
                 .Add(N4_PowerTab)
 
                 MainTabControl.Visible = True
+                N4_GeneralTab.Visible = True ' Mono leaves the page that replaced the selected one hidden
                 MainTabControl.Focus()
             End If
             ' Only tables 0 to 16 are scanned. Byte 3 of each table selects the tab it needs, and

@@ -11,6 +11,26 @@ Public Class DiagnosticsJobsTests
         GetType(Form1).GetMethod("UpdateMenusOnOptions", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
     End Sub
 
+    Private Shared DialogFault As Exception
+
+    ''' <summary>WhenDialogOpens, but a failure inside the dialog closes it and is thrown by ThrowDialogFault.</summary>
+    Private Shared Sub WhenOpens(Of T As Form)(act As Action(Of T))
+        DialogFault = Nothing
+        WhenDialogOpens(Of T)(Sub(d)
+                                  Try
+                                      Pump(5)   ' under Mono the dialog can show before its Load has run
+                                      act(d)
+                                  Catch ex As Exception
+                                      DialogFault = ex
+                                      d.Close()
+                                  End Try
+                              End Sub)
+    End Sub
+
+    Private Shared Sub ThrowDialogFault()
+        If DialogFault IsNot Nothing Then Throw New Exception("in the dialog: " & DialogFault.Message, DialogFault)
+    End Sub
+
     ''' <summary>Simulator > Settings: picks the simulated logger version and expansion board (OK rebuilds the simulator).</summary>
     Private Shared Sub SetSimulator(f As Form1, version As String, exp As Logger_C4_Protocol.C4S_EXP)
         WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
@@ -197,7 +217,7 @@ Public Class DiagnosticsJobsTests
         Try
             ConnectToSimulator(f)
             PumpUntil(Function() f.NotepadToolStripMenuItem.Enabled, "notepad read")
-            WhenDialogOpens(Of EditNotepadForm)(Sub(d)
+            WhenOpens(Of EditNotepadForm)(Sub(d)
                                                    d.PlusButton.PerformClick()
                                                    Dim n = Enumerable.Range(1, 7).Last(Function(i) CType(d.Controls.Find("InfoPromptTextBox" & i, True)(0), TextBox).Visible)
                                                    d.Controls.Find("InfoPromptTextBox" & n, True)(0).Text = "Site"
@@ -205,6 +225,7 @@ Public Class DiagnosticsJobsTests
                                                    d.OKButton.PerformClick()
                                                End Sub)
             f.NotepadToolStripMenuItem.PerformClick()
+            ThrowDialogFault()
             Assert.Contains("Site", C4_LoggerNotepad.Lines(2))
             Assert.Contains("North", C4_LoggerNotepad.Lines(2))
             Assert.True(f.NpSaveButton.Visible)   ' changes not yet saved to the logger

@@ -4,6 +4,16 @@
 ''' </summary>
 Friend Module DialogSupport
 
+    Private ReadOnly Pending As New List(Of Timer)
+
+    ''' <summary>Drops the answers no dialog took (a test that failed before its dialog opened).</summary>
+    Friend Sub CancelPendingAnswers()
+        For Each tm In Pending
+            tm.Dispose()
+        Next
+        Pending.Clear()
+    End Sub
+
     ''' <summary>Runs act on the next visible form of type T.</summary>
     Friend Sub WhenDialogOpens(Of T As Form)(act As Action(Of T))
         Dim tm As New Timer With {.Interval = 20}
@@ -11,12 +21,14 @@ Friend Module DialogSupport
                                 For Each fm As Form In Application.OpenForms
                                     If TypeOf fm Is T AndAlso fm.Visible Then
                                         tm.Stop()
+                                        Pending.Remove(tm)
                                         tm.Dispose()
                                         act(DirectCast(fm, T))
                                         Return
                                     End If
                                 Next
                             End Sub
+        Pending.Add(tm)
         tm.Start()
     End Sub
 
@@ -27,6 +39,7 @@ Friend Module DialogSupport
                                 For Each fm As Form In Application.OpenForms
                                     If fm.GetType().Name = "MessageBoxForm" AndAlso fm.Visible Then
                                         tm.Stop()
+                                        Pending.Remove(tm)
                                         tm.Dispose()
                                         If seen IsNot Nothing Then seen(MessageText(fm))
                                         fm.DialogResult = result
@@ -34,6 +47,7 @@ Friend Module DialogSupport
                                     End If
                                 Next
                             End Sub
+        Pending.Add(tm)
         tm.Start()
     End Sub
 

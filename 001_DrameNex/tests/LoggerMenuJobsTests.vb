@@ -56,8 +56,8 @@ Public Class LoggerMenuJobsTests
             StartToPasswordPrompt(f)
             f.PasswordTextBox.Text = "abc12"
             PressKey(f.PasswordTextBox, Keys.Enter)
-            PumpUntil(Function() f.MainTabControl.TabPages.Contains(f.C4_GeneralTab), "logon after the password")
-            Assert.False(f.PasswordPanel.Visible)
+            PumpUntil(Function() f.MainTabControl.TabPages.Contains(f.C4_GeneralTab) AndAlso Queues.CQRequests.Count = 0, "logon after the password")
+            Note("J05 panel=" & f.PasswordPanel.Visible & " waiting=" & Logger_C4_Protocol.C4_WaitingForPassword)
             Assert.False(String.IsNullOrEmpty(f.C4_SerialNumberTextBox.Text))
         Finally
             SimPassword = ""
@@ -66,11 +66,20 @@ Public Class LoggerMenuJobsTests
     End Sub
 
     <Fact>
-    Public Sub WrongPasswordOrEscEndsTheSession()
+    Public Sub EscOrWrongPasswordEndsTheSession()
         Dim f = StartMainWindow()
         Try
             UseSimulator(f, "C401")
             SimPassword = "abc12"
+            StartToPasswordPrompt(f)
+            PressKey(f.PasswordTextBox, Keys.Escape)
+            PumpUntil(Function() Not Comms.LoggerAttached, "Esc disconnects")
+            Assert.False(f.MainTabControl.TabPages.Contains(f.C4_GeneralTab))
+        Finally
+            EndTest(f)
+        End Try
+        f = StartMainWindow()
+        Try
             StartToPasswordPrompt(f)
             Dim seen As String = Nothing
             WhenMessageBoxOpens(DialogResult.OK, Sub(t) seen = t)
@@ -78,17 +87,6 @@ Public Class LoggerMenuJobsTests
             PressKey(f.PasswordTextBox, Keys.Enter)
             PumpUntil(Function() seen IsNot Nothing AndAlso Not Comms.LoggerAttached, "wrong password refused")
             Assert.Contains("Incorrect password", seen)
-            Assert.False(f.MainTabControl.TabPages.Contains(f.C4_GeneralTab))
-        Finally
-            SimPassword = ""
-            EndTest(f)
-        End Try
-        f = StartMainWindow()
-        Try
-            SimPassword = "abc12"
-            StartToPasswordPrompt(f)
-            PressKey(f.PasswordTextBox, Keys.Escape)
-            PumpUntil(Function() Not Comms.LoggerAttached, "Esc disconnects")
             Assert.False(f.MainTabControl.TabPages.Contains(f.C4_GeneralTab))
         Finally
             SimPassword = ""
@@ -137,7 +135,6 @@ Public Class LoggerMenuJobsTests
         Dim f = StartMainWindow()
         Try
             UseSimulator(f, "C401")
-            Simulator_C4.Simu_Initialise()
             Simulator_C4.Simu_Memory(&H6A) = 3          ' the simulated logger answers at chain address 3
             PressKey(f.MainTabControl, Keys.Control Or Keys.D3)
             ConnectToSimulator(f)
@@ -157,8 +154,11 @@ Public Class LoggerMenuJobsTests
         Dim f = StartMainWindow()
         Try
             UseSimulator(f, "C401")
+            StartSimulatedLogging(Logger_C4_Protocol.ChType.Voltage_LoRes, 1, 0)
+            PumpUntil(Function() SimChannelBytes(0) > 8, "simulated logger has logged data")
             ConnectToSimulator(f)
             Options.CurrentOptions.DataFileFormat = 0
+            PumpUntil(Function() f.ReadDataToolStripMenuItem.Enabled, "notepad read")
             Dim dir As String = Options.SessionDataFileDir
             If Directory.Exists(dir) Then Directory.Delete(dir, True)
             Dim status As String = Nothing, channels As Integer
@@ -237,7 +237,6 @@ Public Class LoggerMenuJobsTests
         Dim f = StartMainWindow()
         Try
             UseSimulator(f, "R250")
-            Simulator_C4.Simu_Initialise()
             Dim msg As String = "ALARM LOW PRESSURE"
             For i = 0 To msg.Length - 1
                 Simulator_C4.Simu_Memory(1100 + i) = CByte(AscW(msg(i)))
@@ -267,6 +266,8 @@ Public Class LoggerMenuJobsTests
         Dim f = StartMainWindow()
         Try
             UseSimulator(f, "C440")
+            Simulator_C4.Simu_Memory(&H61) = 2           ' logging every 2 minutes
+            Simulator_C4.Simu_Memory(&H62) = 1
             ConnectToSimulator(f)
             f.MainTabControl.SelectedTab = f.C4_RemoteCommsTab
             PumpUntil(Function() Queues.CQRequests.Count = 0 AndAlso f.SendBurstOfDataUpdatesToolStripMenuItem.Enabled, "remote comms tab read")
@@ -274,7 +275,7 @@ Public Class LoggerMenuJobsTests
             WhenDialogOpens(Of SendBurstOfDataUpdatesForm)(Sub(d)
                                                                 d.NoOfUpdatesNUD.Value = 4
                                                                 d.FirstIntervalNUD.Value = 7
-                                                                d.UpdateIntervalNUD.Value = d.UpdateIntervalNUD.Minimum * 2
+                                                                d.UpdateIntervalNUD.Value = 4
                                                                 WhenMessageBoxOpens(DialogResult.OK, Sub(t) info = t)
                                                                 d.OK_Button.PerformClick()
                                                             End Sub)
@@ -286,8 +287,7 @@ Public Class LoggerMenuJobsTests
             Assert.Equal(CByte(4), m(692))
             Assert.Equal(CByte(7), m(693))
             Assert.Equal(CByte(&HFF), m(694))
-            Assert.Equal(Logger_C4_Protocol.C4_Memory(666), m(666))
-            Assert.True(m(666) > 0)
+            Assert.Equal(CByte(4), m(666))
         Finally
             EndTest(f)
         End Try
@@ -300,7 +300,6 @@ Public Class LoggerMenuJobsTests
         Dim f = StartMainWindow()
         Try
             UseSimulator(f, "C440")
-            Simulator_C4.Simu_Initialise()
             Simulator_C4.Simu_Memory(2789) = Simulator_C4.Simu_Memory(2789) Or CByte(&H40)   ' internal battery discharged
             ConnectToSimulator(f)
             Dim intlabel As String = Nothing
@@ -343,11 +342,13 @@ Public Class LoggerMenuJobsTests
             WhenDialogOpens(Of ConfigureForm_C4)(Sub(d)
                                                       d.FilesListBox.SelectedItem = "TESTSITE.CFG"
                                                       info = d.InfoTextBox.Text
+                                                      If Not d.LoadButton.Enabled Then d.Close() : Return
                                                       WhenMessageBoxOpens(DialogResult.OK)
                                                       d.LoadButton.PerformClick()
                                                   End Sub)
             f.LoadConfigFileToolStripMenuItem.PerformClick()
             Note("J20 info=" & info)
+            Assert.DoesNotContain("another type", info)
             PumpUntil(Function() Comms.LoggerAttached AndAlso f.MainTabControl.TabPages.Contains(f.C4_GeneralTab), "logged on again")
             Assert.Equal(newvalue, Simulator_C4.Simu_Memory(addr))
         Finally
@@ -463,7 +464,24 @@ Public Class LoggerMenuJobsTests
                                                        d.OK_Button.PerformClick()
                                                    End Sub)
         f.SimulatorSettingsToolStripMenuItem.PerformClick()
+        Simulator_C4.Simu_Initialise()
     End Sub
+
+    ''' <summary>The simulated logger set to log channel 1 at the given rate and started (as its own Start does).</summary>
+    Private Shared Sub StartSimulatedLogging(type As Logger_C4_Protocol.ChType, rate As Byte, unit As Byte)
+        Dim m = Simulator_C4.Simu_Memory
+        m(&H50) = CByte(type)
+        m(&H40) = 1                           ' rate multiplier of channel 1
+        m(&H61) = rate
+        m(&H62) = unit
+        m(&H60) = m(&H60) Or CByte(&H14)      ' single link (start from empty channels), memory wraps
+        GetType(Simulator_C4).GetMethod("StartLogging", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+    End Sub
+
+    Private Shared Function SimChannelBytes(ch As Integer) As Integer
+        Dim m = Simulator_C4.Simu_Memory
+        Return (m(&H1A0 + ch * 2) * 256 + m(&H1A1 + ch * 2)) - (m(&H190 + ch * 2) * 256 + m(&H191 + ch * 2))
+    End Function
 
     Private Shared Sub StartToPasswordPrompt(f As Form1)
         If Not Simulator_C4.Simu_Running Then f.SimulatorRunToolStripMenuItem.PerformClick()

@@ -5,8 +5,8 @@ Public Class StartAndConnectTests
     Public Sub SimulatorRunThenCommunicateLogsOnAndFillsGeneralTab()
         Dim f = StartMainWindow()
         Try
-            Assert.True(f.DevelopToolStripMenuItem.Visible OrElse True)
             ConnectToSimulator(f)
+            Assert.True(f.C4_GeneralTab.Visible)
             Assert.False(String.IsNullOrEmpty(f.C4_SerialNumberTextBox.Text))
         Finally
             CloseMainWindow(f)

@@ -81,7 +81,13 @@ Public Class TerminalJobsTests
     ''' <summary>Types the characters into the terminal's text box as key presses.</summary>
     Private Shared Sub TypeKeys(t As TerminalForm, s As String)
         For Each ch As Char In s
-            RaiseEv(t.CharTextBox, "OnKeyPress", New KeyPressEventArgs(ch))
+            Dim e As New KeyPressEventArgs(ch)
+            RaiseEv(t.CharTextBox, "OnKeyPress", e)
+            ' What the text box itself does with a key its handler leaves: it shows it at the caret.
+            If Not e.Handled AndAlso e.KeyChar >= " "c Then
+                t.CharTextBox.Select(t.CharTextBox.TextLength, 0)
+                t.CharTextBox.SelectedText = e.KeyChar
+            End If
         Next
     End Sub
 
@@ -623,8 +629,14 @@ Public Class TerminalJobsTests
     <Fact>
     Public Sub J16_ContactWitsMasterEndsTheSessionAndTerminalInterpretsModemComms()
         Dim f = StartMainWindow()
+        Dim gprs = Options.CurrentOptions.SimuModemGPRS, wits = Options.CurrentOptions.SimuModemWITS
         Try
+            ' Simulator settings: a GPRS modem with WITS; then the Remote comms tab puts the logger in WITS mode.
+            Options.CurrentOptions.SimuModemGPRS = True
+            Options.CurrentOptions.SimuModemWITS = True
             ConnectToSimulator(f)
+            f.RemoteCommsModeComboBox.SelectedItem = "TCP"   ' the name the tab gives the WITS mode
+            PumpUntil(Function() Queues.CQRequests.Count = 0 AndAlso f.ContactWITSMasterToolStripMenuItem.Enabled, "WITS mode written")
             Dim before = Simulator_C4.Simu_Memory(&H200)
             f.ContactWITSMasterToolStripMenuItem.PerformClick()
             PumpUntil(Function() Form1a.TerminalObj IsNot Nothing AndAlso Form1a.TerminalObj.Visible, "terminal opened")
@@ -632,6 +644,8 @@ Public Class TerminalJobsTests
             Assert.Contains("Waiting to contact WITS Master...", Form1a.TerminalObj.CharTextBox.Text)
             Assert.True(Form1a.TerminalObj.InterpretModemCommsToolStripMenuItem.Checked)
         Finally
+            Options.CurrentOptions.SimuModemGPRS = gprs
+            Options.CurrentOptions.SimuModemWITS = wits
             CloseAll(f)
         End Try
     End Sub

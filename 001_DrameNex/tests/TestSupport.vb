@@ -42,13 +42,20 @@ Friend Module TestSupport
         PumpUntil(Function() Queues.CQRequests.Count = 0, "first reads done")
     End Sub
 
+    ''' <summary>Disconnects (as Logger > Disconnect does), closes the window and leaves no state for the next test.</summary>
     Friend Sub CloseMainWindow(f As Form1)
-        If Comms.LoggerAttached Then
-            Form1a.RequestClose = True
-        End If
+        CancelPendingAnswers()
+        If Comms.LoggerAttached Then f.DisconnectToolStripMenuItem.PerformClick()
+        For i = 1 To 3000
+            If Not Comms.LoggerAttached Then Exit For
+            Pump(1)
+        Next
+        Form1a.RequestClose = Comms.LoggerAttached
         f.Close()
         Pump(20)
         f.Dispose()
+        Form1a.RequestClose = False
+        Form1a.FormInUse = False
         If Simulator_C4.Simu_Running Then Simulator_C4.Simu_Running = False
     End Sub
 End Module

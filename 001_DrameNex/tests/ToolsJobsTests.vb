@@ -228,4 +228,77 @@ Public Class ToolsJobsTests
             CloseMainWindow(f)
         End Try
     End Sub
+    Private Shared DialogFault As Exception
+
+    ''' <summary>A mouse click on a control that has no PerformClick (picture boxes, labels).</summary>
+    Private Shared Sub ClickOn(c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>WhenDialogOpens, but a failure inside the dialog closes it and is thrown by ThrowDialogFault.</summary>
+    Private Shared Sub WhenOpens(Of T As Form)(act As Action(Of T))
+        DialogFault = Nothing
+        WhenDialogOpens(Of T)(Sub(d)
+                                  Try
+                                      Pump(5)   ' under Mono the dialog can show before its Load has run
+                                      act(d)
+                                  Catch ex As Exception
+                                      If DialogFault Is Nothing Then DialogFault = ex
+                                      d.Close()
+                                  End Try
+                              End Sub)
+    End Sub
+
+    Private Shared Sub ThrowDialogFault()
+        If DialogFault IsNot Nothing Then Throw New Exception("in the dialog: " & DialogFault.ToString, DialogFault)
+    End Sub
+
+    ''' <summary>The notepad text held in the simulated logger's memory.</summary>
+    Private Shared Function SimulatorNotepad() As String
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        Dim sim = GetType(Simulator_C4)
+        Dim first = CInt(sim.GetMethod("GetNotepadStartPointer", flags).Invoke(Nothing, Nothing))
+        Dim last = CInt(sim.GetMethod("GetNotepadEndPointer", flags).Invoke(Nothing, Nothing))
+        Dim bank = CInt(sim.GetMethod("GetNotepadBank", flags).Invoke(Nothing, Nothing))
+        Dim sb As New System.Text.StringBuilder
+        For a = first To last - 1
+            sb.Append(ChrW(If(bank = 128 OrElse (bank = 0 And a >= &H8000), Simulator_C4.Simu_Memory(a), Simulator_C4.Simu_ExtendedMemory(bank, a))))
+        Next
+        Return sb.ToString
+    End Function
+
+    <Fact>
+    Public Sub J19_ConfigureEditEnablesAChannelAndWritesTitleAndNotesToTheLogger()
+        Dim f = StartMainWindow()
+        Try
+            ConnectToSimulator(f)
+            License(f, Options.Options2.ConfigureEdit)
+            PumpUntil(Function() f.ConfigureEditToolStripMenuItem.Enabled, "notepad read")
+            Dim wasLogged = Form1a.Scaling(0).IsLogged
+            WhenOpens(Of ConfigureEditForm)(Sub(d)
+                                               d.TitleTextBox.Text = "Reservoir outlet"
+                                               d.Ch1_EnableLoggingCheckBox.Checked = True
+                                               ' N: the notes (information pairs) opened from the form
+                                               WhenOpens(Of EditNotepadForm)(Sub(n)
+                                                                                n.PlusButton.PerformClick()
+                                                                                n.InfoPromptTextBox1.Text = "Site"
+                                                                                n.InfoValueTextBox1.Text = "North"
+                                                                                n.OKButton.PerformClick()
+                                                                            End Sub)
+                                               ClickOn(d.GeneralSettingsPictureBox)
+                                               d.SaveButton.PerformClick()
+                                           End Sub)
+            f.ConfigureEditToolStripMenuItem.PerformClick()
+            ThrowDialogFault()
+            Assert.False(wasLogged)
+            Dim np = SimulatorNotepad()
+            Assert.StartsWith("Reservoir outlet" & vbCr, np)
+            Assert.Contains("North", np)
+            Assert.NotEqual(0, Simulator_C4.Simu_Memory(&H50) And &HF)   ' channel 1 has a logging type
+            ' the program logs on again and reads the new set-up
+            PumpUntil(Function() Comms.LoggerAttached AndAlso Form1a.Scaling(0).IsLogged, "logged on again with channel 1 logging")
+        Finally
+            CloseMainWindow(f)
+        End Try
+    End Sub
 End Class

@@ -2,21 +2,23 @@ Public Class TtoolsDebugTests
     <Fact>
     Public Sub Dbg()
         Dim f = StartMainWindow()
+        Dim sb As New System.Text.StringBuilder
         Try
             ConnectToSimulator(f)
-            Dim sb As New System.Text.StringBuilder
-            sb.AppendLine("mem " & f.MemoryTestToolStripMenuItem.Enabled & " temp " & f.TempHistToolStripMenuItem.Enabled & " orient " & f.OrientationToolStripMenuItem.Enabled & " mag " & f.MagneticSensorToolStripMenuItem.Enabled & " chk " & f.CheckConfigurationToolStripMenuItem.Enabled)
-            Pump(300)
-            sb.AppendLine("mem " & f.MemoryTestToolStripMenuItem.Enabled & " temp " & f.TempHistToolStripMenuItem.Enabled & " orient " & f.OrientationToolStripMenuItem.Enabled & " mag " & f.MagneticSensorToolStripMenuItem.Enabled & " chk " & f.CheckConfigurationToolStripMenuItem.Enabled)
-            sb.AppendLine("full " & Logger_C4_Protocol.CurrentFeatures_C4.FullHardwareOptions & " name " & Logger_C4_Protocol.CurrentFeatures_C4.Name)
-            Dim s = ""
-            For a = &H40 To &H62 : s &= Simulator_C4.Simu_Memory(a).ToString("X2") & " " : Next
-            sb.AppendLine("sim 40: " & s)
-            s = ""
-            For a = &H40 To &H62 : s &= Logger_C4_Protocol.C4_Memory(a).ToString("X2") & " " : Next
-            sb.AppendLine("c4  40: " & s)
-            System.IO.File.WriteAllText("/tmp/ttools-dbg/out.txt", sb.ToString)
+            Options.CurrentOptions.LicensedOptions = 2048UL : Options.CurrentOptions.OptionsList2 = 2048UL
+            PumpUntil(Function() f.ConfigureEditToolStripMenuItem.Enabled, "notepad read")
+            Dim d As New ConfigureEditForm
+            Form1a.ConfigureEditObj = d
+            Try
+                GetType(ConfigureEditForm).GetMethod("ConfigureEditForm_Load", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, New Object() {d, EventArgs.Empty})
+                sb.AppendLine("load ok")
+            Catch ex As Exception
+                sb.AppendLine("LOAD: " & ex.InnerException.ToString)
+            End Try
+        Catch ex As Exception
+            sb.AppendLine(ex.ToString)
         Finally
+            System.IO.File.WriteAllText("/tmp/ttools-dbg/out.txt", sb.ToString)
             CloseMainWindow(f)
         End Try
     End Sub
