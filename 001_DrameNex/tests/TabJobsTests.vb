@@ -15,6 +15,8 @@ Public Class TabJobsTests
     ''' <summary>Puts the simulator back to the default C401 for the tests that follow.</summary>
     Private Shared Sub CloseAndResetSimulator(f As Form1)
         CloseMainWindow(f)
+        ' The settings' OK rebuilds NV memory only; RAM (channels, outputs) would carry into the next test.
+        If Simulator_C4.Simu_Memory IsNot Nothing Then Array.Clear(Simulator_C4.Simu_Memory, 0, Simulator_C4.Simu_Memory.Length)
         WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
                                                      d.VersionTextBox.Text = "C401"
                                                      d.ExpansionComboBox.SelectedItem = "NONE"
@@ -203,6 +205,7 @@ Public Class TabJobsTests
             SetSimulator(f, "C401")
             RunSimulatorWithNotepad(f, TestNotepad)
             ConnectToSimulator(f)
+            ShowTab(f, f.C4_GeneralTab)
             Assert.Equal("51.500000", f.LatitudeLabel.Text)
             Assert.Equal("-0.125000", f.LongitudeLabel.Text)
             f.RecordGPSLocButton.PerformClick()
@@ -290,6 +293,7 @@ Public Class TabJobsTests
             ConnectToSimulator(f)
             ShowTab(f, f.C4_IndexTab)
             f.ITabEditValuesButton.PerformClick()
+            f.IndexEnterTimer.Enabled = False   ' its tick calls user32 HideCaret, which Mono lacks
             Assert.True(f.Index2TextBox.Visible)
             f.Index2TextBox.Text = "123"
             f.ITabSaveButton.PerformClick()

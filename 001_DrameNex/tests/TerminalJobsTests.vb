@@ -630,8 +630,11 @@ Public Class TerminalJobsTests
     Public Sub J16_ContactWitsMasterEndsTheSessionAndTerminalInterpretsModemComms()
         Dim f = StartMainWindow()
         Dim gprs = Options.CurrentOptions.SimuModemGPRS, wits = Options.CurrentOptions.SimuModemWITS
+        Dim version = Options.CurrentOptions.SimuVersion
         Try
-            ' Simulator settings: a GPRS modem with WITS; then the Remote comms tab puts the logger in WITS mode.
+            ' Simulator settings: a C440 (GSM, WITS) with a GPRS modem with WITS; then the Remote comms tab
+            ' puts the logger in WITS mode.
+            Options.CurrentOptions.SimuVersion = "C440"
             Options.CurrentOptions.SimuModemGPRS = True
             Options.CurrentOptions.SimuModemWITS = True
             ConnectToSimulator(f)
@@ -646,6 +649,7 @@ Public Class TerminalJobsTests
         Finally
             Options.CurrentOptions.SimuModemGPRS = gprs
             Options.CurrentOptions.SimuModemWITS = wits
+            Options.CurrentOptions.SimuVersion = version
             CloseAll(f)
         End Try
     End Sub
