@@ -230,7 +230,7 @@ Partial Friend Class Form1
     Private Sub IndexEnterTimer_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles IndexEnterTimer.Tick
         ' The tick fires once per Enter.
         IndexEnterTimer.Enabled = False
-        HideCaret(LastEnteredIndexTextBox.Handle)
+        If Type.GetType("Mono.Runtime") Is Nothing Then HideCaret(LastEnteredIndexTextBox.Handle) ' user32 is Windows-only
     End Sub
 
     Private Sub Index1TextBox_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Index1TextBox.KeyPress, Index2TextBox.KeyPress, Index3TextBox.KeyPress, Index4TextBox.KeyPress, Index5TextBox.KeyPress, Index6TextBox.KeyPress, Index7TextBox.KeyPress, Index8TextBox.KeyPress

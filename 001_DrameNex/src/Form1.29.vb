@@ -525,7 +525,7 @@ Partial Friend Class Form1
                                 ' The current window is skipped so that focus goes to the other
                                 ' running copy.
                                 If otherinstances(i).MainWindowHandle <> Process.GetCurrentProcess.MainWindowHandle Then
-                                    SetForegroundWindow(otherinstances(i).MainWindowHandle)
+                                    If Type.GetType("Mono.Runtime") Is Nothing Then SetForegroundWindow(otherinstances(i).MainWindowHandle) ' user32 is Windows-only
                                     Exit For
                                 End If
                             Next i

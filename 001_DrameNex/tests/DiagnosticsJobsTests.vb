@@ -17,8 +17,13 @@ Public Class DiagnosticsJobsTests
     Private Shared Sub WhenOpens(Of T As Form)(act As Action(Of T))
         DialogFault = Nothing
         WhenDialogOpens(Of T)(Sub(d)
+                                  ' under Mono a dialog can show before its Load has run: wait for it
+                                  Dim loaded = GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                  If loaded IsNot Nothing AndAlso Not CBool(loaded.GetValue(d)) Then
+                                      WhenOpens(act)
+                                      Return
+                                  End If
                                   Try
-                                      Pump(5)   ' under Mono the dialog can show before its Load has run
                                       act(d)
                                   Catch ex As Exception
                                       DialogFault = ex
@@ -33,12 +38,13 @@ Public Class DiagnosticsJobsTests
 
     ''' <summary>Simulator > Settings: picks the simulated logger version and expansion board (OK rebuilds the simulator).</summary>
     Private Shared Sub SetSimulator(f As Form1, version As String, exp As Logger_C4_Protocol.C4S_EXP)
-        WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
+        WhenOpens(Of SimulatorSettingsForm)(Sub(d)
                                                      d.VersionTextBox.Text = version
                                                      d.ExpansionComboBox.SelectedItem = exp.ToString
                                                      d.OK_Button.PerformClick()
                                                  End Sub)
         f.SimulatorSettingsToolStripMenuItem.PerformClick()
+        ThrowDialogFault()
     End Sub
 
     ''' <summary>Logger > Disconnect, then Simulator > Settings back to the given logger.</summary>

@@ -51,6 +51,34 @@ Friend Module DialogSupport
         tm.Start()
     End Sub
 
+    Private Watch As Timer
+
+    ''' <summary>
+    ''' Closes a message box that no test answers (with Cancel, after 500 rounds of 20 ms), so that the test fails on
+    ''' its asserts instead of hanging the run. The text goes to the test output.
+    ''' </summary>
+    Friend Sub WatchUnansweredMessageBoxes(start As Boolean)
+        If Watch IsNot Nothing Then Watch.Dispose()
+        Watch = Nothing
+        If Not start Then Return
+        Dim seen As New Dictionary(Of Form, Integer)
+        Watch = New Timer With {.Interval = 20}
+        AddHandler Watch.Tick, Sub()
+                                   For Each fm As Form In Application.OpenForms
+                                       If fm.GetType().Name = "MessageBoxForm" AndAlso fm.Visible Then
+                                           Dim n As Integer
+                                           seen.TryGetValue(fm, n)
+                                           seen(fm) = n + 1
+                                           If n + 1 = 500 Then
+                                               Console.Error.WriteLine("Unanswered message box closed: " & MessageText(fm))
+                                               fm.DialogResult = DialogResult.Cancel
+                                           End If
+                                       End If
+                                   Next
+                               End Sub
+        Watch.Start()
+    End Sub
+
     Private Function MessageText(fm As Form) As String
         Dim fld = fm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Return If(fld Is Nothing, fm.Text, CStr(fld.GetValue(fm)))

@@ -57,7 +57,6 @@ Public Class LoggerMenuJobsTests
             f.PasswordTextBox.Text = "abc12"
             PressKey(f.PasswordTextBox, Keys.Enter)
             PumpUntil(Function() f.MainTabControl.TabPages.Contains(f.C4_GeneralTab) AndAlso Queues.CQRequests.Count = 0, "logon after the password")
-            Note("J05 panel=" & f.PasswordPanel.Visible & " waiting=" & Logger_C4_Protocol.C4_WaitingForPassword)
             Assert.False(String.IsNullOrEmpty(f.C4_SerialNumberTextBox.Text))
         Finally
             SimPassword = ""
@@ -156,6 +155,9 @@ Public Class LoggerMenuJobsTests
             UseSimulator(f, "C401")
             StartSimulatedLogging(Logger_C4_Protocol.ChType.Voltage_LoRes, 1, 0)
             PumpUntil(Function() SimChannelBytes(0) > 8, "simulated logger has logged data")
+            ' While no port is set, Detect hides the Communicate button until the simulator runs.
+            f.SimulatorRunToolStripMenuItem.PerformClick()
+            PumpUntil(Function() f.CommunicateButton.Visible, "Communicate offered")
             ConnectToSimulator(f)
             Options.CurrentOptions.DataFileFormat = 0
             PumpUntil(Function() f.ReadDataToolStripMenuItem.Enabled, "notepad read")
@@ -171,14 +173,11 @@ Public Class LoggerMenuJobsTests
                                                      d.ReadButton.PerformClick()
                                                  End Sub)
             f.ReadDataToolStripMenuItem.PerformClick()
-            Note("J09 status: " & status & " channels " & channels & " dir " & dir)
             Assert.StartsWith("Saved", status)
             Dim files = Directory.GetFiles(dir, "*.dat")
             Assert.Equal(channels, files.Length)
-            For Each fl In files
-                Note("J09 " & fl & " " & New FileInfo(fl).Length)
-                Assert.True(New FileInfo(fl).Length > 0)
-            Next
+            ' The file holds all the data bytes of the simulator's dump (its size less the "000").
+            Assert.Equal(CInt(CUShort(SimField("BinaryDumpSize"))) - 3, CInt(New FileInfo(files.Single(Function(x) x.EndsWith("_Ch1.dat"))).Length))
         Finally
             EndTest(f)
         End Try
@@ -199,7 +198,6 @@ Public Class LoggerMenuJobsTests
                                                                                                                                                     d.Close()
                                                                                                                                                 End Sub))
             f.ViewLogsToolStripMenuItem.PerformClick()
-            Note("J10 names=" & names & " text=" & text)
             Assert.Contains("Modem log", names)
             Assert.False(String.IsNullOrEmpty(text))
         Finally
@@ -215,15 +213,15 @@ Public Class LoggerMenuJobsTests
         Try
             UseSimulator(f, "C440")
             ConnectToSimulator(f)
-            Note("J11 enabled=" & f.ViewLastNonRegToolStripMenuItem.Enabled & " visible=" & f.ViewLastNonRegToolStripMenuItem.Available)
             Dim text As String = Nothing
             WhenDialogOpens(Of ViewLastNonRegForm)(Sub(d) WhenTrue(Function() d.StatusLabel.Text = "", Sub()
                                                                                                          text = d.InfoTextBox.Text
                                                                                                          d.Close()
                                                                                                      End Sub))
+            ' No version in the logger version table has LastGSMNonRegister, so the menu is never enabled;
+            ' the item is enabled here to run the job against the simulated C440.
             f.ViewLastNonRegToolStripMenuItem.Enabled = True
             f.ViewLastNonRegToolStripMenuItem.PerformClick()
-            Note("J11 text=" & text)
             Assert.False(String.IsNullOrEmpty(text))
         Finally
             EndTest(f)
@@ -250,9 +248,7 @@ Public Class LoggerMenuJobsTests
                                                                                                                    Next
                                                                                                                    d.Close()
                                                                                                                End Sub))
-            Note("J12 enabled=" & f.ViewAlarmsRxToolStripMenuItem.Enabled & " modem=" & f.ModemToolStripMenuItem.Enabled)
             InvokeClick(f.LowPoint1Label)
-            Note("J12 rows=" & String.Join("|", rows))
             Assert.Contains("044C " & msg, rows)
         Finally
             EndTest(f)
@@ -283,7 +279,6 @@ Public Class LoggerMenuJobsTests
             PumpUntil(Function() info IsNot Nothing AndAlso Queues.CQRequests.Count = 0, "burst written")
             Pump(20)
             Dim m = Simulator_C4.Simu_Memory
-            Note("J14 666=" & m(666) & " 692=" & m(692) & " 693=" & m(693) & " 694=" & m(694))
             Assert.Equal(CByte(4), m(692))
             Assert.Equal(CByte(7), m(693))
             Assert.Equal(CByte(&HFF), m(694))
@@ -311,7 +306,6 @@ Public Class LoggerMenuJobsTests
             f.NewBatteryToolStripMenuItem.PerformClick()
             PumpUntil(Function() Queues.CQRequests.Count = 0, "battery written")
             Pump(20)
-            Note("J18 label=" & intlabel & " mem=" & Simulator_C4.Simu_Memory(2789))
             Assert.Contains("Discharged", intlabel)
             Assert.Equal(0, Simulator_C4.Simu_Memory(2789) And &H60)
         Finally
@@ -336,18 +330,17 @@ Public Class LoggerMenuJobsTests
             cfg.SetMemory(addr, newvalue)
             Dim dir As String = Options.SessionConfigFileDir
             Directory.CreateDirectory(dir)
-            Dim file As String = Path.Combine(dir, "TESTSITE.CFG")
+            Dim file As String = Path.Combine(dir, "testsite.cfg")
             Assert.True(cfg.SaveToFile(file, True))
             Dim info As String = Nothing
             WhenDialogOpens(Of ConfigureForm_C4)(Sub(d)
-                                                      d.FilesListBox.SelectedItem = "TESTSITE.CFG"
+                                                      d.FilesListBox.SelectedItem = "testsite.cfg"
                                                       info = d.InfoTextBox.Text
                                                       If Not d.LoadButton.Enabled Then d.Close() : Return
                                                       WhenMessageBoxOpens(DialogResult.OK)
                                                       d.LoadButton.PerformClick()
                                                   End Sub)
             f.LoadConfigFileToolStripMenuItem.PerformClick()
-            Note("J20 info=" & info)
             Assert.DoesNotContain("another type", info)
             PumpUntil(Function() Comms.LoggerAttached AndAlso f.MainTabControl.TabPages.Contains(f.C4_GeneralTab), "logged on again")
             Assert.Equal(newvalue, Simulator_C4.Simu_Memory(addr))
@@ -364,13 +357,11 @@ Public Class LoggerMenuJobsTests
         Try
             UseSimulator(f, "C440", Logger_C4_Protocol.C4S_EXP.REGULO)
             ConnectToSimulator(f)
-            Note("J24 enabled=" & f.CelloReguloToolStripMenuItem.Enabled & " 5059=" & Simulator_C4.Simu_Memory(&H5059) & " 505A=" & Simulator_C4.Simu_Memory(&H505A))
             Dim seen As String = Nothing
             WhenMessageBoxOpens(DialogResult.OK, Sub(t) seen = t)
             Form1a.RequestClose = False
             f.CelloReguloToolStripMenuItem.PerformClick()
             PumpUntil(Function() Not Comms.LoggerAttached, "session ended")
-            Note("J24 msg=" & seen & " 505A=" & Simulator_C4.Simu_Memory(&H505A))
             Assert.Equal(1, Simulator_C4.Simu_Memory(&H505A) And 1)
             Assert.StartsWith("R", Simulator_C4.Simu_GetVirtualVersion(1))
         Finally
@@ -418,7 +409,6 @@ Public Class LoggerMenuJobsTests
                                                     d.SendButton.PerformClick()
                                                 End Sub)
             f.LicenceKeyToolStripMenuItem.PerformClick()
-            Note("J26 result=" & result)
             Assert.Contains("not valid", result)
             Assert.True(Comms.LoggerAttached)
         Finally
@@ -443,7 +433,6 @@ Public Class LoggerMenuJobsTests
                                                   d.Close()
                                               End Sub)
             f.FeaturesToolStripMenuItem.PerformClick()
-            Note("J28 head=" & head)
             Assert.StartsWith("Cello C440", head)
             Assert.Equal("Yes", rows("GSMModem"))
             Assert.Equal("Yes", rows("LicenceKey"))
@@ -536,7 +525,4 @@ Public Class LoggerMenuJobsTests
         tm.Start()
     End Sub
 
-    Private Shared Sub Note(s As String)
-        IO.File.AppendAllText("/tmp/tlogger/notes.txt", s & vbLf)
-    End Sub
 End Class

@@ -347,6 +347,49 @@ Public Class N4JobsTests
         End Try
     End Sub
 
+    ' ---------- Rules the N4 jobs rest on ----------
+
+    ''' <summary>Start is refused while data is present: after Stop only Clear data is offered, and clearing re-enables Start.</summary>
+    <Fact>
+    Public Sub StopThenStartNeedsTheDataClearedFirst()
+        Dim f = StartN4()
+        Try
+            ShowTab(f, f.N4_GeneralTab)
+            f.N4_StartStopButton.PerformClick()
+            PumpUntil(Function() Not Comms.Logging AndAlso f.N4_ClearDataButton.Enabled, "stopped, data left")
+            Assert.False(f.N4_StartStopButton.Enabled)
+            PumpUntilState(0, Function(t) t(22) = 0, "logger stopped")
+            f.N4_ClearDataButton.PerformClick()
+            PumpUntil(Function() f.N4_StartStopButton.Enabled AndAlso Not f.N4_ClearDataButton.Enabled, "data cleared")
+            PumpUntilState(1, Function(t) t(10) * 256 + t(11) = 38, "records cleared")
+        Finally
+            EndN4(f)
+        End Try
+    End Sub
+
+    ''' <summary>Load CFG/N4C while logging: answering Yes stops the N4 logger before the file dialog opens.</summary>
+    <Fact>
+    Public Sub LoadConfigWhileLoggingStopsTheLoggerFirst()
+        Dim f = StartN4()
+        Try
+            Options.CurrentOptions.ConfigFileDir = Dir
+            Options.SessionConfigFileDir = Dir
+            Dim seen As String = Nothing, stopped As Boolean
+            WhenMessageBoxOpens(DialogResult.Yes, Sub(t) seen = t)
+            WhenDialogOpens(Of ConfigureForm_N4)(
+                Sub(d) WhenTrue(Function() StateTable(0)(22) = 0,
+                                Sub()
+                                    stopped = Not Comms.Logging AndAlso StateTable(0)(22) = 0
+                                    d.Close()
+                                End Sub))
+            f.LoadConfigFileToolStripMenuItem.PerformClick()
+            Assert.Contains("cannot be configured while it is logging", seen)
+            Assert.True(stopped)
+        Finally
+            EndN4(f)
+        End Try
+    End Sub
+
     ' ---------- stand-in and session ----------
 
     Private Dir As String
@@ -365,7 +408,7 @@ Public Class N4JobsTests
         SocatProc = Process.Start(New ProcessStartInfo("socat", $"pty,raw,echo=0,link={Dir}/pc pty,raw,echo=0,link={Dir}/dev") With {.UseShellExecute = False})
         PumpUntil(Function() File.Exists(Dir & "/pc") AndAlso File.Exists(Dir & "/dev"), "pty links")
         Dim script = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/N4Logger/n4logger.py"))
-        N4Proc = Process.Start(New ProcessStartInfo("sh", $"-c 'exec python3 ""{script}"" {Dir}/dev --state {StateFile} -v {args} 2>>/tmp/tn4-debug.log'") With {.UseShellExecute = False})
+        N4Proc = Process.Start(New ProcessStartInfo("python3", $"""{script}"" {Dir}/dev --state {StateFile} {args}") With {.UseShellExecute = False})
     End Sub
 
     Private Sub StopStandIn()
@@ -415,8 +458,9 @@ Public Class N4JobsTests
     End Sub
 
     Private Shared Sub ShowTab(f As Form1, tab As TabPage)
+        If f.MainTabControl.SelectedTab Is tab Then f.MainTabControl.SelectedIndex = If(f.MainTabControl.SelectedIndex = 0, 1, 0)
         f.MainTabControl.SelectedTab = tab
-        PumpUntil(Function() tab.Visible, tab.Name & " shown")
+        PumpUntil(Function() tab.Visible, tab.Name & " shown (" & f.MainTabControl.Visible & ", " & f.MainTabControl.SelectedTab.Name & ")")
     End Sub
 
     Private Shared Sub UpdateMenus(f As Form1)

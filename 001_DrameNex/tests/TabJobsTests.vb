@@ -203,7 +203,7 @@ Public Class TabJobsTests
         Dim f = StartMainWindow()
         Try
             SetSimulator(f, "C401")
-            RunSimulatorWithNotepad(f, TestNotepad)
+            RunSimulatorWithNotepad(f, "TEST SITE", "Site name:\ABC\Job:\J1", "Flow\", "\")
             ConnectToSimulator(f)
             ShowTab(f, f.C4_GeneralTab)
             Assert.Equal("51.500000", f.LatitudeLabel.Text)
@@ -211,7 +211,7 @@ Public Class TabJobsTests
             f.RecordGPSLocButton.PerformClick()
             Assert.True(f.NpSaveButton.Visible)
             f.NpSaveButton.PerformClick()
-            PumpUntil(Function() SimulatorNotepad().Contains("GPS LOC:\51.500000 -0.125000"), "GPS LOC saved to the logger")
+            PumpUntil(Function() SimulatorNotepad().Contains("Site name:\ABC\Job:\J1\?GPS LOC:\51.500000 -0.125000"), "GPS LOC saved to the logger")
 
             Options.CurrentOptions.ShowMapURL = IO.Path.Combine(dir, "map_%LT_%LN")
             f.ShowMapButton.PerformClick()
@@ -222,6 +222,7 @@ Public Class TabJobsTests
             Options.SaveOptions(Options.SaveOptionsMasks.Misc)
             Environment.SetEnvironmentVariable("DRAMENEX_LOCATION", Nothing)
             CloseAndResetSimulator(f)
+            IO.Directory.Delete(dir, True)
         End Try
     End Sub
 
@@ -374,17 +375,23 @@ Public Class TabJobsTests
             ShowTab(f, f.C4_PressureControlTab)
             Dim cntflg = Logger_C4_Protocol.CNTFLG
             Assert.Equal(0, Simulator_C4.Simu_Memory(cntflg) And &H80)
-            PumpUntil(Function() f.C4_StartStopControlButton.Enabled, "Start control offered")
+            PumpUntil(Function() f.C4_ControlStatusLabel.Text = "STANDBY" AndAlso f.C4_StartStopControlButton.Enabled, "Start Control offered")
             f.C4_StartStopControlButton.PerformClick()
             PumpUntil(Function() (Simulator_C4.Simu_Memory(cntflg) And &H80) <> 0, "controlling")
-            PumpUntil(Function() f.C4_StartStopControlButton.Enabled, "Stop control offered")
+            PumpUntil(Function() f.C4_StartStopControlButton.Text = "Stop Control" AndAlso f.C4_StartStopControlButton.Enabled, "Stop Control offered")
             f.C4_StartStopControlButton.PerformClick()
             PumpUntil(Function() (Simulator_C4.Simu_Memory(cntflg) And &H80) = 0, "control stopped")
 
-            f.ReservoirFullScaleComboBox.Text = "25"
+            f.C4_PresConTabControl.SelectedTab = f.C4_PresCon_SettingsTab
+            f.C4_AdvancedSettingsCheckBox.Checked = True
+            With f.ReservoirFullScaleComboBox
+                .SelectedIndex = If(.SelectedIndex = 1, 2, 1)
+            End With
+            Dim fs = f.ReservoirFullScaleComboBox.Text
+            Assert.NotEqual(savedFS, fs)
             Assert.True(f.SaveFSButton.Enabled)
             f.SaveFSButton.PerformClick()
-            Assert.Equal("25", Options.CurrentOptions.ReservoirFullScale)
+            Assert.Equal(fs, Options.CurrentOptions.ReservoirFullScale)
             Assert.False(f.SaveFSButton.Enabled)
         Finally
             Options.CurrentOptions.ReservoirFullScale = savedFS

@@ -353,6 +353,7 @@ Public Class TerminalJobsTests
                                                                      bands.Add(c.ToString)
                                                                  Next
                                                                  d.Bands4GCheckedListBox.SetItemChecked(d.Bands4GCheckedListBox.Items.Count - 1, False)
+                                                                 WhenMessageBoxOpens(DialogResult.No) ' "Restart now?"
                                                                  d.OK_Button.PerformClick()
                                                              End Sub)
             t.AccessTechnologyAndBandsToolStripMenuItem.PerformClick()

@@ -27,6 +27,7 @@ Friend Module TestSupport
 
     ''' <summary>Starts Form1 with the given Options1 bits (user options, not licensed ones).</summary>
     Friend Function StartMainWindow(Optional options1 As Integer = Options.Options1.SimuMenu Or Options.Options1.DiagMenu) As Form1
+        WatchUnansweredMessageBoxes(True)
         Dim f As New Form1
         f.Show()
         Pump(5)
@@ -56,6 +57,7 @@ Friend Module TestSupport
         f.Dispose()
         Form1a.RequestClose = False
         Form1a.FormInUse = False
+        WatchUnansweredMessageBoxes(False)
         If Simulator_C4.Simu_Running Then Simulator_C4.Simu_Running = False
     End Sub
 End Module

@@ -230,6 +230,21 @@ Public Class ToolsJobsTests
     End Sub
     Private Shared DialogFault As Exception
 
+    ''' <summary>Simulator > Settings: picks the simulated logger version and expansion board (OK rebuilds the simulator).</summary>
+    Private Shared Sub SetSimulator(f As Form1, version As String, exp As Logger_C4_Protocol.C4S_EXP)
+        If Comms.LoggerAttached Then
+            f.DisconnectToolStripMenuItem.PerformClick()
+            PumpUntil(Function() Not Comms.LoggerAttached, "disconnected")
+        End If
+        WhenOpens(Of SimulatorSettingsForm)(Sub(d)
+                                                     d.VersionTextBox.Text = version
+                                                     d.ExpansionComboBox.SelectedItem = exp.ToString
+                                                     d.OK_Button.PerformClick()
+                                                 End Sub)
+        f.SimulatorSettingsToolStripMenuItem.PerformClick()
+        ThrowDialogFault()
+    End Sub
+
     ''' <summary>A mouse click on a control that has no PerformClick (picture boxes, labels).</summary>
     Private Shared Sub ClickOn(c As Control)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
@@ -239,8 +254,13 @@ Public Class ToolsJobsTests
     Private Shared Sub WhenOpens(Of T As Form)(act As Action(Of T))
         DialogFault = Nothing
         WhenDialogOpens(Of T)(Sub(d)
+                                  ' under Mono a dialog can show before its Load has run: wait for it
+                                  Dim loaded = GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                  If loaded IsNot Nothing AndAlso Not CBool(loaded.GetValue(d)) Then
+                                      WhenOpens(act)
+                                      Return
+                                  End If
                                   Try
-                                      Pump(5)   ' under Mono the dialog can show before its Load has run
                                       act(d)
                                   Catch ex As Exception
                                       If DialogFault Is Nothing Then DialogFault = ex
@@ -270,14 +290,20 @@ Public Class ToolsJobsTests
     <Fact>
     Public Sub J19_ConfigureEditEnablesAChannelAndWritesTitleAndNotesToTheLogger()
         Dim f = StartMainWindow()
+        Dim version = Options.CurrentOptions.SimuVersion, exp = Options.CurrentOptions.SimuExpansion
         Try
+            SetSimulator(f, "C401", Logger_C4_Protocol.C4S_EXP.NONE)
             ConnectToSimulator(f)
             License(f, Options.Options2.ConfigureEdit)
             PumpUntil(Function() f.ConfigureEditToolStripMenuItem.Enabled, "notepad read")
             Dim wasLogged = Form1a.Scaling(0).IsLogged
+            Dim ch1 As String = Nothing, said As String = Nothing
             WhenOpens(Of ConfigureEditForm)(Sub(d)
                                                d.TitleTextBox.Text = "Reservoir outlet"
+                                               WhenMessageBoxOpens(DialogResult.OK, Sub(t) said = t)
                                                d.Ch1_EnableLoggingCheckBox.Checked = True
+                                               d.Ch1_RateComboBox.SelectedIndex = d.Ch1_RateComboBox.Items.Count - 1
+                                               ch1 = d.Ch1_TypeComboBox.Text & "|" & d.Ch1_RateComboBox.Text
                                                ' N: the notes (information pairs) opened from the form
                                                WhenOpens(Of EditNotepadForm)(Sub(n)
                                                                                 n.PlusButton.PerformClick()
@@ -286,7 +312,7 @@ Public Class ToolsJobsTests
                                                                                 n.OKButton.PerformClick()
                                                                             End Sub)
                                                ClickOn(d.GeneralSettingsPictureBox)
-                                               d.SaveButton.PerformClick()
+                                               If d.SaveButton.Enabled Then d.SaveButton.PerformClick() Else d.CancelButton1.PerformClick()
                                            End Sub)
             f.ConfigureEditToolStripMenuItem.PerformClick()
             ThrowDialogFault()
@@ -294,10 +320,53 @@ Public Class ToolsJobsTests
             Dim np = SimulatorNotepad()
             Assert.StartsWith("Reservoir outlet" & vbCr, np)
             Assert.Contains("North", np)
-            Assert.NotEqual(0, Simulator_C4.Simu_Memory(&H50) And &HF)   ' channel 1 has a logging type
+            Assert.True((Simulator_C4.Simu_Memory(&H50) And &HF) <> 0, "channel 1 has a logging type: " & ch1 & " C4 " & Logger_C4_Protocol.C4_Memory(&H50) & " said " & said)
             ' the program logs on again and reads the new set-up
             PumpUntil(Function() Comms.LoggerAttached AndAlso Form1a.Scaling(0).IsLogged, "logged on again with channel 1 logging")
         Finally
+            SetSimulator(f, version, exp)
+            CloseMainWindow(f)
+        End Try
+    End Sub
+    <Fact>
+    Public Sub J19_ControlOutputsAndRs485OpenedFromConfigureEditAreSavedToTheLogger()
+        Dim f = StartMainWindow()
+        Dim version = Options.CurrentOptions.SimuVersion, exp = Options.CurrentOptions.SimuExpansion
+        Try
+            SetSimulator(f, "C440", Logger_C4_Protocol.C4S_EXP.RS485_MODBUS)
+            ConnectToSimulator(f)
+            License(f, Options.Options2.ConfigureEdit)
+            PumpUntil(Function() f.ConfigureEditToolStripMenuItem.Enabled, "notepad read")
+            Dim warmup = Simulator_C4.Simu_Memory(108)
+            Dim seen As String = ""
+            WhenOpens(Of ConfigureEditForm)(Sub(d)
+                                               ClickOn(d.Ch1_SettingsPictureBox)   ' channel 1 settings menu
+                                               Pump(2)
+                                               ' C: control outputs, sensor warm-up of output 1
+                                               WhenOpens(Of ControlOutputsForm)(Sub(c)
+                                                                                   c.SampleWarmUp1NUD.Value = If(c.SampleWarmUp1NUD.Value = c.SampleWarmUp1NUD.Maximum, c.SampleWarmUp1NUD.Minimum, c.SampleWarmUp1NUD.Maximum)
+                                                                                   seen &= "C"
+                                                                                   c.OKButton.PerformClick()
+                                                                               End Sub)
+                                               d.ControlOutputsToolStripMenuItem.PerformClick()
+                                               ' R: RS-485 / MODBUS, slave ID of MODBUS channel 1
+                                               WhenOpens(Of RS485_MODBUS_Form)(Sub(r)
+                                                                                  r.Sensor1ComboBox.SelectedIndex = 1   ' a sensor on MODBUS channel 1
+                                                                                  r.ID1TextBox.Text = "17"
+                                                                                  seen &= "R" & r.ID1TextBox.Enabled
+                                                                                  r.OKButton.PerformClick()
+                                                                              End Sub)
+                                               d.RS485MODBUSToolStripMenuItem.PerformClick()
+                                               d.SettingsContextMenuStrip.Close()
+                                               If d.SaveButton.Enabled Then d.SaveButton.PerformClick() Else d.CancelButton1.PerformClick()
+                                           End Sub)
+            f.ConfigureEditToolStripMenuItem.PerformClick()
+            ThrowDialogFault()
+            Assert.StartsWith("CR", seen)
+            Assert.NotEqual(warmup, Simulator_C4.Simu_Memory(108))
+            Assert.Equal(17, CInt(Simulator_C4.Simu_Memory(278)))
+        Finally
+            SetSimulator(f, version, exp)
             CloseMainWindow(f)
         End Try
     End Sub
