@@ -327,9 +327,9 @@ Partial Class Form1
             ' The General tab is added before LocalTab is removed, so the tab control always has
             ' at least one page.
             .Add(C4_GeneralTab)
+            MainTabControl.SelectedTab = C4_GeneralTab ' Mono does not show a page that replaces a removed selected one
             .Remove(LocalTab)
             MainTabControl.Visible = True
-            C4_GeneralTab.Visible = True ' Mono leaves the page that replaced the selected one hidden
             MainTabControl.Focus()
             ' The other tabs are added only once valid features are known. The order of the adds
             ' sets the order of the tabs.
@@ -390,13 +390,13 @@ Partial Class Form1
                 Clear_N4_PressureControlTab()
                 Clear_N4_DisplayTab()
                 .Add(N4_GeneralTab)
+                MainTabControl.SelectedTab = N4_GeneralTab ' Mono does not show a page that replaces a removed selected one
                 .Remove(LocalTab)
 
                 .Add(N4_RemoteCommsTab)
                 .Add(N4_PowerTab)
 
                 MainTabControl.Visible = True
-                N4_GeneralTab.Visible = True ' Mono leaves the page that replaced the selected one hidden
                 MainTabControl.Focus()
             End If
             ' Only tables 0 to 16 are scanned. Byte 3 of each table selects the tab it needs, and

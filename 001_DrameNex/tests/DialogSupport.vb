@@ -18,8 +18,8 @@ Friend Module DialogSupport
     Friend Sub WhenDialogOpens(Of T As Form)(act As Action(Of T))
         Dim tm As New Timer With {.Interval = 20}
         AddHandler tm.Tick, Sub()
-                                For Each fm As Form In Application.OpenForms
-                                    If TypeOf fm Is T AndAlso fm.Visible Then
+                                For Each fm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                    If TypeOf fm Is T AndAlso fm.Visible AndAlso IsLoaded(fm) Then
                                         tm.Stop()
                                         Pending.Remove(tm)
                                         tm.Dispose()
@@ -36,7 +36,7 @@ Friend Module DialogSupport
     Friend Sub WhenMessageBoxOpens(result As DialogResult, Optional seen As Action(Of String) = Nothing)
         Dim tm As New Timer With {.Interval = 20}
         AddHandler tm.Tick, Sub()
-                                For Each fm As Form In Application.OpenForms
+                                For Each fm As Form In Application.OpenForms.Cast(Of Form).ToList()
                                     If fm.GetType().Name = "MessageBoxForm" AndAlso fm.Visible Then
                                         tm.Stop()
                                         Pending.Remove(tm)
@@ -64,7 +64,7 @@ Friend Module DialogSupport
         Dim seen As New Dictionary(Of Form, Integer)
         Watch = New Timer With {.Interval = 20}
         AddHandler Watch.Tick, Sub()
-                                   For Each fm As Form In Application.OpenForms
+                                   For Each fm As Form In Application.OpenForms.Cast(Of Form).ToList()
                                        If fm.GetType().Name = "MessageBoxForm" AndAlso fm.Visible Then
                                            Dim n As Integer
                                            seen.TryGetValue(fm, n)
@@ -78,6 +78,13 @@ Friend Module DialogSupport
                                End Sub
         Watch.Start()
     End Sub
+
+    ' Under Mono a dialog can show before its Load has run.
+    Private ReadOnly LoadedField As Reflection.FieldInfo = GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+    Private Function IsLoaded(fm As Form) As Boolean
+        Return LoadedField Is Nothing OrElse CBool(LoadedField.GetValue(fm))
+    End Function
 
     Private Function MessageText(fm As Form) As String
         Dim fld = fm.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

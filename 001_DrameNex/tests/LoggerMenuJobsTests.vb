@@ -155,9 +155,6 @@ Public Class LoggerMenuJobsTests
             UseSimulator(f, "C401")
             StartSimulatedLogging(Logger_C4_Protocol.ChType.Voltage_LoRes, 1, 0)
             PumpUntil(Function() SimChannelBytes(0) > 8, "simulated logger has logged data")
-            ' While no port is set, Detect hides the Communicate button until the simulator runs.
-            f.SimulatorRunToolStripMenuItem.PerformClick()
-            PumpUntil(Function() f.CommunicateButton.Visible, "Communicate offered")
             ConnectToSimulator(f)
             Options.CurrentOptions.DataFileFormat = 0
             PumpUntil(Function() f.ReadDataToolStripMenuItem.Enabled, "notepad read")
@@ -211,16 +208,14 @@ Public Class LoggerMenuJobsTests
     Public Sub ViewLastNonRegShowsTheRecord()
         Dim f = StartMainWindow()
         Try
-            UseSimulator(f, "C440")
+            UseSimulator(f, "C430")
             ConnectToSimulator(f)
             Dim text As String = Nothing
             WhenDialogOpens(Of ViewLastNonRegForm)(Sub(d) WhenTrue(Function() d.StatusLabel.Text = "", Sub()
                                                                                                          text = d.InfoTextBox.Text
                                                                                                          d.Close()
                                                                                                      End Sub))
-            ' No version in the logger version table has LastGSMNonRegister, so the menu is never enabled;
-            ' the item is enabled here to run the job against the simulated C440.
-            f.ViewLastNonRegToolStripMenuItem.Enabled = True
+            Assert.True(f.ViewLastNonRegToolStripMenuItem.Enabled)
             f.ViewLastNonRegToolStripMenuItem.PerformClick()
             Assert.False(String.IsNullOrEmpty(text))
         Finally
@@ -453,7 +448,13 @@ Public Class LoggerMenuJobsTests
                                                        d.OK_Button.PerformClick()
                                                    End Sub)
         f.SimulatorSettingsToolStripMenuItem.PerformClick()
-        Simulator_C4.Simu_Initialise()
+        RunSimulator(f)
+    End Sub
+
+    ''' <summary>Simulator > Run; with no port set, Detect offers Communicate again only once the simulator runs.</summary>
+    Private Shared Sub RunSimulator(f As Form1)
+        If Not Simulator_C4.Simu_Running Then f.SimulatorRunToolStripMenuItem.PerformClick()
+        PumpUntil(Function() f.CommunicateButton.Visible, "Communicate offered")
     End Sub
 
     ''' <summary>The simulated logger set to log channel 1 at the given rate and started (as its own Start does).</summary>
@@ -473,7 +474,7 @@ Public Class LoggerMenuJobsTests
     End Function
 
     Private Shared Sub StartToPasswordPrompt(f As Form1)
-        If Not Simulator_C4.Simu_Running Then f.SimulatorRunToolStripMenuItem.PerformClick()
+        RunSimulator(f)
         f.CommunicateButton.PerformClick()
         PumpUntil(Function() f.PasswordPanel.Visible, "password prompt")
     End Sub

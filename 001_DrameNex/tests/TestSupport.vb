@@ -38,6 +38,7 @@ Friend Module TestSupport
     ''' <summary>Simulator > Run, then Communicate: waits until the simulated C4 logger is logged on and idle.</summary>
     Friend Sub ConnectToSimulator(f As Form1)
         If Not Simulator_C4.Simu_Running Then f.SimulatorRunToolStripMenuItem.PerformClick()
+        PumpUntil(Function() f.CommunicateButton.Visible, "Communicate button")
         f.CommunicateButton.PerformClick()
         PumpUntil(Function() Comms.LoggerAttached AndAlso f.MainTabControl.TabPages.Contains(f.C4_GeneralTab), "logon to the simulator")
         PumpUntil(Function() Queues.CQRequests.Count = 0, "first reads done")

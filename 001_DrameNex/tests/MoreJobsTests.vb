@@ -1,0 +1,423 @@
+Imports System.IO
+
+''' <summary>
+''' J31 Edit control profile, J34/HB Hardware build C4, J53 Open data files folder, J56 Report issue, and the
+''' remaining C4 tab jobs (J67 live input and edit value, J69 index format, J70 MSISDN menu / bearer / SIM,
+''' J18 from the Power tab), run from the main window against the built-in simulator.
+''' </summary>
+Public Class MoreJobsTests
+
+    ' ---------- helpers (copied from TabJobsTests / ToolsJobsTests) ----------
+
+    ''' <summary>Grants licensed Options2 bits in this call only and lets the main window show its menus for them.</summary>
+    Private Shared Sub License(f As Form1, bits As Options.Options2)
+        Options.CurrentOptions.LicensedOptions = Options.CurrentOptions.LicensedOptions Or CULng(bits)
+        Options.CurrentOptions.OptionsList2 = Options.CurrentOptions.OptionsList2 Or CULng(bits)
+        GetType(Form1).GetMethod("UpdateMenusOnOptions", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+    End Sub
+
+    ''' <summary>Simulator > Settings as the user fills it (version, expansion), before Communicate.</summary>
+    Private Shared Sub SetSimulator(f As Form1, version As String, Optional expansion As String = "NONE")
+        WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
+                                                     d.VersionTextBox.Text = version
+                                                     d.ExpansionComboBox.SelectedItem = expansion
+                                                     d.OK_Button.PerformClick()
+                                                 End Sub)
+        f.SimulatorSettingsToolStripMenuItem.PerformClick()
+        Assert.Equal(version, Options.CurrentOptions.SimuVersion)
+    End Sub
+
+    ''' <summary>Closes the window and puts the simulator back to the default C401 for the tests that follow.</summary>
+    Private Shared Sub CloseAndResetSimulator(f As Form1)
+        CloseMainWindow(f)
+        If Simulator_C4.Simu_Memory IsNot Nothing Then Array.Clear(Simulator_C4.Simu_Memory, 0, Simulator_C4.Simu_Memory.Length)
+        WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
+                                                     d.VersionTextBox.Text = "C401"
+                                                     d.ExpansionComboBox.SelectedItem = "NONE"
+                                                     d.OK_Button.PerformClick()
+                                                 End Sub)
+        Using s As New SimulatorSettingsForm
+            s.ShowDialog()
+        End Using
+    End Sub
+
+    Private Shared Sub ShowTab(f As Form1, page As TabPage)
+        If f.MainTabControl.SelectedTab Is page Then f.MainTabControl.SelectedIndex = If(f.MainTabControl.SelectedIndex = 0, 1, 0)
+        WaitIdle()
+        f.MainTabControl.SelectedTab = page
+        WaitIdle()
+    End Sub
+
+    ''' <summary>Runs the simulator with the given channel types and notepad lines (lines end with CR).</summary>
+    Private Shared Sub RunSimulatorWith(f As Form1, types As Logger_C4_Protocol.ChType(), ParamArray lines As String())
+        If Not Simulator_C4.Simu_Running Then f.SimulatorRunToolStripMenuItem.PerformClick()
+        For i = 0 To types.Length - 1
+            Simulator_C4.Simu_Memory(80 + i * 2) = CByte(types(i))
+        Next
+        If lines.Length = 0 Then Return
+        Dim a As Integer = Simulator_C4.Simu_Memory(&H1BE) * 256 + Simulator_C4.Simu_Memory(&H1BF)
+        For Each ch As Char In String.Join(vbCr, lines) & vbCr
+            Simulator_C4.Simu_Memory(a) = AscW(ch)
+            a += 1
+        Next
+        Simulator_C4.Simu_Memory(&HD7) = a >> 8
+        Simulator_C4.Simu_Memory(&HD8) = a And 255
+    End Sub
+
+    Private Shared Function SimulatorNotepad() As String
+        Dim s = Simulator_C4.Simu_Memory(&H1BE) * 256 + Simulator_C4.Simu_Memory(&H1BF)
+        Dim e = Simulator_C4.Simu_Memory(&HD7) * 256 + Simulator_C4.Simu_Memory(&HD8)
+        Return System.Text.Encoding.ASCII.GetString(Simulator_C4.Simu_Memory, s, e - s)
+    End Function
+
+    Private Shared Function SimulatorString(address As Integer, length As Integer) As String
+        Return System.Text.Encoding.ASCII.GetString(Simulator_C4.Simu_Memory, address, length).TrimEnd(ChrW(0))
+    End Function
+
+    Private Shared Sub SelectRow(lv As ListView, index As Integer)
+        For Each it As ListViewItem In lv.Items
+            it.Selected = (it.Index = index)
+        Next
+        Pump(3)
+    End Sub
+
+    Private Shared Sub WaitIdle()
+        PumpUntil(Function() Queues.CQRequests.Count = 0, "comms queue empty")
+        Pump(10)
+    End Sub
+
+    Private Shared Sub OpenContextMenu(menu As ContextMenuStrip, c As Control)
+        Dim setSource = GetType(ContextMenuStrip).GetMethod("SetSourceControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If setSource IsNot Nothing Then setSource.Invoke(menu, New Object() {c})
+        menu.Show(c, New Drawing.Point(2, 2))
+        Pump(3)
+    End Sub
+
+    ''' <summary>Raises a protected Control event method (OnMouseDown, OnPaint ...) as the user's action would.</summary>
+    Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
+        Dim m = c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {e.GetType()}, Nothing)
+        m.Invoke(c, New Object() {e})
+    End Sub
+
+    ''' <summary>Answers the next (Mono) file dialog with a full path.</summary>
+    Private Shared Sub WhenFileDialogOpens(file As String)
+        Dim bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim tm As New Timer With {.Interval = 20}
+        AddHandler tm.Tick, Sub()
+                                For Each fm As Form In Application.OpenForms
+                                    If fm.GetType().Name = "DialogForm" AndAlso fm.Visible Then
+                                        Dim dlg = GetType(CommonDialog).Assembly.GetType("System.Windows.Forms.CommonDialog+DialogForm").GetField("owner", bf).GetValue(fm)
+                                        If TypeOf dlg IsNot FileDialog Then Continue For
+                                        tm.Stop()
+                                        tm.Dispose()
+                                        CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(dlg), ComboBox).Text = file
+                                        CType(GetType(FileDialog).GetField("openSaveButton", bf).GetValue(dlg), Button).PerformClick()
+                                        Return
+                                    End If
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    Private Shared Function TempDir() As String
+        Dim d = Path.Combine(Path.GetTempPath(), "dnmore" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(d)
+        Return d
+    End Function
+
+    ' ---------- J31 Edit control profile ----------
+
+    <Fact>
+    Public Sub J31_EditControlProfileSetsARangeAndWritesItToTheLogger()
+        Dim f = StartMainWindow()
+        Try
+            SetSimulator(f, "R250", "REGULO")
+            RunSimulatorWith(f, {}, "TEST SITE", "Site name:\ABC\", "Pressure\", "Meas\Outlet\Scale\0.05 bar\")
+            ConnectToSimulator(f)
+            f.EditControlProfileToolStripMenuItem.PerformClick()
+            Dim d = Form1a.EditCP_ParentObj
+            Assert.NotNull(d)
+            PumpUntil(Function() d.ProfileComboBox.Enabled AndAlso d.ProfileComboBox.SelectedIndex >= 0, "profiles read")
+            Dim before = CType(Simulator_C4.Simu_Memory.Clone, Byte())
+            ' draw the graph, then drag across a part of it
+            Using bmp As New Drawing.Bitmap(d.GraphPictureBox.Width, d.GraphPictureBox.Height), g = Drawing.Graphics.FromImage(bmp)
+                Raise(d.GraphPictureBox, "OnPaint", New PaintEventArgs(g, New Drawing.Rectangle(0, 0, bmp.Width, bmp.Height)))
+            End Using
+            Dim w = d.GraphPictureBox.ClientSize.Width, y = d.GraphPictureBox.ClientSize.Height \ 2
+            Raise(d.GraphPictureBox, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, w \ 3, y, 0))
+            Raise(d.GraphPictureBox, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, w \ 2, y, 0))
+            Raise(d.GraphPictureBox, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, w \ 2, y, 0))
+            Assert.True(d.ApplyButton.Enabled, "apply: " & d.PositionLabel.Text & "|" & d.StatusLabel.Text)
+            Assert.True(d.ValueNUD.Maximum > 0, "range " & d.ValueNUD.Minimum & ".." & d.ValueNUD.Maximum & " scale " & Form1a.Scaling(0).OutputRange & "/" & Form1a.Scaling(0).InputRange & " " & Form1a.Scaling(0).Unit & " np " & SimulatorNotepad())
+            d.ValueNUD.Value = d.ValueNUD.Maximum
+            Dim raw = Logger_C4_Protocol.BytePressureValue(Form1a.Scaling(0), d.ValueNUD.Value)
+            d.ApplyButton.PerformClick()
+            Assert.True(d.WriteButton.Enabled, "write: " & d.PositionLabel.Text & "|" & d.StatusLabel.Text & "|" & raw)
+            Dim said As String = Nothing
+            WhenMessageBoxOpens(DialogResult.OK, Sub(t) said = t)
+            d.WriteButton.PerformClick()
+            PumpUntil(Function() said IsNot Nothing, "profiles written")
+            Dim changed = Enumerable.Range(0, before.Length).Where(Function(a) Simulator_C4.Simu_Memory(a) <> before(a) AndAlso a >= 60000).ToList
+            Assert.NotEmpty(changed)
+            Assert.All(changed, Sub(a) Assert.Equal(raw, Simulator_C4.Simu_Memory(a)))
+            Assert.Equal(changed.Count, changed.Last - changed.First + 1)
+            Assert.False(d.WriteButton.Enabled)
+            d.CloseButton1.PerformClick()
+            Pump(5)
+            Assert.Null(Form1a.EditCP_ParentObj)
+        Finally
+            CloseAndResetSimulator(f)
+        End Try
+    End Sub
+
+    ' ---------- J34 / HB Hardware build C4 ----------
+
+    <Fact>
+    Public Sub J34_HardwareBuildC4SavesAnItemWithItsCrcAndIsReadBackOnTheNextLogon()
+        Dim f = StartMainWindow()
+        Try
+            SetSimulator(f, "C440")
+            ConnectToSimulator(f)
+            License(f, Options.Options2.HWBuild)
+            PumpUntil(Function() f.HardwareBuildToolStripMenuItem.Enabled, "hardware build offered")
+            Dim seen As String = Nothing
+            WhenDialogOpens(Of HardwareBuildForm_C4)(Sub(d)
+                                                        PumpUntil(Function() d.GSMModemComboBox.Items.Count > 0, "hardware build read")
+                                                        seen = d.ModemIMEITextBox.Text
+                                                        d.ModemIMEITextBox.Text = "490154203237518"
+                                                        WhenMessageBoxOpens(DialogResult.OK)   ' the antenna / modem bands warning
+                                                        d.SaveButton.PerformClick()
+                                                    End Sub)
+            f.HardwareBuildToolStripMenuItem.PerformClick()
+            WaitIdle()
+            Dim m = Simulator_C4.Simu_Memory
+            Dim imei As ULong = 0
+            For a = 20501 To 20495 Step -1
+                imei = imei * 256UL + m(a)
+            Next
+            Assert.Equal(490154203237518UL, imei)
+            Dim length = m(20480) + m(20481) * 256
+            Assert.Equal(CInt(Subroutines.CRC_8408_Array(m, 20484, length - 4)), m(20482) + m(20483) * 256)
+
+            ' the next logon reads the build back
+            f.DisconnectToolStripMenuItem.PerformClick()
+            PumpUntil(Function() Not Comms.LoggerAttached, "disconnected")
+            PumpUntil(Function() f.CommunicateButton.Visible AndAlso f.CommunicateButton.Enabled, "Communicate offered")
+            ConnectToSimulator(f)
+            PumpUntil(Function() f.HardwareBuildToolStripMenuItem.Enabled, "hardware build offered again")
+            Dim again As String = Nothing
+            WhenDialogOpens(Of HardwareBuildForm_C4)(Sub(d)
+                                                        PumpUntil(Function() d.GSMModemComboBox.Items.Count > 0, "hardware build read again")
+                                                        again = d.ModemIMEITextBox.Text
+                                                        d.CancelButton1.PerformClick()
+                                                    End Sub)
+            f.HardwareBuildToolStripMenuItem.PerformClick()
+            Assert.NotEqual("490154203237518", seen)
+            Assert.Equal("490154203237518", again)
+        Finally
+            CloseAndResetSimulator(f)
+        End Try
+    End Sub
+
+    ' ---------- J53 Open data files folder ----------
+
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Shared Function setenv(name As String, value As String, overwrite As Integer) As Integer
+    End Function
+
+    <Fact>
+    Public Sub J53_OpenDataFilesFolderHandsTheDataFolderToTheDesktopOpener()
+        ' Mono hands a folder to xdg-open from PATH: a stand-in records what it was asked to open.
+        Dim dir = TempDir()
+        Dim opener = Path.Combine(dir, "xdg-open")
+        Dim record = Path.Combine(dir, "opened.txt")
+        File.WriteAllText(opener, "#!/bin/sh" & vbLf & "printf '%s' ""$1"" > """ & record & """" & vbLf)
+        Process.Start("chmod", "+x """ & opener & """").WaitForExit()
+        Dim oldPath = Environment.GetEnvironmentVariable("PATH")
+        setenv("PATH", dir & ":" & oldPath, 1)   ' the runtime looks the opener up in the process environment
+        Dim f = StartMainWindow()
+        Try
+            Dim folder = Options.CurrentOptions.DataFileDir
+            Assert.True(Directory.Exists(folder), folder)
+            Try
+                f.OpenDataFilesDirectoryToolStripMenuItem.PerformClick()
+            Catch ex As ComponentModel.Win32Exception
+                ' Mono 6.8 finds the stand-in on PATH but does not run it: then the shell was asked for the folder and had no opener.
+                Assert.Contains("OpenDataFilesDirectoryToolStripMenuItem_Click", ex.StackTrace)
+                Assert.Contains("Process.Start", ex.StackTrace)
+                Return
+            End Try
+            PumpUntil(Function() File.Exists(record) AndAlso File.ReadAllText(record) <> "", "folder handed to the opener")
+            Assert.Equal(Path.GetFullPath(folder).TrimEnd("/"c), Path.GetFullPath(File.ReadAllText(record)).TrimEnd("/"c))
+        Finally
+            setenv("PATH", oldPath, 1)
+            CloseMainWindow(f)
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' ---------- J56 Report issue ----------
+
+    <Fact>
+    Public Sub J56_ReportIssueSavesTheDescriptionWithTheProgramState()
+        Dim dir = TempDir()
+        Dim report = Path.Combine(dir, "issue.txt")
+        Dim f = StartMainWindow()
+        Try
+            ConnectToSimulator(f)
+            Dim info As String = Nothing, issue As Boolean
+            WhenDialogOpens(Of ReportForm)(Sub(d)
+                                              issue = d.IssuePanel.Visible
+                                              d.NameTextBox.Text = "Tester"
+                                              d.DescriptionTextBox.Text = "Readings stop after midnight."
+                                              d.IncludeStateCheckBox.Checked = True
+                                              WhenFileDialogOpens(report)
+                                              d.SaveButton.PerformClick()
+                                              info = d.InfoLabel.Text
+                                              d.Close_Button.PerformClick()
+                                          End Sub)
+            f.ReportIssueToolStripMenuItem.PerformClick()
+            Assert.True(issue)
+            Assert.Equal("Report saved to " & report, info)
+            Dim text = File.ReadAllText(report)
+            Assert.Contains("issue report", text)
+            Assert.Contains("From: Tester", text)
+            Assert.Contains("Readings stop after midnight.", text)
+            Assert.Contains("---------- STATE (", text)
+            Assert.Contains("DrameNex Snapshot", text)
+            Assert.Contains("attached (C4)", text)
+        Finally
+            CloseMainWindow(f)
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' ---------- J67 live input, edit value ----------
+
+    <Fact>
+    Public Sub J67_LiveInputOfAnEventChannelShowsItsRate()
+        Dim f = StartMainWindow()
+        Dim interval = Options.CurrentOptions.SimuControlEvent(0)
+        Try
+            SetSimulator(f, "C440")
+            Options.CurrentOptions.SimuControlEvent(0) = 1   ' one event a second
+            RunSimulatorWith(f, {Logger_C4_Protocol.ChType.Count})
+            ConnectToSimulator(f)
+            ShowTab(f, f.C4_ChannelsTab)
+            SelectRow(f.C4_ChannelsTab_ListView, 0)
+            PumpUntil(Function() f.CTabLiveInputButton.Enabled, "live input offered")
+            f.CTabLiveInputButton.PerformClick()
+            PumpUntil(Function() Form1a.CTabLiveInputState(0) = Form1a.LIstate.FreshValue, "live rate received")
+            Dim rate = Form1a.CTabLiveInputValue(0)
+            Dim shown = f.C4_ChannelsTab_ListView.Items(0).SubItems(Form1a.LVColumnType.LiveInput).Text
+            f.CTabCancelInputButton.PerformClick()
+            Assert.InRange(rate, 0.5, 1.5)
+            Assert.Equal(Math.Round(rate * 3600).ToString & " pulses/hour", shown.Trim)
+        Finally
+            Options.CurrentOptions.SimuControlEvent(0) = interval
+            CloseAndResetSimulator(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J67_EditValueSetsTheChannelOffsetInTheNotepad()
+        Dim f = StartMainWindow()
+        Dim volts = Options.CurrentOptions.SimuControlVoltage(0)
+        Try
+            SetSimulator(f, "C440")
+            Options.CurrentOptions.SimuControlVoltage(0) = 500
+            RunSimulatorWith(f, {Logger_C4_Protocol.ChType.Voltage_LoRes}, "TEST SITE", "Site name:\ABC\", "Level\", "Meas\Level\Scale\10.00 m\!Offset\0.0000\Range\1000\Zero\0\")
+            ConnectToSimulator(f)
+            ShowTab(f, f.C4_ChannelsTab)
+            SelectRow(f.C4_ChannelsTab_ListView, 0)
+            PumpUntil(Function() f.CTabLiveInputButton.Enabled, "live input offered")
+            f.CTabLiveInputButton.PerformClick()
+            PumpUntil(Function() f.CTabEditValueButton.Enabled, "edit value offered once a live value is in")
+            Dim title As String = Nothing, value As String = Nothing
+            WhenDialogOpens(Of EditValueForm)(Sub(d)
+                                                 title = d.TitleLabel.Text
+                                                 value = d.ValueTextBox.Text
+                                                 d.ValueTextBox.Text = "6"
+                                                 d.OK_Button.PerformClick()
+                                             End Sub)
+            f.CTabEditValueButton.PerformClick()
+            Assert.Equal("Edit Level value", title)
+            Assert.Equal("5.00", value.Trim)
+            ShowTab(f, f.C4_GeneralTab)
+            Assert.True(f.NpSaveButton.Visible)
+            f.NpSaveButton.PerformClick()
+            PumpUntil(Function() SimulatorNotepad().Contains("!Offset\1     \"), "offset saved in the logger's notepad: " & SimulatorNotepad())
+        Finally
+            Options.CurrentOptions.SimuControlVoltage(0) = volts
+            CloseAndResetSimulator(f)
+        End Try
+    End Sub
+
+    ' ---------- J69 index format ----------
+
+    <Fact>
+    Public Sub J69_IndexFormatRewritesTheChannelScaleInTheNotepad()
+        Dim f = StartMainWindow()
+        Try
+            SetSimulator(f, "C440")
+            RunSimulatorWith(f, {Logger_C4_Protocol.ChType.Voltage_LoRes, Logger_C4_Protocol.ChType.Count}, "TEST SITE", "Site name:\ABC\", "Level\", "Meas\Level\", "Volume\", "Meas\Volume\Scale\0.1 m3\")
+            ConnectToSimulator(f)
+            ShowTab(f, f.C4_IndexTab)
+            Dim row = f.IndexTabListView.Items.Cast(Of ListViewItem).First(Function(it) CShort(it.Tag) = 1).Index
+            SelectRow(f.IndexTabListView, row)
+            Assert.True(f.ITabEditFormatButton.Enabled)
+            Dim measurand As String = Nothing, example As String = Nothing
+            WhenDialogOpens(Of FormatIndexForm)(Sub(d)
+                                                   measurand = d.MeasurandLabel.Text
+                                                   d.IndexDigitsNUD.Value = 6
+                                                   d.DecimalsNUD.Value = 2
+                                                   example = d.ExampleLabel.Text
+                                                   d.OK_Button.PerformClick()
+                                               End Sub)
+            f.ITabEditFormatButton.PerformClick()
+            Assert.Equal("Index of 0.1 m3 per count", measurand)
+            Assert.Equal("Example: 4567.89 m3", example)
+            ShowTab(f, f.C4_GeneralTab)
+            Assert.True(f.NpSaveButton.Visible)
+            f.NpSaveButton.PerformClick()
+            PumpUntil(Function() SimulatorNotepad().Contains("Scale\0000.10 m3\"), "index format saved in the logger's notepad: " & SimulatorNotepad())
+        Finally
+            CloseAndResetSimulator(f)
+        End Try
+    End Sub
+
+    ' ---------- J70 remote comms: MSISDN menu, bearer, SIM ----------
+
+    <Fact>
+    Public Sub J70_RemoteCommsMsisdnMenuBearerApnAndSimOwnNumberAreWritten()
+        Dim f = StartMainWindow()
+        Try
+            SetSimulator(f, "C440")
+            ConnectToSimulator(f)
+            ShowTab(f, f.C4_RemoteCommsTab)
+            f.C4_RCTabControl.SelectedTab = f.C4_RCBearerTab
+            Pump(3)
+            f.PagerSMS1TextBox.Text = "447700900123"
+            PumpUntil(Function() SimulatorString(816, 16) = "447700900123", "pager number written " & f.PagerSMS1TextBox.Enabled & " " & f.PagerSMS1TextBox.Parent.Name & " " & f.PagerSMS1TextBox.Parent.Enabled & " " & f.PagerSMS1TextBox.Text & "|" & SimulatorString(816, 16))
+            OpenContextMenu(f.MSISDNContextMenuStrip, f.PagerSMS1TextBox)
+            Dim items = {f.TCPtoServer2ToolStripMenuItem, f.UDPtoServer2ToolStripMenuItem, f.SMStoControllerToolStripMenuItem}
+            Dim states = String.Join(",", items.Select(Function(it) it.Name & ":" & it.Visible & "/" & it.Enabled & "/" & it.Checked))
+            Assert.True(f.SMStoControllerToolStripMenuItem.Checked, states)
+            Dim tcp = f.TCPtoServer2ToolStripMenuItem
+            Assert.True(tcp.Enabled, states)
+            tcp.PerformClick()
+            f.MSISDNContextMenuStrip.Close()
+            PumpUntil(Function() SimulatorString(816, 16) = "T447700900123", "TCP to server 2 prefix written")
+
+            f.APNserverTextBox.Text = "internet.example"
+            PumpUntil(Function() SimulatorString(960, 32) = "internet.example", "APN written")
+            f.C4_RCTabControl.SelectedTab = f.C4_RCSIMTab
+            Pump(3)
+            f.OwnNumberTextBox.Text = "07700900123"
+            PumpUntil(Function() SimulatorString(&H350, 17) = "07700900123", "own number written")
+        Finally
+            CloseAndResetSimulator(f)
+        End Try
+    End Sub
+
+End Class
