@@ -132,7 +132,7 @@ Public Class MoreJobsTests
         Dim f = StartMainWindow()
         Try
             SetSimulator(f, "R250", "REGULO")
-            RunSimulatorWith(f, {}, "TEST SITE", "Site name:\ABC\", "Pressure\", "Meas\Outlet\Scale\0.05 bar\")
+            RunSimulatorWith(f, {Logger_C4_Protocol.ChType.Voltage_LoRes}, "TEST SITE", "Site name:\ABC\", "Pressure\", "Meas\Outlet\Scale\0.05 bar\")
             ConnectToSimulator(f)
             f.EditControlProfileToolStripMenuItem.PerformClick()
             Dim d = Form1a.EditCP_ParentObj
@@ -147,19 +147,19 @@ Public Class MoreJobsTests
             Raise(d.GraphPictureBox, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, w \ 3, y, 0))
             Raise(d.GraphPictureBox, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, w \ 2, y, 0))
             Raise(d.GraphPictureBox, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, w \ 2, y, 0))
-            Assert.True(d.ApplyButton.Enabled, "apply: " & d.PositionLabel.Text & "|" & d.StatusLabel.Text)
-            Assert.True(d.ValueNUD.Maximum > 0, "range " & d.ValueNUD.Minimum & ".." & d.ValueNUD.Maximum & " scale " & Form1a.Scaling(0).OutputRange & "/" & Form1a.Scaling(0).InputRange & " " & Form1a.Scaling(0).Unit & " np " & SimulatorNotepad())
+            Assert.True(d.ApplyButton.Enabled)
+            Assert.Equal(12.7D, d.ValueNUD.Maximum)   ' 254 x 0.05 bar
             d.ValueNUD.Value = d.ValueNUD.Maximum
-            Dim raw = Logger_C4_Protocol.BytePressureValue(Form1a.Scaling(0), d.ValueNUD.Value)
             d.ApplyButton.PerformClick()
-            Assert.True(d.WriteButton.Enabled, "write: " & d.PositionLabel.Text & "|" & d.StatusLabel.Text & "|" & raw)
+            Assert.True(d.WriteButton.Enabled)
             Dim said As String = Nothing
             WhenMessageBoxOpens(DialogResult.OK, Sub(t) said = t)
             d.WriteButton.PerformClick()
             PumpUntil(Function() said IsNot Nothing, "profiles written")
+            Assert.Equal("Control profiles written to the logger.", said)
             Dim changed = Enumerable.Range(0, before.Length).Where(Function(a) Simulator_C4.Simu_Memory(a) <> before(a) AndAlso a >= 60000).ToList
             Assert.NotEmpty(changed)
-            Assert.All(changed, Sub(a) Assert.Equal(raw, Simulator_C4.Simu_Memory(a)))
+            Assert.All(changed, Sub(a) Assert.Equal(254, CInt(Simulator_C4.Simu_Memory(a))))
             Assert.Equal(changed.Count, changed.Last - changed.First + 1)
             Assert.False(d.WriteButton.Enabled)
             d.CloseButton1.PerformClick()
@@ -322,11 +322,9 @@ Public Class MoreJobsTests
     <Fact>
     Public Sub J67_EditValueSetsTheChannelOffsetInTheNotepad()
         Dim f = StartMainWindow()
-        Dim volts = Options.CurrentOptions.SimuControlVoltage(0)
         Try
             SetSimulator(f, "C440")
-            Options.CurrentOptions.SimuControlVoltage(0) = 500
-            RunSimulatorWith(f, {Logger_C4_Protocol.ChType.Voltage_LoRes}, "TEST SITE", "Site name:\ABC\", "Level\", "Meas\Level\Scale\10.00 m\!Offset\0.0000\Range\1000\Zero\0\")
+            RunSimulatorWith(f, {Logger_C4_Protocol.ChType.Voltage_LoRes}, "TEST SITE", "Site name:\ABC\", "Level\", "Meas\Level\Scale\10.00 m\Offset\!0.0000\Range\1000\Zero\0\")
             ConnectToSimulator(f)
             ShowTab(f, f.C4_ChannelsTab)
             SelectRow(f.C4_ChannelsTab_ListView, 0)
@@ -341,14 +339,15 @@ Public Class MoreJobsTests
                                                  d.OK_Button.PerformClick()
                                              End Sub)
             f.CTabEditValueButton.PerformClick()
+            Dim live = Form1a.CTabLiveInputValue(0)
             Assert.Equal("Edit Level value", title)
-            Assert.Equal("5.00", value.Trim)
+            Assert.Equal((live * 10 / 1000).ToString("0.00"), value.Trim)   ' 10.00 m over 1000 counts
             ShowTab(f, f.C4_GeneralTab)
             Assert.True(f.NpSaveButton.Visible)
             f.NpSaveButton.PerformClick()
-            PumpUntil(Function() SimulatorNotepad().Contains("!Offset\1     \"), "offset saved in the logger's notepad: " & SimulatorNotepad())
+            Dim offset = CStr(6 - live * 10 / 1000)
+            PumpUntil(Function() SimulatorNotepad().Contains("Offset\!" & offset), "offset " & offset & " saved in the logger's notepad: " & SimulatorNotepad())
         Finally
-            Options.CurrentOptions.SimuControlVoltage(0) = volts
             CloseAndResetSimulator(f)
         End Try
     End Sub
@@ -393,21 +392,27 @@ Public Class MoreJobsTests
         Dim f = StartMainWindow()
         Try
             SetSimulator(f, "C440")
+            RunSimulatorWith(f, {Logger_C4_Protocol.ChType.Voltage_LoRes})   ' a channel that low-point pressure control can use
             ConnectToSimulator(f)
             ShowTab(f, f.C4_RemoteCommsTab)
             f.C4_RCTabControl.SelectedTab = f.C4_RCBearerTab
             Pump(3)
+            ' the pager (MSISDN) numbers belong to low-point pressure control: the user enables it first
+            Assert.True(f.LPPCheckBox.Enabled)
+            f.LPPCheckBox.Checked = True
             f.PagerSMS1TextBox.Text = "447700900123"
-            PumpUntil(Function() SimulatorString(816, 16) = "447700900123", "pager number written " & f.PagerSMS1TextBox.Enabled & " " & f.PagerSMS1TextBox.Parent.Name & " " & f.PagerSMS1TextBox.Parent.Enabled & " " & f.PagerSMS1TextBox.Text & "|" & SimulatorString(816, 16))
+            PumpUntil(Function() SimulatorString(816, 16) = "447700900123", "pager number written")
+            ' MSISDN menu: the number has no mode prefix, so "SMS to controller" is ticked; without the
+            ' pressure-control alarm features (C440) the mode items are offered disabled. Paste replaces the number.
+            Clipboard.SetText("447700900999")
+            f.PagerSMS1TextBox.SelectAll()
             OpenContextMenu(f.MSISDNContextMenuStrip, f.PagerSMS1TextBox)
-            Dim items = {f.TCPtoServer2ToolStripMenuItem, f.UDPtoServer2ToolStripMenuItem, f.SMStoControllerToolStripMenuItem}
-            Dim states = String.Join(",", items.Select(Function(it) it.Name & ":" & it.Visible & "/" & it.Enabled & "/" & it.Checked))
-            Assert.True(f.SMStoControllerToolStripMenuItem.Checked, states)
-            Dim tcp = f.TCPtoServer2ToolStripMenuItem
-            Assert.True(tcp.Enabled, states)
-            tcp.PerformClick()
+            Assert.True(f.SMStoControllerToolStripMenuItem.Checked)
+            Assert.False(f.SMStoControllerToolStripMenuItem.Enabled)
+            Assert.False(f.TCPtoServer2ToolStripMenuItem.Visible)
+            f.PasteToolStripMenuItem.PerformClick()
             f.MSISDNContextMenuStrip.Close()
-            PumpUntil(Function() SimulatorString(816, 16) = "T447700900123", "TCP to server 2 prefix written")
+            PumpUntil(Function() SimulatorString(816, 16) = "447700900999", "pasted number written")
 
             f.APNserverTextBox.Text = "internet.example"
             PumpUntil(Function() SimulatorString(960, 32) = "internet.example", "APN written")

@@ -200,7 +200,7 @@ Public Class TabJobsTests
         Dim savedUrl = Options.CurrentOptions.ShowMapURL
         Options.SaveOptions(Options.SaveOptionsMasks.Misc)   ' as chosen in Options, then the program is restarted
         CloseMainWindow(f0)
-        Dim f = StartMainWindow()
+        Dim f = StartMainWindow(keepStoredOptions:=True)
         Try
             SetSimulator(f, "C401")
             RunSimulatorWithNotepad(f, "TEST SITE", "Site name:\ABC\Job:\J1", "Flow\", "\")

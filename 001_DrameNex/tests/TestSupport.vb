@@ -25,8 +25,18 @@ Friend Module TestSupport
         Next
     End Sub
 
-    ''' <summary>Starts Form1 with the given Options1 bits (user options, not licensed ones).</summary>
-    Friend Function StartMainWindow(Optional options1 As Integer = Options.Options1.SimuMenu Or Options.Options1.DiagMenu) As Form1
+    ''' <summary>
+    ''' Starts Form1 with the given Options1 bits (user options, not licensed ones). Unless keepStoredOptions, each test
+    ''' starts from the default options and a fresh simulated logger.
+    ''' </summary>
+    Friend Function StartMainWindow(Optional options1 As Integer = Options.Options1.SimuMenu Or Options.Options1.DiagMenu,
+                                    Optional keepStoredOptions As Boolean = False) As Form1
+        If Not keepStoredOptions Then
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\TellanoLtd", False)
+            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("Software\TellanoLtd", False)
+            ' The simulator initialises itself from the options once; its next Run does it again.
+            GetType(Simulator_C4).GetField("Initialised", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, False)
+        End If
         WatchUnansweredMessageBoxes(True)
         Dim f As New Form1
         f.Show()
