@@ -450,7 +450,7 @@ Public Class TerminalJobsTests
 
     <Fact>
     Public Sub T14_ProgramThenVerifyWitsKey()
-        StartStandIn()
+        StartStandIn("--set model=Q24PL")   ' WITS runs on a Sierra modem's Open AT application
         Dim f = StartMainWindow()
         Try
             Dim t = OpenTerminal(f)
@@ -458,13 +458,13 @@ Public Class TerminalJobsTests
             Const KEY As String = "0123456789ABCDEF0123456789ABCDEF"
             WhenBoxShows(t.WITSkey_TextBox, KEY)
             t.ProgramWITSKeyToolStripMenuItem.PerformClick()
-            Assert.EndsWith("Programmed OK", t.CharTextBox.Text)
+            Assert.EndsWith("Programmed OK", t.CharTextBox.Text.TrimEnd())
             WhenBoxShows(t.WITSkey_TextBox, KEY)
             t.VerifyWITSKeyToolStripMenuItem.PerformClick()
-            Assert.EndsWith("Verified OK", t.CharTextBox.Text)
+            Assert.EndsWith("Verified OK", t.CharTextBox.Text.TrimEnd())
             WhenBoxShows(t.WITSkey_TextBox, KEY.Replace("0", "1"))
             t.VerifyWITSKeyToolStripMenuItem.PerformClick()
-            Assert.EndsWith("** MISMATCH **", t.CharTextBox.Text)
+            Assert.EndsWith("** MISMATCH **", t.CharTextBox.Text.TrimEnd())
         Finally
             CloseAll(f)
         End Try
