@@ -516,17 +516,17 @@ Partial Friend Class TerminalForm
         ElseIf Not InModemCommsSession And Not InterpretModemComms Then
             If e.Control And Not e.Shift Then
                 ' Ctrl+C copies only when text is selected; otherwise the key goes through.
-                If e.KeyValue = Keys.C Then
+                If e.KeyCode = Keys.C Then
                     'Copy selected text to clipboard.
                     If CharTextBox.SelectionLength > 0 Then
                         Clipboard.SetText(CharTextBox.SelectedText)
                         e.SuppressKeyPress = True
                     End If
-                ElseIf e.KeyValue >= Keys.F1 And e.KeyValue <= Keys.F10 Then
+                ElseIf e.KeyCode >= Keys.F1 And e.KeyCode <= Keys.F10 Then
                     'Output function key string item.
     
                     'Update status strip.
-                    IMToolStripStatusLabel.Text = "CTRL F" & e.KeyValue - Keys.F1 + 1 & " outputting...   (click here to stop)"
+                    IMToolStripStatusLabel.Text = "CTRL F" & e.KeyCode - Keys.F1 + 1 & " outputting...   (click here to stop)"
                     IMToolStripStatusLabel.ForeColor = System.Drawing.Color.White
                     IMToolStripStatusLabel.BackColor = System.Drawing.Color.Red
                     OutputtingFnKeyString = True
@@ -534,7 +534,7 @@ Partial Friend Class TerminalForm
                     AbortModemComms = False
     
                     'Get Fn key string.
-                    Dim fn_key_string As String = Options.CurrentOptions.FnKeyString(Options.CurrentOptions.FnKeyCurrentPageIndex, e.KeyValue - Keys.F1)
+                    Dim fn_key_string As String = Options.CurrentOptions.FnKeyString(Options.CurrentOptions.FnKeyCurrentPageIndex, e.KeyCode - Keys.F1)
                     ' The key is kept from the text box only when there is something to send.
                     If fn_key_string.Length > 0 Then e.SuppressKeyPress = True
     

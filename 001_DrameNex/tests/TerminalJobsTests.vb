@@ -64,7 +64,7 @@ Public Class TerminalJobsTests
     Private Sub RunUntilScanning(t As TerminalForm, item As ToolStripMenuItem)
         Dim tm As New Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
-                                If t.CharTextBox.Text.Contains("Scanning") OrElse t.CharTextBox.Text.Contains("**") Then
+                                If t.CharTextBox.Text.Contains("Scanning") OrElse t.CharTextBox.Text.Replace("** Enter PIN", "").Contains("**") Then
                                     tm.Stop()
                                     t.AbortModemComms = True
                                 End If
@@ -252,7 +252,7 @@ Public Class TerminalJobsTests
     <Fact>
     Public Sub T5_SignalInformationShowsServingCellAndSupply()
         StartStandIn()
-        Dim f = StartMainWindow()
+        Dim f = StartMainWindow(Options.Options1.SimuMenu Or Options.Options1.BattVolt)   ' the supply monitor option
         Try
             Dim t = OpenTerminal(f)
             WakeModem(t)
@@ -385,7 +385,7 @@ Public Class TerminalJobsTests
 
     <Fact>
     Public Sub T11_DWLTransferSendsTheFileByXmodem()
-        StartStandIn()
+        StartStandIn("--set model=Q24PL")   ' DWL is a Sierra modem's download mode
         Dim f = StartMainWindow()
         Dim dir = Options.CurrentOptions.DWLFileDir, last = Options.LastDWLFileName
         Try
@@ -568,7 +568,7 @@ Public Class TerminalJobsTests
 
     <Fact>
     Public Sub T19_PasswordAndPinPromptsWhileTheModemIsKeptAwake()
-        StartStandIn("--password secret", "--set pin=1234")
+        StartStandIn("--password secret", "--set pin=1234", "--set model=SL8082")
         Dim f = StartMainWindow()
         Try
             Dim t = OpenTerminal(f)
