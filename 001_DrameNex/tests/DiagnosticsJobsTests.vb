@@ -234,7 +234,9 @@ Public Class DiagnosticsJobsTests
             ThrowDialogFault()
             Assert.Contains("Site", C4_LoggerNotepad.Lines(2))
             Assert.Contains("North", C4_LoggerNotepad.Lines(2))
-            Assert.True(f.NpSaveButton.Visible)   ' changes not yet saved to the logger
+            Assert.True(Form1a.NotepadChanged)   ' changes not yet saved to the logger
+            f.MainTabControl.SelectedTab = f.C4_GeneralTab
+            PumpUntil(Function() f.NpSaveButton.Visible, "notepad Save button shown")
             f.NpSaveButton.PerformClick()
             PumpUntil(Function() SimulatorNotepad().Contains("North"), "notepad written to the logger")
             Assert.Contains("Site", SimulatorNotepad())
