@@ -360,6 +360,27 @@ ShowTimebase:
         SettingsContextMenuStrip.Show(sender, 0, 0)
     End Sub ' ChX_SettingsPictureBox.Click()
 
+    ''' <summary>
+    ''' Joins the typed channel names and ranges to the measurand and range fields of ConfigNotepad. A
+    ''' channel with a typed name and no scaling line gets one, laid out as EditNotepadForm writes it.
+    ''' </summary>
+    Private Sub JoinNamesAndRanges()
+        For i As Short = 0 To 7
+            Dim line As Short = 4 + i * 2
+            Dim text As String = NameTextBoxes(i).Text
+            Dim typed As Boolean = text <> C4_GetMeasurand(i)
+            If typed AndAlso text <> "" AndAlso Not ConfigNotepad.ScalingFields(i, 0).Valid AndAlso
+               (ConfigNotepad.Lines(line) & "" = "" OrElse (line = ConfigNotepad.Count AndAlso ConfigNotepad.Lines(line) = "!")) Then
+                ConfigNotepad.Lengthen(line)
+                ConfigNotepad.Lines(line) = "\" & Space(NotepadClass.MAXMEASURANDLENGTH) & "\\" & RangeComboBoxes(i).Text
+                ConfigNotepad.Refresh(line)
+            End If
+            If typed Then ConfigNotepad.SetValueText(ConfigNotepad.ScalingFields(i, 0), text)
+            text = RangeComboBoxes(i).Text
+            ConfigNotepad.SetValueText(ConfigNotepad.ScalingFields(i, 1), text)
+        Next
+    End Sub
+
     Private Sub SettingsContextMenuStrip_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SettingsContextMenuStrip.Opening
         ScalingAndNotepadStructureToolStripMenuItem.Enabled = IsScaled(ChannelToEdit)
         ControlOutputsToolStripMenuItem.Enabled = HasControlOutputs
@@ -377,6 +398,7 @@ ShowTimebase:
         Dim notepadform As New EditNotepadForm()
         notepadform.Channel = ChannelToEdit
         notepadform.ChannelType = ConvertTTItoChType(CurrentTTI(ChannelToEdit))
+        JoinNamesAndRanges()
         ConfigNotepad.CopyTo(notepadform.ENF_Notepad)
         If notepadform.ShowDialog = Windows.Forms.DialogResult.OK Then
             notepadform.ENF_Notepad.CopyTo(ConfigNotepad)
@@ -716,6 +738,8 @@ ShowTimebase:
     Private Sub SaveButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveButton.Click
         ' The UI is committed first, so the diff against C4_Memory reflects the current screen.
         CommitUItoConfigMemory()
+        JoinNamesAndRanges()
+        ConfigNotepad.Lengthen(1) ' the "!" end line of an empty notepad stays after the title
         ConfigNotepad.Lines(1) = TitleTextBox.Text
 
         ' Everything queued from here up to CriticalEnd1 forms one critical sequence.

@@ -76,8 +76,9 @@ Partial Public Class ConfigureEditForm
         End If
 
         TitleTextBox.MaxLength = 78
-        ' Lines(1) is cut to the same 78 characters the box accepts.
-        TitleTextBox.Text = Strings.Left(C4_LoggerNotepad.Lines(1), 78)
+        ' Lines(1) is cut to the same 78 characters the box accepts. A "!" there is the end line of an
+        ' empty notepad, not a title.
+        TitleTextBox.Text = Strings.Left(If(C4_LoggerNotepad.Lines(1) = "!", "", C4_LoggerNotepad.Lines(1)), 78)
 
         If CurrentFeatures_C4.FullHardwareOptions Then
             KeyInputLabel.ForeColor = FORECOLOR_INPUT

@@ -245,7 +245,7 @@ Public Class EditCP_Parent
             Return low.ToString("0.###") & "-" & (k / index).ToString("0.###") & " " & Scaling(2).RateUnit
         End If
         Dim minutes As Integer = index * StepMinutes
-        Dim t As String = (minutes Mod 1440 \ 60).ToString("00") & ":" & (minutes Mod 60).ToString("00")
+        Dim t As String = ((minutes Mod 1440) \ 60).ToString("00") & ":" & (minutes Mod 60).ToString("00")
         If Shown.Type = Subroutines.ProfileType.Weekly Then t = WeekdayName(minutes \ 1440 + 1, True, FirstDayOfWeek.Monday) & " " & t
         Return t
     End Function

@@ -458,6 +458,8 @@ Partial Friend Class EditNotepadForm
     End Function
 
     Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
+        ' A notepad shorter than the lines set here (an empty one) is lengthened to keep them.
+        ENF_Notepad.Lengthen(CShort(IIf(Channel = -1, 2, 4 + Channel * 2)))
         If Channel <> -1 Then 'Not Notes
             Dim s As String = ""
             For i As Integer = 1 To 5
@@ -475,8 +477,6 @@ Partial Friend Class EditNotepadForm
             t = t & PairForNotepadLine(INFOMASK + i * 2)
         Next
         ENF_Notepad.Lines(IIf(Channel = -1, 2, 3 + Channel * 2)) = Mid(t, 2)
-        ' A notepad shorter than the lines just set (an empty one) is lengthened to keep them.
-        ENF_Notepad.Count = CShort(Math.Max(ENF_Notepad.Count, IIf(Channel = -1, 2, 4 + Channel * 2)))
         DialogResult = System.Windows.Forms.DialogResult.OK
         Close()
     End Sub

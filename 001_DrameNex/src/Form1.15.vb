@@ -761,7 +761,7 @@ Partial Class Form1
             Temp = Strings.Left(Temp, Code - 1) & LongitudeLabel.Text & Mid(Temp, Code + 3)
 
             ' The filled URL opens in the default handler; any failure is caught below.
-            Process.Start(Temp)
+            OpenOnDesktop(Temp)
         Catch ex As Exception
             MsgBox("Unable to start browser to show map." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try

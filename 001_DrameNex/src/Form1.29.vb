@@ -504,7 +504,7 @@ Partial Friend Class Form1
         RxLogBufferTimer.SynchronizingObject = MyForm1
 
         'Check if another instance is running
-        Dim otherinstances() As Process = Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName)
+        Dim otherinstances() As Process = ProgramInstances()
 
         'Check if the shift key is held down (designed for starting virtual terminal)
         Dim systemstartup As New StartupOptions

@@ -32,7 +32,7 @@ Partial Friend Class Form1
 
 
     Private Sub OpenDataFilesDirectoryToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenDataFilesDirectoryToolStripMenuItem.Click
-        System.Diagnostics.Process.Start(CurrentOptions.DataFileDir)
+        OpenOnDesktop(CurrentOptions.DataFileDir)
     End Sub
 
     Private Sub ChooseFileAndGraph()

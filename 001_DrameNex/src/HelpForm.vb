@@ -33,7 +33,7 @@ Public Class HelpForm
 
     Private Sub HelpRichTextBox_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles HelpRichTextBox.LinkClicked
         Try
-            Process.Start(e.LinkText)
+            OpenOnDesktop(e.LinkText)
         Catch ex As Exception
             MsgBox("Unable to open " & e.LinkText & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try

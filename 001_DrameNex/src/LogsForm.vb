@@ -51,7 +51,7 @@ Partial Class LogsForm
                 ' &H8000 in bank 0, which the main memory mirror holds, so it needs no bank switch.
                 Dim switched As Boolean = False
                 For Each s As LogSource In Sources
-                    If C4_Memory(s.Pointers) + C4_Memory(s.Pointers + 1) > 0 AndAlso C4_Memory(s.Pointers + 2) + C4_Memory(s.Pointers + 3) > 0 AndAlso C4_Memory(s.Pointers + 4) + C4_Memory(s.Pointers + 5) > 0 Then
+                    If (C4_Memory(s.Pointers) Or C4_Memory(s.Pointers + 1)) > 0 AndAlso (C4_Memory(s.Pointers + 2) Or C4_Memory(s.Pointers + 3)) > 0 AndAlso (C4_Memory(s.Pointers + 4) Or C4_Memory(s.Pointers + 5)) > 0 Then
                         If s.Bank <> 0 Then
                             CommsQueue_AddCommand(New Byte() {CByte(C4_Cmd.SetBank), s.Bank}, EventHandlerTypes.CommsEvent.None, 1)
                             switched = True

@@ -68,7 +68,7 @@ Public Class NetworksAndRegistrationForm
             If Reply.StartsWith("+" & q) Then
                 Dim r As List(Of String) = ParseFields(Mid(Reply, q.Length + 4))
                 If r.Count >= 2 Then
-                    s &= (q & " register:").PadRight(14) & RegStateToString(CType(Val(r(1)), RegState)) & vbCrLf
+                    s &= (q & " register:").PadRight(16) & RegStateToString(CType(Val(r(1)), RegState)) & vbCrLf
                 End If
             End If
         Next

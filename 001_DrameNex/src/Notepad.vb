@@ -214,6 +214,22 @@ Friend Function GetScalingText(ByVal channel As Int16, ByVal fieldpair As Int16)
         Return Me.GetValueText(Me.ScalingFields(channel, fieldpair))
     End If
 End Function
+''' <summary>
+''' Makes room for lines up to lastline: blank lines fill the gap, and the "!" end line (all that an
+''' empty notepad holds) moves after them, so that it stays last.
+''' </summary>
+Friend Sub Lengthen(ByVal lastline As Int16)
+    Dim ended As Boolean = Me.Count > 0 AndAlso Me.Lines(Me.Count) = "!"
+    If Me.Count - If(ended, 1, 0) >= lastline Then Exit Sub
+    For l As Integer = Me.Count + If(ended, 0, 1) To lastline
+        Me.Lines(l) = ""
+    Next
+    Me.Count = lastline
+    If ended Then
+        Me.Count += 1S
+        Me.Lines(Me.Count) = "!"
+    End If
+End Sub
 Friend Sub CopyTo(ByRef newnp As NotepadClass)
     ' Replaying through Add reparses every field in the copy rather than copying the field
     ' tables.

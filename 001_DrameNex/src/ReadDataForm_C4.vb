@@ -31,7 +31,9 @@ Partial Class ReadDataForm_C4
         For i As Short = 0 To 7
             If Scaling(i).IsLogged Then
                 ListChannels.Add(i)
-                ChannelsCheckedListBox.Items.Add("Ch." & CStr(i + 1) & ": " & C4_GetMeasurand(i), SelectedChannels(i))
+                Dim name As String = C4_GetMeasurand(i)
+                ' A measurand without a name of its own already starts with "Ch.N: ".
+                ChannelsCheckedListBox.Items.Add(If(name.StartsWith("Ch."), "", "Ch." & CStr(i + 1) & ": ") & name, SelectedChannels(i))
             End If
         Next
         FolderLabel.Text = "Data files are saved in " & SessionDataFileDir & " as " & _
@@ -263,7 +265,7 @@ Partial Class ReadDataForm_C4
             End If
         Catch ex As Exception
         End Try
-        Process.Start(SessionDataFileDir)
+        OpenOnDesktop(SessionDataFileDir)
     End Sub
 
 End Class

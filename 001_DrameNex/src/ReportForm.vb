@@ -139,7 +139,7 @@ Public Class ReportForm
         Dim mailto As String = "mailto:?subject=" & Uri.EscapeDataString(My.Application.Info.ProductName & " issue report") & _
                                "&body=" & Uri.EscapeDataString(body)
         Try
-            Process.Start(mailto)
+            OpenOnDesktop(mailto)
         Catch ex As Exception
             MsgBox("Unable to start the mail program." & vbCrLf & "Please send " & ReportFile & " by other means." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try
@@ -149,7 +149,7 @@ Public Class ReportForm
         Dim folder As String = FolderOfReport()
         If folder = "" Then Exit Sub
         Try
-            Process.Start(folder)
+            OpenOnDesktop(folder)
         Catch ex As Exception
             MsgBox("Unable to open " & folder & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
         End Try

@@ -1572,7 +1572,7 @@ Module Simulator_C4
                         Case 5
                             If b >= 1 And b <= 31 Then Clock = Clock.AddDays(b - Clock.Day)
                         Case 6
-                            If b < 100 Then Clock = Clock.AddYears(b - Clock.Year)
+                            If b < 100 Then Clock = Clock.AddYears(b - Clock.Year Mod 100)
                         Case 7
                             If b <= 6 Then Clock_DayOfWeek = b
                     End Select
@@ -2590,7 +2590,7 @@ NoSpace:
                 If editfile Then
                     If MsgBox("View Logger Info File in text editor?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                         Try
-                            Process.Start(pathandfilename)
+                            OpenOnDesktop(pathandfilename)
                         Catch ex As Exception
                             MsgBox(ex.Message & vbCrLf & "attempting to view " & pathandfilename, MsgBoxStyle.Exclamation)
                         End Try

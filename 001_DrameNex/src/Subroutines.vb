@@ -331,4 +331,34 @@ Partial Friend Module Subroutines
         Return pathandfile
     End Function
 
+    ''' <summary>
+    ''' Opens a folder, file or URL in the desktop's own program: through the shell on Windows, and through
+    ''' xdg-open under Mono, whose shell has no opener of its own.
+    ''' </summary>
+    Friend Sub OpenOnDesktop(ByVal target As String)
+        If Type.GetType("Mono.Runtime") Is Nothing Then
+            Process.Start(target)
+        Else
+            Process.Start(New ProcessStartInfo("xdg-open", """" & target.Replace("""", "\""") & """") With {.UseShellExecute = False})
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The running copies of this program, this one included. Under Mono every copy is a mono process, so
+    ''' they are the processes whose command line names this program's .exe.
+    ''' </summary>
+    Friend Function ProgramInstances() As Process()
+        Dim current As Process = Process.GetCurrentProcess
+        If Type.GetType("Mono.Runtime") Is Nothing Then Return Process.GetProcessesByName(current.ProcessName)
+        Dim exe As String = Path.GetFileName(GetType(Form1).Assembly.Location)
+        Return Process.GetProcesses.Where(Function(p)
+                                              If p.Id = current.Id Then Return True
+                                              Try
+                                                  Return File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(ChrW(0)).Any(Function(a) String.Equals(Path.GetFileName(a), exe, StringComparison.OrdinalIgnoreCase))
+                                              Catch ex As Exception
+                                                  Return False ' the process has ended
+                                              End Try
+                                          End Function).ToArray
+    End Function
+
 End Module

@@ -39,7 +39,7 @@ Partial Class TempHistForm
         'InfoLabel
         '
         Me.InfoLabel.Location = New System.Drawing.Point(12, 260)
-        Me.InfoLabel.Size = New System.Drawing.Size(400, 44)
+        Me.InfoLabel.Size = New System.Drawing.Size(338, 44)
         Me.InfoLabel.TabIndex = 1
         Me.InfoLabel.Text = "Reading temperature histogram..."
         Me.InfoLabel.Name = "InfoLabel"

@@ -134,6 +134,7 @@ Public Class DiagnosticsJobsTests
             WhenDialogOpens(Of TempHistForm)(Sub(d)
                                                 PumpUntil(Function() d.RefreshButton.Enabled, "histogram read")
                                                 info = d.InfoLabel.Text
+                                                Assert.True(d.InfoLabel.Right < d.RefreshButton.Left, "the text leaves the button clear")
                                                 d.Close()
                                             End Sub)
             f.TempHistToolStripMenuItem.PerformClick()
@@ -240,6 +241,13 @@ Public Class DiagnosticsJobsTests
             f.NpSaveButton.PerformClick()
             PumpUntil(Function() SimulatorNotepad().Contains("North"), "notepad written to the logger")
             Assert.Contains("Site", SimulatorNotepad())
+            ' the edit of the empty notepad reads back after a new logon, with the "!" end line still last
+            f.DisconnectToolStripMenuItem.PerformClick()
+            PumpUntil(Function() Not Comms.LoggerAttached, "detached")
+            ConnectToSimulator(f)
+            PumpUntil(Function() f.NotepadToolStripMenuItem.Enabled, "notepad read again")
+            Assert.Contains("North", C4_LoggerNotepad.Lines(2))
+            Assert.Equal("!", C4_LoggerNotepad.Lines(C4_LoggerNotepad.Count))
         Finally
             CloseMainWindow(f)
         End Try

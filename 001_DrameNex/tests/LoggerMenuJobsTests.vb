@@ -163,6 +163,7 @@ Public Class LoggerMenuJobsTests
             Dim status As String = Nothing, channels As Integer
             WhenDialogOpens(Of ReadDataForm_C4)(Sub(d)
                                                      channels = d.ChannelsCheckedListBox.CheckedItems.Count
+                                                     Assert.Equal("Ch.1: Voltage", d.ChannelsCheckedListBox.Items(0).ToString)
                                                      WhenTrue(Function() d.CloseButton.Text = "Close", Sub()
                                                                                                             status = d.StatusLabel.Text
                                                                                                             d.Close()
@@ -186,7 +187,14 @@ Public Class LoggerMenuJobsTests
     Public Sub ViewLogsListsTheModemLog()
         Dim f = StartMainWindow()
         Try
-            UseSimulator(f, "C440")
+            UseSimulator(f, "C430")
+            ' a 68-byte modem log at &HFE00: first, last and sent pointers (low byte first), then its text
+            Dim entry = "CALL OK 0123" & vbCr & vbLf & New String("x"c, 54)
+            For i = 0 To 67
+                Simulator_C4.Simu_Memory(&HFE00 + i) = CByte(AscW(entry(i)))
+            Next
+            Dim pointers As Byte() = {&H0, &HFE, &H44, &HFE, &H44, &HFE}
+            Array.Copy(pointers, 0, Simulator_C4.Simu_Memory, Logger_C4_Protocol.MODEMLOGPOINTERS, 6)
             ConnectToSimulator(f)
             Dim names As String = Nothing, text As String = Nothing
             WhenDialogOpens(Of LogsForm)(Sub(d) WhenTrue(Function() d.StatusLabel.Text.EndsWith("read.") OrElse d.StatusLabel.Text.Contains("no log"), Sub()
@@ -196,7 +204,7 @@ Public Class LoggerMenuJobsTests
                                                                                                                                                 End Sub))
             f.ViewLogsToolStripMenuItem.PerformClick()
             Assert.Contains("Modem log", names)
-            Assert.False(String.IsNullOrEmpty(text))
+            Assert.StartsWith("CALL OK 0123", text)
         Finally
             EndTest(f)
         End Try
@@ -229,7 +237,8 @@ Public Class LoggerMenuJobsTests
     Public Sub ViewAlarmsReceivedListsStoredMessages()
         Dim f = StartMainWindow()
         Try
-            UseSimulator(f, "R250")
+            UseSimulator(f, "R240")
+            Simulator_C4.Simu_Memory(109) = Simulator_C4.Simu_Memory(109) Or CByte(&H8)   ' modem always on
             Dim msg As String = "ALARM LOW PRESSURE"
             For i = 0 To msg.Length - 1
                 Simulator_C4.Simu_Memory(1100 + i) = CByte(AscW(msg(i)))
@@ -243,7 +252,8 @@ Public Class LoggerMenuJobsTests
                                                                                                                    Next
                                                                                                                    d.Close()
                                                                                                                End Sub))
-            InvokeClick(f.LowPoint1Label)
+            PumpUntil(Function() f.ViewAlarmsRxToolStripMenuItem.Enabled, "View Alarms Received offered")
+            f.ViewAlarmsRxToolStripMenuItem.PerformClick()
             Assert.Contains("044C " & msg, rows)
         Finally
             EndTest(f)
@@ -359,6 +369,10 @@ Public Class LoggerMenuJobsTests
             PumpUntil(Function() Not Comms.LoggerAttached, "session ended")
             Assert.Equal(1, Simulator_C4.Simu_Memory(&H505A) And 1)
             Assert.StartsWith("R", Simulator_C4.Simu_GetVirtualVersion(1))
+            ' the Regulo it has become offers the switch back to Cello
+            ConnectToSimulator(f)
+            Assert.True(Logger_C4_Protocol.CurrentFeatures_C4.IsRegulo)
+            PumpUntil(Function() f.CelloReguloToolStripMenuItem.Enabled, "Cello/Regulo offered on the Regulo")
         Finally
             EndTest(f)
         End Try
@@ -490,10 +504,6 @@ Public Class LoggerMenuJobsTests
 
     Private Shared Sub PressKey(c As Control, k As Keys)
         GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {New KeyEventArgs(k)})
-    End Sub
-
-    Private Shared Sub InvokeClick(c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
 
     Private Shared Function SimField(name As String) As Object

@@ -147,6 +147,7 @@ Public Class MoreJobsTests
             Raise(d.GraphPictureBox, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, w \ 3, y, 0))
             Raise(d.GraphPictureBox, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, w \ 2, y, 0))
             Raise(d.GraphPictureBox, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, w \ 2, y, 0))
+            Assert.Matches("^Selected (0[1-9]|1\d):\d\d to (0[1-9]|1\d):\d\d$", d.PositionLabel.Text)   ' times of day, a third and a half of the way across
             Assert.True(d.ApplyButton.Enabled)
             Assert.Equal(12.7D, d.ValueNUD.Maximum)   ' 254 x 0.05 bar
             d.ValueNUD.Value = d.ValueNUD.Maximum
@@ -221,36 +222,25 @@ Public Class MoreJobsTests
 
     ' ---------- J53 Open data files folder ----------
 
-    <Runtime.InteropServices.DllImport("libc")>
-    Private Shared Function setenv(name As String, value As String, overwrite As Integer) As Integer
-    End Function
-
     <Fact>
     Public Sub J53_OpenDataFilesFolderHandsTheDataFolderToTheDesktopOpener()
-        ' Mono hands a folder to xdg-open from PATH: a stand-in records what it was asked to open.
+        ' xdg-open hands a folder it has no program for to $BROWSER: a stand-in records what it was asked to open.
         Dim dir = TempDir()
-        Dim opener = Path.Combine(dir, "xdg-open")
+        Dim opener = Path.Combine(dir, "opener")
         Dim record = Path.Combine(dir, "opened.txt")
         File.WriteAllText(opener, "#!/bin/sh" & vbLf & "printf '%s' ""$1"" > """ & record & """" & vbLf)
         Process.Start("chmod", "+x """ & opener & """").WaitForExit()
-        Dim oldPath = Environment.GetEnvironmentVariable("PATH")
-        setenv("PATH", dir & ":" & oldPath, 1)   ' the runtime looks the opener up in the process environment
+        setenv("BROWSER", opener, 1)   ' xdg-open, started by the program, reads it from the environment
         Dim f = StartMainWindow()
         Try
             Dim folder = Options.CurrentOptions.DataFileDir
             Assert.True(Directory.Exists(folder), folder)
-            Try
-                f.OpenDataFilesDirectoryToolStripMenuItem.PerformClick()
-            Catch ex As ComponentModel.Win32Exception
-                ' Mono 6.8 finds the stand-in on PATH but does not run it: then the shell was asked for the folder and had no opener.
-                Assert.Contains("OpenDataFilesDirectoryToolStripMenuItem_Click", ex.StackTrace)
-                Assert.Contains("Process.Start", ex.StackTrace)
-                Return
-            End Try
+            f.OpenDataFilesDirectoryToolStripMenuItem.PerformClick()
             PumpUntil(Function() File.Exists(record) AndAlso File.ReadAllText(record) <> "", "folder handed to the opener")
             Assert.Equal(Path.GetFullPath(folder).TrimEnd("/"c), Path.GetFullPath(File.ReadAllText(record)).TrimEnd("/"c))
+            Assert.False(f.IsDisposed)
         Finally
-            setenv("PATH", oldPath, 1)
+            setenv("BROWSER", "", 1)
             CloseMainWindow(f)
             Directory.Delete(dir, True)
         End Try
@@ -391,7 +381,7 @@ Public Class MoreJobsTests
     Public Sub J70_RemoteCommsMsisdnMenuBearerApnAndSimOwnNumberAreWritten()
         Dim f = StartMainWindow()
         Try
-            SetSimulator(f, "C440")
+            SetSimulator(f, "C450")   ' a Cello with the pressure-control alarm features
             RunSimulatorWith(f, {Logger_C4_Protocol.ChType.Voltage_LoRes})   ' a channel that low-point pressure control can use
             ConnectToSimulator(f)
             ShowTab(f, f.C4_RemoteCommsTab)
@@ -402,14 +392,14 @@ Public Class MoreJobsTests
             f.LPPCheckBox.Checked = True
             f.PagerSMS1TextBox.Text = "447700900123"
             PumpUntil(Function() SimulatorString(816, 16) = "447700900123", "pager number written")
-            ' MSISDN menu: the number has no mode prefix, so "SMS to controller" is ticked; without the
-            ' pressure-control alarm features (C440) the mode items are offered disabled. Paste replaces the number.
+            ' MSISDN menu: the number has no mode prefix, so "SMS to controller" is ticked; with the
+            ' pressure-control alarm features the mode items are offered. Paste replaces the number.
             Clipboard.SetText("447700900999")
             f.PagerSMS1TextBox.SelectAll()
             OpenContextMenu(f.MSISDNContextMenuStrip, f.PagerSMS1TextBox)
             Assert.True(f.SMStoControllerToolStripMenuItem.Checked)
-            Assert.False(f.SMStoControllerToolStripMenuItem.Enabled)
-            Assert.False(f.TCPtoServer2ToolStripMenuItem.Visible)
+            Assert.True(f.SMStoControllerToolStripMenuItem.Enabled)
+            Assert.True(f.TCPtoServer2ToolStripMenuItem.Visible AndAlso f.UDPtoServer2ToolStripMenuItem.Enabled)
             f.PasteToolStripMenuItem.PerformClick()
             f.MSISDNContextMenuStrip.Close()
             PumpUntil(Function() SimulatorString(816, 16) = "447700900999", "pasted number written")

@@ -59,7 +59,7 @@ Public Class RulesTests
 
         C4_GetFeatures("R232", f)
         Assert.True(f.IsValid) : Assert.True(f.IsRegulo) : Assert.True(f.PressureControl)
-        Assert.Equal(&H31E3FUI, f.Code1) : Assert.Equal(&H80UI, f.Code2) : Assert.Equal(232S, f.HighestVersion)
+        Assert.Equal(&H31E3FUI, f.Code1) : Assert.Equal(&H80UI, f.Code2) : Assert.Equal(240S, f.HighestVersion)
 
         C4_GetFeatures("R150", f)
         Assert.True(f.IsValid) : Assert.True(f.IsModulo) : Assert.False(f.IsRegulo)

@@ -1,4 +1,4 @@
-''' <summary>J01 start, J35 run the simulator, J04 connect: the General tab shows the simulated logger.</summary>
+''' <summary>J01 start (and a second copy), J35 run the simulator, J04 connect: the General tab shows the simulated logger.</summary>
 Public Class StartAndConnectTests
 
     <Fact>
@@ -10,6 +10,38 @@ Public Class StartAndConnectTests
             Assert.False(String.IsNullOrEmpty(f.C4_SerialNumberTextBox.Text))
         Finally
             CloseMainWindow(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J01_ASecondCopyOffersTheStartupChoice()
+        ' the first copy: the program as the README starts it, with a store and home of its own
+        Dim store = IO.Path.Combine(IO.Path.GetTempPath(), "dnfirst" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(store)
+        Dim exe = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DrameNex.exe")   ' beside its config, not a shadow copy
+        Dim start As New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False}
+        start.EnvironmentVariables("MONO_REGISTRY_PATH") = store
+        start.EnvironmentVariables("HOME") = store
+        Dim first = Process.Start(start)
+        Try
+            Dim reason As String = Nothing
+            WhenDialogOpens(Of StartupOptions)(Sub(d)
+                                                   reason = d.ReasonLabel.Text
+                                                   d.ContinueRadioButton.Checked = True
+                                                   d.OK_Button.PerformClick()
+                                               End Sub)
+            Dim f = StartMainWindow()
+            Try
+                Assert.Equal("Another copy of DrameNex is running.", reason)
+                Assert.False(f.IsDisposed)   ' Continue starts this copy as usual
+                Assert.False(first.HasExited)   ' beside the first copy
+            Finally
+                CloseMainWindow(f)
+            End Try
+        Finally
+            If Not first.HasExited Then first.Kill()
+            first.WaitForExit()
+            IO.Directory.Delete(store, True)
         End Try
     End Sub
 End Class

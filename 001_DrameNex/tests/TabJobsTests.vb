@@ -108,6 +108,7 @@ Public Class TabJobsTests
             f.SetClockButton.PerformClick()
             PumpUntil(Function() Simulator_C4.Simu_Memory(&H4006) <> 0, "clock read back")
             Assert.Equal(Subroutines.GetClock().Year Mod 100, CInt(Simulator_C4.Simu_Memory(&H4006)))
+            Assert.Equal(Subroutines.GetClock().Year, CDate(GetType(Simulator_C4).GetField("Clock", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)).Year)
 
             Dim seen = ""
             WhenMessageBoxOpens(DialogResult.No, Sub(t) seen = t)   ' regular remote comms is off: carry on
@@ -193,9 +194,11 @@ Public Class TabJobsTests
         Environment.SetEnvironmentVariable("DRAMENEX_LOCATION", "51.5,-0.125,8")
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "dnmap" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(dir)
-        Dim browser = IO.Path.Combine(dir, "map_51.500000_-0.125000")
-        IO.File.WriteAllText(browser, "#!/bin/sh" & vbLf & "touch ""$0.opened""" & vbLf)
+        ' xdg-open hands the URL to $BROWSER: a stand-in records it
+        Dim browser = IO.Path.Combine(dir, "browser"), opened = IO.Path.Combine(dir, "opened.txt")
+        IO.File.WriteAllText(browser, "#!/bin/sh" & vbLf & "printf '%s' ""$1"" > """ & opened & """" & vbLf)
         Process.Start("chmod", "+x " & browser).WaitForExit()
+        setenv("BROWSER", browser, 1)
         Dim f0 = StartMainWindow(Options.Options1.SimuMenu Or Options.Options1.DiagMenu Or Options.Options1.GPSLocation)
         Dim savedUrl = Options.CurrentOptions.ShowMapURL
         Options.SaveOptions(Options.SaveOptionsMasks.Misc)   ' as chosen in Options, then the program is restarted
@@ -213,10 +216,12 @@ Public Class TabJobsTests
             f.NpSaveButton.PerformClick()
             PumpUntil(Function() SimulatorNotepad().Contains("Site name:\ABC\Job:\J1\?GPS LOC:\51.500000 -0.125000"), "GPS LOC saved to the logger")
 
-            Options.CurrentOptions.ShowMapURL = IO.Path.Combine(dir, "map_%LT_%LN")
+            Options.CurrentOptions.ShowMapURL = "https://maps.example/?q=%LT,%LN"
             f.ShowMapButton.PerformClick()
-            PumpUntil(Function() IO.File.Exists(browser & ".opened"), "map URL opened")
+            PumpUntil(Function() IO.File.Exists(opened) AndAlso IO.File.ReadAllText(opened) <> "", "map URL handed to the browser")
+            Assert.Equal("https://maps.example/?q=51.500000,-0.125000", IO.File.ReadAllText(opened))
         Finally
+            setenv("BROWSER", "", 1)
             Options.CurrentOptions.ShowMapURL = savedUrl
             Options.CurrentOptions.OptionsList1 = Options.CurrentOptions.OptionsList1 And Not CULng(Options.Options1.GPSLocation)
             Options.SaveOptions(Options.SaveOptionsMasks.Misc)

@@ -333,6 +333,7 @@ Public Class TerminalJobsTests
                      End Sub)
             t.NetworksAndRegistrationToolStripMenuItem.PerformClick()
             Assert.Contains("23415", status)
+            Assert.Matches("CREG register: +\S", status)
             Assert.Contains(names, Function(n) n.Contains("23410"))
             Assert.Contains(names, Function(n) n.Contains("23415"))
         Finally

@@ -18,6 +18,11 @@ Friend Module TestSupport
         Throw New Xunit.Sdk.XunitException("Never reached: " & what)
     End Sub
 
+    ''' <summary>Sets a variable in the process environment, which the programs it starts inherit.</summary>
+    <Runtime.InteropServices.DllImport("libc")>
+    Friend Function setenv(name As String, value As String, overwrite As Integer) As Integer
+    End Function
+
     Friend Sub Pump(rounds As Integer)
         For i = 1 To rounds
             Application.DoEvents()

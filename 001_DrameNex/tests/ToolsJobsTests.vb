@@ -304,6 +304,8 @@ Public Class ToolsJobsTests
                                                d.Ch1_EnableLoggingCheckBox.Checked = True
                                                d.Ch1_RateComboBox.SelectedIndex = d.Ch1_RateComboBox.Items.Count - 1
                                                ch1 = d.Ch1_TypeComboBox.Text & "|" & d.Ch1_RateComboBox.Text
+                                               d.Ch1_NameTextBox.Text = "Outlet flow"
+                                               d.Ch1_RangeComboBox.Text = "m3/h"
                                                ' N: the notes (information pairs) opened from the form
                                                WhenOpens(Of EditNotepadForm)(Sub(n)
                                                                                 n.PlusButton.PerformClick()
@@ -323,6 +325,13 @@ Public Class ToolsJobsTests
             Assert.True((Simulator_C4.Simu_Memory(&H50) And &HF) <> 0, "channel 1 has a logging type: " & ch1 & " C4 " & Logger_C4_Protocol.C4_Memory(&H50) & " said " & said)
             ' the program logs on again and reads the new set-up
             PumpUntil(Function() Comms.LoggerAttached AndAlso Form1a.Scaling(0).IsLogged, "logged on again with channel 1 logging")
+            ' the title, notes, name and range of the empty notepad read back, with the "!" end line still last
+            PumpUntil(Function() f.ConfigureEditToolStripMenuItem.Enabled, "notepad read again")
+            Assert.Equal("Reservoir outlet", C4_LoggerNotepad.Lines(1))
+            Assert.Contains("North", C4_LoggerNotepad.Lines(2))
+            Assert.Equal("!", C4_LoggerNotepad.Lines(C4_LoggerNotepad.Count))
+            Assert.Equal("Outlet flow", C4_GetMeasurand(0))
+            Assert.Equal("m3/h", Trim(C4_LoggerNotepad.GetValueText(C4_LoggerNotepad.ScalingFields(0, 1))))
         Finally
             SetSimulator(f, version, exp)
             CloseMainWindow(f)
