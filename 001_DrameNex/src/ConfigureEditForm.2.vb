@@ -402,6 +402,9 @@ ShowTimebase:
         ConfigNotepad.CopyTo(notepadform.ENF_Notepad)
         If notepadform.ShowDialog = Windows.Forms.DialogResult.OK Then
             notepadform.ENF_Notepad.CopyTo(ConfigNotepad)
+            ' The boxes show what the window set, so that Save joins it back unchanged.
+            NameTextBoxes(ChannelToEdit).Text = Trim(ConfigNotepad.GetValueText(ConfigNotepad.ScalingFields(ChannelToEdit, 0)))
+            RangeComboBoxes(ChannelToEdit).Text = Trim(ConfigNotepad.GetValueText(ConfigNotepad.ScalingFields(ChannelToEdit, 1)))
         End If
         notepadform = Nothing
     End Sub ' ScalingAndNotepadStructureToolStripMenuItem.Click
