@@ -39,16 +39,7 @@ Partial Class ConfigureForm_C4
 
     Private Sub ListFiles(ByVal selected As String)
         FilesLabel.Text = Folder
-        FilesListBox.Items.Clear()
-        If Directory.Exists(Folder) Then
-            For Each f As String In Directory.GetFiles(Folder, "*.cfg")
-                FilesListBox.Items.Add(Path.GetFileName(f))
-            Next
-        End If
-        If selected <> "" Then
-            If Not FilesListBox.Items.Contains(selected) Then FilesListBox.Items.Add(selected)
-            FilesListBox.SelectedItem = selected
-        End If
+        ListFolderFiles(FilesListBox, Folder, "*.cfg", selected)
     End Sub
 
     Private Sub BrowseButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BrowseButton.Click

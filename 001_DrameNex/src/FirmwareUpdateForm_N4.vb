@@ -45,16 +45,7 @@ Public Class FirmwareUpdateForm_N4
 
     Private Sub ListFiles(ByVal selected As String)
         FolderLabel.Text = Folder
-        FilesListBox.Items.Clear()
-        If Directory.Exists(Folder) Then
-            For Each f As String In Directory.GetFiles(Folder)
-                FilesListBox.Items.Add(Path.GetFileName(f))
-            Next
-        End If
-        If selected <> "" Then
-            If Not FilesListBox.Items.Contains(selected) Then FilesListBox.Items.Add(selected)
-            FilesListBox.SelectedItem = selected
-        End If
+        ListFolderFiles(FilesListBox, Folder, "*", selected)
     End Sub
 
     Private Sub BrowseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseButton.Click

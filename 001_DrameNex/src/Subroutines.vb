@@ -332,6 +332,23 @@ Partial Friend Module Subroutines
     End Function
 
     ''' <summary>
+    ''' Lists the names of the folder's files that match pattern, and selects selected (added to the list when
+    ''' it is not there) unless it is "".
+    ''' </summary>
+    Friend Sub ListFolderFiles(ByVal list As ListBox, ByVal folder As String, ByVal pattern As String, ByVal selected As String)
+        list.Items.Clear()
+        If Directory.Exists(folder) Then
+            For Each f As String In Directory.GetFiles(folder, pattern)
+                list.Items.Add(Path.GetFileName(f))
+            Next
+        End If
+        If selected <> "" Then
+            If Not list.Items.Contains(selected) Then list.Items.Add(selected)
+            list.SelectedItem = selected
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Opens a folder, file or URL in the desktop's own program: through the shell on Windows, and through
     ''' xdg-open under Mono, whose shell has no opener of its own.
     ''' </summary>

@@ -441,6 +441,7 @@ Public Class LoggerMenuJobsTests
                                                   Next
                                                   d.Close()
                                               End Sub)
+            PumpUntil(Function() f.FeaturesToolStripMenuItem.Enabled, "features known")
             f.FeaturesToolStripMenuItem.PerformClick()
             Assert.StartsWith("Cello C440", head)
             Assert.Equal("Yes", rows("GSMModem"))
@@ -520,20 +521,5 @@ Public Class LoggerMenuJobsTests
             GetType(Simulator_C4).GetField("Password", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, value)
         End Set
     End Property
-
-    ''' <summary>Runs act on the UI loop once cond holds (used inside modal dialogs); after a bound of rounds, runs it anyway.</summary>
-    Private Shared Sub WhenTrue(cond As Func(Of Boolean), act As Action)
-        Dim tm As New Timer With {.Interval = 20}
-        Dim ticks As Integer = 0
-        AddHandler tm.Tick, Sub()
-                                ticks += 1
-                                If cond() OrElse ticks > 3000 Then
-                                    tm.Stop()
-                                    tm.Dispose()
-                                    act()
-                                End If
-                            End Sub
-        tm.Start()
-    End Sub
 
 End Class

@@ -7,46 +7,7 @@ Imports System.IO
 ''' </summary>
 Public Class MoreJobsTests
 
-    ' ---------- helpers (copied from TabJobsTests / ToolsJobsTests) ----------
-
-    ''' <summary>Grants licensed Options2 bits in this call only and lets the main window show its menus for them.</summary>
-    Private Shared Sub License(f As Form1, bits As Options.Options2)
-        Options.CurrentOptions.LicensedOptions = Options.CurrentOptions.LicensedOptions Or CULng(bits)
-        Options.CurrentOptions.OptionsList2 = Options.CurrentOptions.OptionsList2 Or CULng(bits)
-        GetType(Form1).GetMethod("UpdateMenusOnOptions", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
-    End Sub
-
-    ''' <summary>Simulator > Settings as the user fills it (version, expansion), before Communicate.</summary>
-    Private Shared Sub SetSimulator(f As Form1, version As String, Optional expansion As String = "NONE")
-        WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
-                                                     d.VersionTextBox.Text = version
-                                                     d.ExpansionComboBox.SelectedItem = expansion
-                                                     d.OK_Button.PerformClick()
-                                                 End Sub)
-        f.SimulatorSettingsToolStripMenuItem.PerformClick()
-        Assert.Equal(version, Options.CurrentOptions.SimuVersion)
-    End Sub
-
-    ''' <summary>Closes the window and puts the simulator back to the default C401 for the tests that follow.</summary>
-    Private Shared Sub CloseAndResetSimulator(f As Form1)
-        CloseMainWindow(f)
-        If Simulator_C4.Simu_Memory IsNot Nothing Then Array.Clear(Simulator_C4.Simu_Memory, 0, Simulator_C4.Simu_Memory.Length)
-        WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
-                                                     d.VersionTextBox.Text = "C401"
-                                                     d.ExpansionComboBox.SelectedItem = "NONE"
-                                                     d.OK_Button.PerformClick()
-                                                 End Sub)
-        Using s As New SimulatorSettingsForm
-            s.ShowDialog()
-        End Using
-    End Sub
-
-    Private Shared Sub ShowTab(f As Form1, page As TabPage)
-        If f.MainTabControl.SelectedTab Is page Then f.MainTabControl.SelectedIndex = If(f.MainTabControl.SelectedIndex = 0, 1, 0)
-        WaitIdle()
-        f.MainTabControl.SelectedTab = page
-        WaitIdle()
-    End Sub
+    ' ---------- helpers ----------
 
     ''' <summary>Runs the simulator with the given channel types and notepad lines (lines end with CR).</summary>
     Private Shared Sub RunSimulatorWith(f As Form1, types As Logger_C4_Protocol.ChType(), ParamArray lines As String())
@@ -64,59 +25,10 @@ Public Class MoreJobsTests
         Simulator_C4.Simu_Memory(&HD8) = a And 255
     End Sub
 
-    Private Shared Function SimulatorNotepad() As String
-        Dim s = Simulator_C4.Simu_Memory(&H1BE) * 256 + Simulator_C4.Simu_Memory(&H1BF)
-        Dim e = Simulator_C4.Simu_Memory(&HD7) * 256 + Simulator_C4.Simu_Memory(&HD8)
-        Return System.Text.Encoding.ASCII.GetString(Simulator_C4.Simu_Memory, s, e - s)
-    End Function
-
-    Private Shared Function SimulatorString(address As Integer, length As Integer) As String
-        Return System.Text.Encoding.ASCII.GetString(Simulator_C4.Simu_Memory, address, length).TrimEnd(ChrW(0))
-    End Function
-
-    Private Shared Sub SelectRow(lv As ListView, index As Integer)
-        For Each it As ListViewItem In lv.Items
-            it.Selected = (it.Index = index)
-        Next
-        Pump(3)
-    End Sub
-
-    Private Shared Sub WaitIdle()
-        PumpUntil(Function() Queues.CQRequests.Count = 0, "comms queue empty")
-        Pump(10)
-    End Sub
-
-    Private Shared Sub OpenContextMenu(menu As ContextMenuStrip, c As Control)
-        Dim setSource = GetType(ContextMenuStrip).GetMethod("SetSourceControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        If setSource IsNot Nothing Then setSource.Invoke(menu, New Object() {c})
-        menu.Show(c, New Drawing.Point(2, 2))
-        Pump(3)
-    End Sub
-
     ''' <summary>Raises a protected Control event method (OnMouseDown, OnPaint ...) as the user's action would.</summary>
     Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
         Dim m = c.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Type() {e.GetType()}, Nothing)
         m.Invoke(c, New Object() {e})
-    End Sub
-
-    ''' <summary>Answers the next (Mono) file dialog with a full path.</summary>
-    Private Shared Sub WhenFileDialogOpens(file As String)
-        Dim bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        Dim tm As New Timer With {.Interval = 20}
-        AddHandler tm.Tick, Sub()
-                                For Each fm As Form In Application.OpenForms
-                                    If fm.GetType().Name = "DialogForm" AndAlso fm.Visible Then
-                                        Dim dlg = GetType(CommonDialog).Assembly.GetType("System.Windows.Forms.CommonDialog+DialogForm").GetField("owner", bf).GetValue(fm)
-                                        If TypeOf dlg IsNot FileDialog Then Continue For
-                                        tm.Stop()
-                                        tm.Dispose()
-                                        CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(dlg), ComboBox).Text = file
-                                        CType(GetType(FileDialog).GetField("openSaveButton", bf).GetValue(dlg), Button).PerformClick()
-                                        Return
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
     End Sub
 
     Private Shared Function TempDir() As String

@@ -475,21 +475,6 @@ Public Class N4JobsTests
         Return System.Text.Encoding.ASCII.GetString(t, start, size).TrimEnd(ChrW(0))
     End Function
 
-    ''' <summary>Runs act on the UI loop once cond holds (inside modal dialogs); after a bound of rounds, runs it anyway.</summary>
-    Private Shared Sub WhenTrue(cond As Func(Of Boolean), act As Action)
-        Dim tm As New Timer With {.Interval = 20}
-        Dim ticks As Integer = 0
-        AddHandler tm.Tick, Sub()
-                                ticks += 1
-                                If ticks > 3000 OrElse cond() Then
-                                    tm.Stop()
-                                    tm.Dispose()
-                                    act()
-                                End If
-                            End Sub
-        tm.Start()
-    End Sub
-
     ''' <summary>Table n as the stand-in last saved it.</summary>
     Private Function StateTable(n As Integer) As Byte()
         Dim m = Regex.Match(File.ReadAllText(StateFile), """t"":.*?""" & n & """: ""([^""]*)""")

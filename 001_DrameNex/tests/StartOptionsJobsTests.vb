@@ -33,27 +33,6 @@ Public Class StartOptionsJobsTests
         Return file
     End Function
 
-    ''' <summary>Answers the next (Mono) file dialog with a full path, as a user typing it and pressing Open/Save.</summary>
-    Private Shared Sub WhenFileDialogOpens(file As String)
-        Dim tm As New Timer With {.Interval = 20}
-        AddHandler tm.Tick, Sub()
-                                For Each fm As Form In Application.OpenForms
-                                    If fm.GetType().Name = "DialogForm" AndAlso fm.Visible Then
-                                        Dim dlg = GetType(CommonDialog).Assembly.GetType("System.Windows.Forms.CommonDialog+DialogForm") _
-                                            .GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fm)
-                                        If TypeOf dlg IsNot FileDialog Then Continue For
-                                        tm.Stop()
-                                        tm.Dispose()
-                                        Dim pf = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg)
-                                        CType(pf("fileNameComboBox"), ComboBox).Text = file
-                                        CType(pf("openSaveButton"), Button).PerformClick()
-                                        Return
-                                    End If
-                                Next
-                            End Sub
-        tm.Start()
-    End Sub
-
     Private Shared Sub AssertSimulatorLoadedAndLoggedOn(f As Form1)
         PumpUntil(Function() Comms.LoggerAttached AndAlso f.MainTabControl.TabPages.Contains(f.C4_GeneralTab), "logon to the loaded simulator")
         PumpUntil(Function() Queues.CQRequests.Count = 0, "first reads done")

@@ -1,40 +1,6 @@
 ''' <summary>J60, J62, J64, J65: the C4 tab pages of the main window, against the built-in simulator.</summary>
 Public Class TabJobsTests
 
-    ''' <summary>Simulator > Settings as the user fills it (version, expansion), before Communicate.</summary>
-    Private Shared Sub SetSimulator(f As Form1, version As String, Optional expansion As String = "NONE")
-        WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
-                                                     d.VersionTextBox.Text = version
-                                                     d.ExpansionComboBox.SelectedItem = expansion
-                                                     d.OK_Button.PerformClick()
-                                                 End Sub)
-        f.SimulatorSettingsToolStripMenuItem.PerformClick()
-        Assert.Equal(version, Options.CurrentOptions.SimuVersion)
-    End Sub
-
-    ''' <summary>Puts the simulator back to the default C401 for the tests that follow.</summary>
-    Private Shared Sub CloseAndResetSimulator(f As Form1)
-        CloseMainWindow(f)
-        ' The settings' OK rebuilds NV memory only; RAM (channels, outputs) would carry into the next test.
-        If Simulator_C4.Simu_Memory IsNot Nothing Then Array.Clear(Simulator_C4.Simu_Memory, 0, Simulator_C4.Simu_Memory.Length)
-        WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
-                                                     d.VersionTextBox.Text = "C401"
-                                                     d.ExpansionComboBox.SelectedItem = "NONE"
-                                                     d.OK_Button.PerformClick()
-                                                 End Sub)
-        Using s As New SimulatorSettingsForm
-            s.ShowDialog()
-        End Using
-    End Sub
-
-    ''' <summary>Clicks the tab's header (under Mono the first page added shows only once selected again).</summary>
-    Private Shared Sub ShowTab(f As Form1, page As TabPage)
-        If f.MainTabControl.SelectedTab Is page Then f.MainTabControl.SelectedIndex = If(f.MainTabControl.SelectedIndex = 0, 1, 0)
-        WaitIdle()
-        f.MainTabControl.SelectedTab = page
-        WaitIdle()
-    End Sub
-
     ''' <summary>Runs the simulator and gives the simulated logger a notepad (lines end with CR, from its start pointer).</summary>
     Private Shared Sub RunSimulatorWithNotepad(f As Form1, ParamArray lines As String())
         If Not Simulator_C4.Simu_Running Then f.SimulatorRunToolStripMenuItem.PerformClick()
@@ -47,22 +13,7 @@ Public Class TabJobsTests
         Simulator_C4.Simu_Memory(&HD8) = a And 255
     End Sub
 
-    ''' <summary>The simulated logger's notepad text.</summary>
-    Private Shared Function SimulatorNotepad() As String
-        Dim s = Simulator_C4.Simu_Memory(&H1BE) * 256 + Simulator_C4.Simu_Memory(&H1BF)
-        Dim e = Simulator_C4.Simu_Memory(&HD7) * 256 + Simulator_C4.Simu_Memory(&HD8)
-        Return System.Text.Encoding.ASCII.GetString(Simulator_C4.Simu_Memory, s, e - s)
-    End Function
-
     Private Shared ReadOnly TestNotepad As String() = {"TEST SITE", "Site name:\ABC                \Job:\J1        \", "Flow\", "\"}
-
-    ''' <summary>Opens the context menu on the control as a right click does (Mono's Show(control, point) leaves SourceControl unset).</summary>
-    Private Shared Sub OpenContextMenu(menu As ContextMenuStrip, c As Control)
-        Dim setSource = GetType(ContextMenuStrip).GetMethod("SetSourceControl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        If setSource IsNot Nothing Then setSource.Invoke(menu, New Object() {c})
-        menu.Show(c, New Drawing.Point(2, 2))
-        Pump(3)
-    End Sub
 
     ''' <summary>A key press arriving at the focused tab control.</summary>
     Private Shared Sub PressKey(f As Form1, key As Keys)
@@ -77,22 +28,6 @@ Public Class TabJobsTests
         For i = 0 To types.Length - 1
             Simulator_C4.Simu_Memory(80 + i * 2) = CByte(types(i))
         Next
-    End Sub
-
-    Private Shared Function SimulatorString(address As Integer, length As Integer) As String
-        Return System.Text.Encoding.ASCII.GetString(Simulator_C4.Simu_Memory, address, length).TrimEnd(ChrW(0))
-    End Function
-
-    Private Shared Sub SelectRow(lv As ListView, index As Integer)
-        For Each it As ListViewItem In lv.Items
-            it.Selected = (it.Index = index)
-        Next
-        Pump(3)
-    End Sub
-
-    Private Shared Sub WaitIdle()
-        PumpUntil(Function() Queues.CQRequests.Count = 0, "comms queue empty")
-        Pump(10)
     End Sub
 
     ''' <summary>J64: Set Clock writes the PC time; Start (StartLoggingForm) and Stop (StopLoggingForm) recording.</summary>

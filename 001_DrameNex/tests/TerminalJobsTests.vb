@@ -160,27 +160,6 @@ Public Class TerminalJobsTests
         Return Nothing
     End Function
 
-    ''' <summary>Answers the next (Mono) file dialog with a full path.</summary>
-    Private Shared Sub WhenFileDialogOpens(file As String)
-        Dim bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        WhenTrue(Function()
-                     For Each fm As Form In Application.OpenForms
-                         If fm.GetType().Name = "DialogForm" AndAlso fm.Visible Then Return True
-                     Next
-                     Return False
-                 End Function,
-                 Sub()
-                     For Each fm As Form In Application.OpenForms
-                         If fm.GetType().Name = "DialogForm" AndAlso fm.Visible Then
-                             Dim dlg = GetType(CommonDialog).Assembly.GetType("System.Windows.Forms.CommonDialog+DialogForm").GetField("owner", bf).GetValue(fm)
-                             CType(GetType(FileDialog).GetField("fileNameComboBox", bf).GetValue(dlg), ComboBox).Text = file
-                             CType(GetType(FileDialog).GetField("openSaveButton", bf).GetValue(dlg), Button).PerformClick()
-                             Return
-                         End If
-                     Next
-                 End Sub)
-    End Sub
-
     <Fact>
     Public Sub T1_DumbTerminalSendsKeysShowsRepliesWithTimeStampsAndEscCloses()
         StartStandIn()

@@ -76,4 +76,74 @@ Friend Module TestSupport
         WatchUnansweredMessageBoxes(False)
         If Simulator_C4.Simu_Running Then Simulator_C4.Simu_Running = False
     End Sub
+
+    ''' <summary>Grants licensed Options2 bits in this call only and lets the main window show its menus for them.</summary>
+    Friend Sub License(f As Form1, bits As Options.Options2)
+        Options.CurrentOptions.LicensedOptions = Options.CurrentOptions.LicensedOptions Or CULng(bits)
+        Options.CurrentOptions.OptionsList2 = Options.CurrentOptions.OptionsList2 Or CULng(bits)
+        GetType(Form1).GetMethod("UpdateMenusOnOptions", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+    End Sub
+
+    Friend Function SimulatorString(address As Integer, length As Integer) As String
+        Return System.Text.Encoding.ASCII.GetString(Simulator_C4.Simu_Memory, address, length).TrimEnd(ChrW(0))
+    End Function
+
+    Friend Sub WaitIdle()
+        PumpUntil(Function() Queues.CQRequests.Count = 0, "comms queue empty")
+        Pump(10)
+    End Sub
+
+    ''' <summary>Clicks the tab's header (under Mono the first page added shows only once selected again).</summary>
+    Friend Sub ShowTab(f As Form1, page As TabPage)
+        If f.MainTabControl.SelectedTab Is page Then f.MainTabControl.SelectedIndex = If(f.MainTabControl.SelectedIndex = 0, 1, 0)
+        WaitIdle()
+        f.MainTabControl.SelectedTab = page
+        WaitIdle()
+    End Sub
+
+    ''' <summary>Closes the window and puts the simulator back to the default C401 for the tests that follow.</summary>
+    Friend Sub CloseAndResetSimulator(f As Form1)
+        CloseMainWindow(f)
+        If Simulator_C4.Simu_Memory IsNot Nothing Then Array.Clear(Simulator_C4.Simu_Memory, 0, Simulator_C4.Simu_Memory.Length)
+        WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
+                                                     d.VersionTextBox.Text = "C401"
+                                                     d.ExpansionComboBox.SelectedItem = "NONE"
+                                                     d.OK_Button.PerformClick()
+                                                 End Sub)
+        Using s As New SimulatorSettingsForm
+            s.ShowDialog()
+        End Using
+    End Sub
+
+    ''' <summary>The notepad text held in the simulated logger's memory.</summary>
+    Friend Function SimulatorNotepad() As String
+        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
+        Dim sim = GetType(Simulator_C4)
+        Dim first = CInt(sim.GetMethod("GetNotepadStartPointer", flags).Invoke(Nothing, Nothing))
+        Dim last = CInt(sim.GetMethod("GetNotepadEndPointer", flags).Invoke(Nothing, Nothing))
+        Dim bank = CInt(sim.GetMethod("GetNotepadBank", flags).Invoke(Nothing, Nothing))
+        Dim sb As New System.Text.StringBuilder
+        For a = first To last - 1
+            sb.Append(ChrW(If(bank = 128 OrElse (bank = 0 And a >= &H8000), Simulator_C4.Simu_Memory(a), Simulator_C4.Simu_ExtendedMemory(bank, a))))
+        Next
+        Return sb.ToString
+    End Function
+
+    Friend Sub SelectRow(lv As ListView, index As Integer)
+        For Each it As ListViewItem In lv.Items
+            it.Selected = (it.Index = index)
+        Next
+        Pump(3)
+    End Sub
+
+    ''' <summary>Simulator > Settings as the user fills it (version, expansion), before Communicate.</summary>
+    Friend Sub SetSimulator(f As Form1, version As String, Optional expansion As String = "NONE")
+        WhenDialogOpens(Of SimulatorSettingsForm)(Sub(d)
+                                                     d.VersionTextBox.Text = version
+                                                     d.ExpansionComboBox.SelectedItem = expansion
+                                                     d.OK_Button.PerformClick()
+                                                 End Sub)
+        f.SimulatorSettingsToolStripMenuItem.PerformClick()
+        Assert.Equal(version, Options.CurrentOptions.SimuVersion)
+    End Sub
 End Module

@@ -6,13 +6,6 @@ Imports System.IO
 ''' </summary>
 Public Class ToolsJobsTests
 
-    ''' <summary>Grants licensed Options2 bits in this call only and lets the main window show its menus for them.</summary>
-    Private Shared Sub License(f As Form1, bits As Options.Options2)
-        Options.CurrentOptions.LicensedOptions = Options.CurrentOptions.LicensedOptions Or CULng(bits)
-        Options.CurrentOptions.OptionsList2 = Options.CurrentOptions.OptionsList2 Or CULng(bits)
-        GetType(Form1).GetMethod("UpdateMenusOnOptions", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
-    End Sub
-
     <Fact>
     Public Sub J58_ShortcutKeysListsMenuShortcutsAndKeyboardKeys()
         Dim f = StartMainWindow()
@@ -228,7 +221,6 @@ Public Class ToolsJobsTests
             CloseMainWindow(f)
         End Try
     End Sub
-    Private Shared DialogFault As Exception
 
     ''' <summary>Simulator > Settings: picks the simulated logger version and expansion board (OK rebuilds the simulator).</summary>
     Private Shared Sub SetSimulator(f As Form1, version As String, exp As Logger_C4_Protocol.C4S_EXP)
@@ -249,43 +241,6 @@ Public Class ToolsJobsTests
     Private Shared Sub ClickOn(c As Control)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
-
-    ''' <summary>WhenDialogOpens, but a failure inside the dialog closes it and is thrown by ThrowDialogFault.</summary>
-    Private Shared Sub WhenOpens(Of T As Form)(act As Action(Of T))
-        DialogFault = Nothing
-        WhenDialogOpens(Of T)(Sub(d)
-                                  ' under Mono a dialog can show before its Load has run: wait for it
-                                  Dim loaded = GetType(Form).GetField("is_loaded", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                  If loaded IsNot Nothing AndAlso Not CBool(loaded.GetValue(d)) Then
-                                      WhenOpens(act)
-                                      Return
-                                  End If
-                                  Try
-                                      act(d)
-                                  Catch ex As Exception
-                                      If DialogFault Is Nothing Then DialogFault = ex
-                                      d.Close()
-                                  End Try
-                              End Sub)
-    End Sub
-
-    Private Shared Sub ThrowDialogFault()
-        If DialogFault IsNot Nothing Then Throw New Exception("in the dialog: " & DialogFault.ToString, DialogFault)
-    End Sub
-
-    ''' <summary>The notepad text held in the simulated logger's memory.</summary>
-    Private Shared Function SimulatorNotepad() As String
-        Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static
-        Dim sim = GetType(Simulator_C4)
-        Dim first = CInt(sim.GetMethod("GetNotepadStartPointer", flags).Invoke(Nothing, Nothing))
-        Dim last = CInt(sim.GetMethod("GetNotepadEndPointer", flags).Invoke(Nothing, Nothing))
-        Dim bank = CInt(sim.GetMethod("GetNotepadBank", flags).Invoke(Nothing, Nothing))
-        Dim sb As New System.Text.StringBuilder
-        For a = first To last - 1
-            sb.Append(ChrW(If(bank = 128 OrElse (bank = 0 And a >= &H8000), Simulator_C4.Simu_Memory(a), Simulator_C4.Simu_ExtendedMemory(bank, a))))
-        Next
-        Return sb.ToString
-    End Function
 
     <Fact>
     Public Sub J19_ConfigureEditEnablesAChannelAndWritesTitleAndNotesToTheLogger()
