@@ -361,21 +361,22 @@ Partial Friend Module Subroutines
     End Sub
 
     ''' <summary>
-    ''' The running copies of this program, this one included. Under Mono every copy is a mono process, so
-    ''' they are the processes whose command line names this program's .exe.
+    ''' The running copies of this program, this one included. Under Mono every other copy is a process of the
+    ''' same runtime whose command line names this program's .exe; a wrapper (a shell, xvfb-run, timeout)
+    ''' that only names the .exe is no copy.
     ''' </summary>
     Friend Function ProgramInstances() As Process()
         Dim current As Process = Process.GetCurrentProcess
         If Type.GetType("Mono.Runtime") Is Nothing Then Return Process.GetProcessesByName(current.ProcessName)
         Dim exe As String = Path.GetFileName(GetType(Form1).Assembly.Location)
-        Return Process.GetProcesses.Where(Function(p)
-                                              If p.Id = current.Id Then Return True
+        Return {current}.Concat(Process.GetProcessesByName(Path.GetFileNameWithoutExtension(current.MainModule.FileName)).Where(Function(p)
+                                              If p.Id = current.Id Then Return False
                                               Try
                                                   Return File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(ChrW(0)).Any(Function(a) String.Equals(Path.GetFileName(a), exe, StringComparison.OrdinalIgnoreCase))
                                               Catch ex As Exception
                                                   Return False ' the process has ended
                                               End Try
-                                          End Function).ToArray
+                                          End Function)).ToArray
     End Function
 
 End Module

@@ -327,4 +327,36 @@ Public Class MoreJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub J70_MsisdnServer1ItemPutsTheGprsMarkerInPager1()
+        Dim f = StartMainWindow()
+        Try
+            SetSimulator(f, "C445")   ' GPRS pressure-control alarms without the TCP/UDP ones
+            RunSimulatorWith(f, {Logger_C4_Protocol.ChType.Voltage_LoRes})
+            ConnectToSimulator(f)
+            ShowTab(f, f.C4_RemoteCommsTab)
+            f.C4_RCTabControl.SelectedTab = f.C4_RCLPPTab
+            Pump(3)
+            f.LPPCheckBox.Checked = True
+            f.PagerSMS1TextBox.Text = "447700900123"
+            PumpUntil(Function() SimulatorString(816, 16) = "447700900123", "pager number written")
+            OpenContextMenu(f.MSISDNContextMenuStrip, f.PagerSMS1TextBox)
+            Assert.True(f.TCPtoServer1ToolStripMenuItem.Visible AndAlso f.TCPtoServer1ToolStripMenuItem.Enabled)
+            Assert.False(f.TCPtoServer2ToolStripMenuItem.Available)
+            f.TCPtoServer1ToolStripMenuItem.PerformClick()
+            f.MSISDNContextMenuStrip.Close()
+            PumpUntil(Function() SimulatorString(816, 16) = "GPRS", "GPRS marker written")
+            Assert.False(f.PagerSMSExtraPanel.Enabled)
+            ' the menu ticks the server 1 mode; SMS to controller clears the marker
+            OpenContextMenu(f.MSISDNContextMenuStrip, f.PagerSMS1TextBox)
+            Assert.True(f.TCPtoServer1ToolStripMenuItem.Checked)
+            f.SMStoControllerToolStripMenuItem.PerformClick()
+            f.MSISDNContextMenuStrip.Close()
+            PumpUntil(Function() SimulatorString(816, 16) = "", "GPRS marker cleared")
+            Assert.True(f.PagerSMSExtraPanel.Enabled)
+        Finally
+            CloseAndResetSimulator(f)
+        End Try
+    End Sub
+
 End Class
