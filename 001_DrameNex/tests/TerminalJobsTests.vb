@@ -140,19 +140,6 @@ Public Class TerminalJobsTests
         End Try
     End Sub
 
-    ''' <summary>Runs act once cond holds, from the UI loop (for modal dialogs that fill themselves from the modem).</summary>
-    Private Shared Sub WhenTrue(cond As Func(Of Boolean), act As Action)
-        Dim tm As New Timer With {.Interval = 50}
-        AddHandler tm.Tick, Sub()
-                                If cond() Then
-                                    tm.Stop()
-                                    tm.Dispose()
-                                    act()
-                                End If
-                            End Sub
-        tm.Start()
-    End Sub
-
     Private Shared Function OpenDialog(Of T As Form)() As T
         For Each fm As Form In Application.OpenForms
             If TypeOf fm Is T AndAlso fm.Visible Then Return DirectCast(fm, T)
