@@ -36,6 +36,7 @@ Public Class TabJobsTests
         Dim f = StartMainWindow()
         Try
             SetSimulator(f, "C440")
+            RunSimulatorWithChannels(f, Logger_C4_Protocol.ChType.Voltage_LoRes)
             ConnectToSimulator(f)
             Assert.Equal(0, Simulator_C4.Simu_Memory(&H4006))
             PumpUntil(Function() f.SetClockButton.Enabled, "Set Clock enabled")
