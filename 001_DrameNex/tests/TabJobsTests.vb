@@ -37,6 +37,7 @@ Public Class TabJobsTests
         Try
             SetSimulator(f, "C440")
             RunSimulatorWithChannels(f, Logger_C4_Protocol.ChType.Voltage_LoRes)
+            Simulator_C4.Simu_Memory(&H40) = 1 : Simulator_C4.Simu_Memory(&H61) = 15 : Simulator_C4.Simu_Memory(&H62) = 1   ' logs every 15 minutes, as a configured channel does (no zero period)
             ConnectToSimulator(f)
             Assert.Equal(0, Simulator_C4.Simu_Memory(&H4006))
             PumpUntil(Function() f.SetClockButton.Enabled, "Set Clock enabled")
