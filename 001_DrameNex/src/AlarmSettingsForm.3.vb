@@ -395,11 +395,6 @@ Partial Public Class AlarmSettingsForm
                 DeadbandPercent = CSOSpill2Invert * (DeadbandPercent / 100)
             End If
 
-            ' Setting Value raises ValueChanged, which snaps the value to the logger's resolution
-            ' when the control is enabled. A value outside the control's Minimum/Maximum throws.
-            ThresholdLowNUD.Value = Math.Round(ThresholdAlarmLow, ChannelScaling.Decimals)
-            ThresholdHighNUD.Value = Math.Round(ThresholdAlarmHigh, ChannelScaling.Decimals)
-
             'Get the new deadband
             Dim NewDeadband As Integer = DeadbandPercent * .InputRange / .OutputRange
             Dim AdditionalInversionOffset As Single = 0
@@ -418,10 +413,15 @@ Partial Public Class AlarmSettingsForm
                 NewDeadband = 254
             End If
 
+            ' Setting Value raises ValueChanged, which snaps the value to the logger's resolution
+            ' when the control is enabled. A value outside the control's Minimum/Maximum throws.
+            ThresholdLowNUD.Value = Math.Round(ThresholdAlarmLow, ChannelScaling.Decimals)
+            ThresholdHighNUD.Value = Math.Round(ThresholdAlarmHigh, ChannelScaling.Decimals)
+
             NewRawDeadband = NewDeadband
             UpdateCSODeadbandLabel()
 
-            If NewProfileValue <> ProfileValuePercent Then
+            If NewProfileValue <> ProfileValuePercent + AdditionalInversionOffset Then
                 NewProfileValue = ProfileValuePercent + AdditionalInversionOffset
                 UpdateWriteFlatProfileLabel()
             End If
