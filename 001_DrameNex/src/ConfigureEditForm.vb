@@ -329,9 +329,13 @@ Partial Public Class ConfigureEditForm
             e.DrawBackground()
 
         Else
-            e.Graphics.FillRectangle(New SolidBrush(color_back), e.Bounds)
+            Using backBrush As New SolidBrush(color_back)
+                e.Graphics.FillRectangle(backBrush, e.Bounds)
+            End Using
         End If
-        e.Graphics.DrawString(sender.Items(e.Index).ToString(), e.Font, New SolidBrush(color_fore), New Point(e.Bounds.X, e.Bounds.Y))
+        Using foreBrush As New SolidBrush(color_fore)
+            e.Graphics.DrawString(sender.Items(e.Index).ToString(), e.Font, foreBrush, New Point(e.Bounds.X, e.Bounds.Y))
+        End Using
 
     End Sub
 
@@ -576,8 +580,8 @@ Partial Public Class ConfigureEditForm
             PopulateRangeComboBoxList(channel)
 
             ' Integer division turns tenths of a second into seconds, so 9000 becomes 900.
-            Dim Rate As Int32 = GetRateFromCB(RateComboBoxes(channel)) \ 10
-            If Rate = -1 Then Rate = 900
+            Dim Rate As Int32 = GetRateFromCB(RateComboBoxes(channel))
+            If Rate = -1 Then Rate = 900 Else Rate \= 10
             SetRateInCB(channel, Rate)
 
             CheckRates(False)
