@@ -84,6 +84,7 @@ Partial Friend Class EditNotepadForm
         HFobj.HelpFile = "OutputOffset.rtf"
         HFobj.ShowDialog()
         Form1a.FormInUse = False
+        HFobj.Dispose()
     End Sub
 
     ''' <summary>
