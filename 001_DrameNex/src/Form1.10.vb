@@ -266,17 +266,17 @@ Partial Class Form1
                                 ' The arrow is centred on the line with ArrowSize \ 2 and starts 1
                                 ' pixel above the end point so it overlaps the line. With
                                 ' ArrowSize 16 and end (100,50), it is drawn at (92,49).
-                                Case PCSLine.Standby : e.Graphics.DrawImageUnscaled(My.Resources.Arrow_Down_Grey, points(points.Length - 1).X - ArrowSize \ 2, points(points.Length - 1).Y - 1)
-                                Case PCSLine.Active : e.Graphics.DrawImageUnscaled(My.Resources.Arrow_Down_Blue, points(points.Length - 1).X - ArrowSize \ 2, points(points.Length - 1).Y - 1)
-                                Case PCSLine.Failsafe : e.Graphics.DrawImageUnscaled(My.Resources.Arrow_Down_Red, points(points.Length - 1).X - ArrowSize \ 2, points(points.Length - 1).Y - 1)
+                                Case PCSLine.Standby : DrawArrowImage(e.Graphics, My.Resources.Arrow_Down_Grey, points(points.Length - 1).X - ArrowSize \ 2, points(points.Length - 1).Y - 1)
+                                Case PCSLine.Active : DrawArrowImage(e.Graphics, My.Resources.Arrow_Down_Blue, points(points.Length - 1).X - ArrowSize \ 2, points(points.Length - 1).Y - 1)
+                                Case PCSLine.Failsafe : DrawArrowImage(e.Graphics, My.Resources.Arrow_Down_Red, points(points.Length - 1).X - ArrowSize \ 2, points(points.Length - 1).Y - 1)
                             End Select
                         Else
                             Select Case mode
                                 ' The up arrow's bottom edge lands 1 pixel below the end point:
                                 ' top = Y - ArrowSize + 1.
-                                Case PCSLine.Standby : e.Graphics.DrawImageUnscaled(My.Resources.Arrow_Up_Grey, points(points.Length - 1).X - ArrowSize \ 2, points(points.Length - 1).Y - ArrowSize + 1)
-                                Case PCSLine.Active : e.Graphics.DrawImageUnscaled(My.Resources.Arrow_Up_Blue, points(points.Length - 1).X - ArrowSize \ 2, points(points.Length - 1).Y - ArrowSize + 1)
-                                Case PCSLine.Failsafe : e.Graphics.DrawImageUnscaled(My.Resources.Arrow_Up_Red, points(points.Length - 1).X - ArrowSize \ 2, points(points.Length - 1).Y - ArrowSize + 1)
+                                Case PCSLine.Standby : DrawArrowImage(e.Graphics, My.Resources.Arrow_Up_Grey, points(points.Length - 1).X - ArrowSize \ 2, points(points.Length - 1).Y - ArrowSize + 1)
+                                Case PCSLine.Active : DrawArrowImage(e.Graphics, My.Resources.Arrow_Up_Blue, points(points.Length - 1).X - ArrowSize \ 2, points(points.Length - 1).Y - ArrowSize + 1)
+                                Case PCSLine.Failsafe : DrawArrowImage(e.Graphics, My.Resources.Arrow_Up_Red, points(points.Length - 1).X - ArrowSize \ 2, points(points.Length - 1).Y - ArrowSize + 1)
                             End Select
                         End If
                     Else
@@ -284,21 +284,27 @@ Partial Class Form1
                             Select Case mode
                                 ' ArrowSize is the image height but also serves as the width
                                 ' offset, so the arrow images must be square.
-                                Case PCSLine.Standby : e.Graphics.DrawImageUnscaled(My.Resources.Arrow_Right_Grey, points(points.Length - 1).X - 1, points(points.Length - 1).Y - ArrowSize \ 2)
-                                Case PCSLine.Active : e.Graphics.DrawImageUnscaled(My.Resources.Arrow_Right_Blue, points(points.Length - 1).X - 1, points(points.Length - 1).Y - ArrowSize \ 2)
-                                Case PCSLine.Failsafe : e.Graphics.DrawImageUnscaled(My.Resources.Arrow_Right_Red, points(points.Length - 1).X - 1, points(points.Length - 1).Y - ArrowSize \ 2)
+                                Case PCSLine.Standby : DrawArrowImage(e.Graphics, My.Resources.Arrow_Right_Grey, points(points.Length - 1).X - 1, points(points.Length - 1).Y - ArrowSize \ 2)
+                                Case PCSLine.Active : DrawArrowImage(e.Graphics, My.Resources.Arrow_Right_Blue, points(points.Length - 1).X - 1, points(points.Length - 1).Y - ArrowSize \ 2)
+                                Case PCSLine.Failsafe : DrawArrowImage(e.Graphics, My.Resources.Arrow_Right_Red, points(points.Length - 1).X - 1, points(points.Length - 1).Y - ArrowSize \ 2)
                             End Select
                         Else
                             Select Case mode
-                                Case PCSLine.Standby : e.Graphics.DrawImageUnscaled(My.Resources.Arrow_Left_Grey, points(points.Length - 1).X - ArrowSize + 1, points(points.Length - 1).Y - ArrowSize \ 2)
-                                Case PCSLine.Active : e.Graphics.DrawImageUnscaled(My.Resources.Arrow_Left_Blue, points(points.Length - 1).X - ArrowSize + 1, points(points.Length - 1).Y - ArrowSize \ 2)
-                                Case PCSLine.Failsafe : e.Graphics.DrawImageUnscaled(My.Resources.Arrow_Left_Red, points(points.Length - 1).X - ArrowSize + 1, points(points.Length - 1).Y - ArrowSize \ 2)
+                                Case PCSLine.Standby : DrawArrowImage(e.Graphics, My.Resources.Arrow_Left_Grey, points(points.Length - 1).X - ArrowSize + 1, points(points.Length - 1).Y - ArrowSize \ 2)
+                                Case PCSLine.Active : DrawArrowImage(e.Graphics, My.Resources.Arrow_Left_Blue, points(points.Length - 1).X - ArrowSize + 1, points(points.Length - 1).Y - ArrowSize \ 2)
+                                Case PCSLine.Failsafe : DrawArrowImage(e.Graphics, My.Resources.Arrow_Left_Red, points(points.Length - 1).X - ArrowSize + 1, points(points.Length - 1).Y - ArrowSize \ 2)
                             End Select
                         End If
                     End If
                 End With
             End With
         End If
+    End Sub
+
+    Private Sub DrawArrowImage(ByVal g As Graphics, ByVal img As Image, ByVal x As Integer, ByVal y As Integer)
+        Using img
+            g.DrawImageUnscaled(img, x, y)
+        End Using
     End Sub
 
     Friend Sub Close_xx_PressureControlTab()
