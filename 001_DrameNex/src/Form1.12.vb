@@ -524,6 +524,7 @@ Partial Friend Class Form1
     Private Sub SensorToolkitButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SensorToolkitButton.Click, SensorToolkitToolStripMenuItem.Click
         Dim mySensorToolkitForm As New SensorToolkitForm()
         mySensorToolkitForm.ShowDialog()
+        mySensorToolkitForm.Dispose()
     End Sub
 
     Private Sub CTabAdvancedButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CTabAdvancedButton.Click
