@@ -24,12 +24,13 @@ Partial Friend Class Form1
         Dim index As Integer
         For index = 0 To 7
             ' These are eight entries, two bytes apart (80, 82 ... 94). Bit 64 marks control
-            ' output 1 and bit 32 marks control output 2. Because of the ElseIf, an entry that
-            ' counts for output 1 is not checked for bit 32.
+            ' output 1 and bit 32 marks control output 2. An entry that counts for output 1 is
+            ' still checked for bit 32.
             Dim warningflag As Byte = C4_Memory(80 + index * 2)
             If (warningflag And 64) > 0 AndAlso Not Alarm1acknowledgeenabled Then
                 CO1warning = True
-            ElseIf (warningflag And 32) > 0 AndAlso Not Alarm2acknowledgeenabled Then
+            End If
+            If (warningflag And 32) > 0 AndAlso Not Alarm2acknowledgeenabled Then
                 CO2warning = True
             End If
         Next
