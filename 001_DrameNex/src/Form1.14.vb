@@ -265,7 +265,7 @@ Partial Friend Class Form1
             Select Case HoveredCO2
                 Case C4_ClockedOutputs.None
                     CO2GraphPictureBox.Cursor = Cursors.Default
-                Case C4_ClockedOutputs.Phase1Start, C4_ClockedOutputs.Phase1End
+                Case C4_ClockedOutputs.NewPhase1, C4_ClockedOutputs.NewPhase2
                     CO2GraphPictureBox.Cursor = Cursors.UpArrow
                 Case Else
                     CO2GraphPictureBox.Cursor = Cursors.VSplit
