@@ -50,6 +50,7 @@ Partial Class Form1
                         End If
                     End If
                 End With
+                StopLoggingFormInstance.Dispose()
                 ' release prevention of matching data file being used accidently
                 FormInUse = False
             Else
@@ -170,6 +171,7 @@ Partial Class Form1
                     C4_CQAddRead(162, 22, EventHandlerTypes.CommsEvent.C4_M00A2, 1)
                 End If
             End With
+            StartLoggingFormInstance.Dispose()
             StartLoggingFormInstance = Nothing
             ' release prevention of matching data file being used accidently
             FormInUse = False
@@ -547,13 +549,16 @@ Partial Class Form1
     ' notepad main value event text changed
     Private Sub NpMainValueTextBox_TextChanged(sender As TextBox, e As EventArgs) Handles NpMainValueTextBox1.TextChanged, NpMainValueTextBox2.TextChanged, NpMainValueTextBox3.TextChanged, NpMainValueTextBox4.TextChanged, NpMainValueTextBox5.TextChanged, NpMainValueTextBox6.TextChanged, NpMainValueTextBox7.TextChanged
         ' also handles NpMainValueTextBoxes(*).TextChanged
+        Static Stripping As Boolean
 
         If sender.Visible Then
             ' prevent processing if a single ! is entered as 
             ' !! works out to ! so exit which allows !! use as an escape character
-            If sender.Text.StartsWith("!") Then
+            If Not Stripping AndAlso sender.Text.StartsWith("!") Then
                 ' Assigning Text raises this handler again with the shortened text.
+                Stripping = True
                 sender.Text = Mid(sender.Text, 2)
+                Stripping = False
             Else
                 Dim Field As NotepadClass.Field = C4_LoggerNotepad.DisplayMainFields(sender.Tag)
                 ' Trailing spaces are ignored, so padding alone does not mark the notepad as
