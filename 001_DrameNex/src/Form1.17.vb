@@ -149,6 +149,7 @@ Partial Friend Class Form1
             ScalingChanged(-1, True)
             IndicateNotepadChanged()
         End If
+        FormatIndexForm.Dispose()
         FormatIndexForm = Nothing
         FormInUse = False
     End Sub
