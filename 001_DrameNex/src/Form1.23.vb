@@ -176,14 +176,14 @@ Partial Friend Class Form1
         ' 250*256+0 = 64000, which is Daily1.
         w = CUShort(C4_Memory(CInt(ibg)) * 256 + C4_Memory(CInt(ibg) + 1))
         byteD = C4_Memory(259)
-        ' A zero in byte 259 is read as 1 so the divisions below can never divide by zero.
-        If byteD = 0 Then byteD = 1
         ' Weekly format needs both the Regulo feature and bit 7 of byte 259; the bit is then
         ' masked off so only the count is used as the divisor.
         IsRegulo = (CurrentFeatures_C4.IsRegulo And (byteD And &H80) > 0)  'bit 7 set means "weekly" format is used
         If IsRegulo Then
             byteD = CByte(byteD And &H7F)
         End If
+        ' A zero count is read as 1 so the divisions below can never divide by zero.
+        If byteD = 0 Then byteD = 1
         Select Case w
             ' Select Case takes the first matching case. With a count of 4, Daily1 is 64512-720 =
             ' 63792, Daily2 is 64512-360 = 64152 and Weekly is 64512-2520 = 61992.
@@ -237,6 +237,7 @@ Partial Friend Class Form1
             ' The divisor is taken before bit 7 of byte 259 is changed. This keeps the weekly flag
             ' out of the division.
             byteD = CByte(C4_Memory(259) And &H7F) 'start with clearing indicator of "weekly" format
+            If byteD = 0 Then byteD = 1
             If profile = ProfileType.Weekly Then 'instead of Daily1 or Daily2 profiles
                 C4_Memory(259) = CByte(C4_Memory(259) Or &H80)  'set indicator to define profile as "weekly" format
                 w = CUShort(64512 - 10080 \ byteD)
