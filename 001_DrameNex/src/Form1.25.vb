@@ -276,7 +276,7 @@ Partial Friend Class Form1
                     If MsgsSentThisMonth > ResidualMessagesThisMonth Then ResidualMessagesThisMonth = 0 Else ResidualMessagesThisMonth -= MsgsSentThisMonth
                     If ResidualMessagesThisMonth = 0 Then MsgReserveLabel.Text = "0/Undefined" Else MsgReserveLabel.Text = CStr(ResidualMessagesThisMonth)
                 End If
-                MsgsSentLabel.Text = CStr(CUInt(MsgsSentEver + MsgsSentThisMonth))
+                MsgsSentLabel.Text = CStr(CUInt(MsgsSentEver) + CUInt(MsgsSentThisMonth))
                 If MsgsLeftBeforeUpdate = 65534 Then     'special case for unlimited left before update
                     MsgUpdateLabel.Text = "Unlimited"
                 ElseIf MsgsLeftBeforeUpdate = 0 Then
