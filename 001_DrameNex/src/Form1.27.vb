@@ -19,6 +19,7 @@ Partial Friend Class Form1
         ECframe.Width = Me.Width - COTIMETICK
         ECframe.HelpFile = "ErrorCategories.rtf"
         ECframe.ShowDialog()
+        ECframe.Dispose()
         DrameNexHelp.FormInUse = False
     End Sub
 
@@ -504,6 +505,7 @@ Partial Friend Class Form1
             End If ' Clear secondary APN
         End If 'Params form OK
 
+        ParamsForm.Dispose()
         ParamsForm = Nothing
 
         DrameNexHelp.FormInUse = False
