@@ -246,7 +246,7 @@ Partial Friend Class Form1
         End If
 
         'don't timetick, but check that we're connected
-        If tables = 1 And Not (rawmode) Then
+        If tables = 0 And Not (rawmode) Then
             N4_CQAddSelectTable(0S, CommsEvent.None, 1)
         End If
 
