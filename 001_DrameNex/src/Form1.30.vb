@@ -111,8 +111,9 @@ Partial Class Form1
     End Sub
 
     Private Sub SimulatorSettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SimulatorSettingsToolStripMenuItem.Click
-        Dim fmsim As SimulatorSettingsForm = New SimulatorSettingsForm()
-        fmsim.ShowDialog()
+        Using fmsim As SimulatorSettingsForm = New SimulatorSettingsForm()
+            fmsim.ShowDialog()
+        End Using
     End Sub
     Private Sub SimulatorControlToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SimulatorControlToolStripMenuItem.Click
         ' This menu item toggles the window. A second click closes it, and the checked mark in the
