@@ -349,6 +349,7 @@ Partial Friend Class Form1
         End If
 
         Calibrate_N4_Obj.ShowDialog()
+        Calibrate_N4_Obj.Dispose()
         Calibrate_N4_Obj = Nothing
 
         FormInUse = False
