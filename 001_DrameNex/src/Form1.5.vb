@@ -55,13 +55,13 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
         If table(COTIMETICK) < DigitalAlarmsAllEnables Then
             message &= "  ● Enable all channels" & vbCrLf
         End If
-        ' The saved values are taken even if the user answers No. Stop only uses them after a
-        ' confirmed start has enabled its button.
-        DigitalAlarmsSaveEnables = table(COTIMETICK)
+        ' The saved values are taken even if the user answers No, but not while a test is already
+        ' running. Stop only uses them after a confirmed start has enabled its button.
+        If Not StopTestDigitalAlarmsButton.Enabled Then DigitalAlarmsSaveEnables = table(COTIMETICK)
         If N4_ScanTimeNUD.Value > 1 Then
             message &= "  ● Set Scan Time to 1 sec" & vbCrLf
         End If
-        DigitalAlarmsSaveScanTime = CType(N4_ScanTimeNUD.Value, Byte)
+        If Not StopTestDigitalAlarmsButton.Enabled Then DigitalAlarmsSaveScanTime = CType(N4_ScanTimeNUD.Value, Byte)
         If N4_DataPresent Then
             message &= "  ● Clear data" & vbCrLf
         End If
