@@ -12,8 +12,8 @@ Partial Friend Class Form1
         ' unmarked.
         If Logger_N4_Protocol.N4_Tables(0) IsNot Nothing AndAlso N4_ScratchpadTextBox.Enabled AndAlso N4_ScratchpadTextBox.Text <> Logger_N4_Protocol.N4_SavedScratchpad Then
             IndicateNotepadChanged()
-            N4_UpdateScratchpadCharsUsedLabel()
         End If
+        N4_UpdateScratchpadCharsUsedLabel()
     End Sub
 
     Private Sub N4_UpdateScratchpadCharsUsedLabel()
