@@ -23,7 +23,7 @@ Partial Friend Class Form1
 		N4_PCSLine03 = {New Point(N4_OutletCrossLocation.X + CrossSize \ 2, N4_PRVPictureBox.Location.Y + 66 - 2), _
 						New Point(N4_OutletCrossLocation.X + CrossSize \ 2, N4_OutletCrossLocation.Y + CrossSize - 2 + ArrowSize)}
 		N4_PCSLine04 = {New Point(N4_OutletCrossLocation.X, N4_OutletCrossLocation.Y + CrossSize \ 2), _
-						New Point(N4_PRVPictureBox.Location.X + 145 - 2 + ArrowSize, C4_OutletCrossLocation.Y + CrossSize \ 2)}
+						New Point(N4_PRVPictureBox.Location.X + 145 - 2 + ArrowSize, N4_OutletCrossLocation.Y + CrossSize \ 2)}
 
 		With N4_OutletModeComboBox.Items
 			.Clear()
