@@ -269,10 +269,11 @@ Partial Friend Class Form1
                 'Now correct to valid value
 
                 If s > 255 * profile_increment Then s = 255 * profile_increment
+                If s > 1439 Then s = 1439
 
                 ' Floors to a slot boundary after capping at 255 slots, since byte 5 is one byte.
                 ' With 15-minute slots, 10:07 is 607, floors to 600, and byte 5 gets 40.
-                s = s \ profile_increment * profile_increment
+                s = (s \ profile_increment) * profile_increment
 
                 'set LastSwitchMinute in memory
 
@@ -445,6 +446,8 @@ Partial Friend Class Form1
                 'Now correct to valid value
 
                 If s > 255 * IoFinterval \ 600 Then s = 255 * IoFinterval \ 600
+                If s > 1439 Then s = 1439
+                If IoFinterval = 0 Then Exit Sub
 
                 ' Floors to a whole number of intervals. With a rate of 9000 (15 minutes), 10:07
                 ' is 607, and 607 × 600 \ 9000 = 40 intervals, shown again as 600 minutes.
@@ -510,6 +513,8 @@ Partial Friend Class Form1
                 'Now correct to valid value
 
                 If s > 255 * IoFinterval \ 600 Then s = 255 * IoFinterval \ 600
+                If s > 1439 Then s = 1439
+                If IoFinterval = 0 Then Exit Sub
 
                 ' Same flooring as the start time. Byte 37 holds the end time as an interval
                 ' count.
