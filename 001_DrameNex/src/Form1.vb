@@ -809,35 +809,35 @@ Partial Friend Class Form1
     End Function
 
     Private Function CommsEventHandler_CriticalEnd1() As Boolean
-        CriticalComms = CriticalComms And &HFE
+        CriticalComms = CriticalComms And &HFFFE
     End Function
 
     Private Function CommsEventHandler_CriticalEnd2() As Boolean
-        CriticalComms = CriticalComms And &HFD
+        CriticalComms = CriticalComms And &HFFFD
     End Function
 
     Private Function CommsEventHandler_CriticalEnd3() As Boolean
-        CriticalComms = CriticalComms And &HFB
+        CriticalComms = CriticalComms And &HFFFB
     End Function
 
     Private Function CommsEventHandler_CriticalEnd4() As Boolean
-        CriticalComms = CriticalComms And &HF7
+        CriticalComms = CriticalComms And &HFFF7
     End Function
 
     Private Function CommsEventHandler_CriticalEnd5() As Boolean
-        CriticalComms = CriticalComms And &HEF
+        CriticalComms = CriticalComms And &HFFEF
     End Function
 
     Private Function CommsEventHandler_CriticalEnd6() As Boolean
-        CriticalComms = CriticalComms And &HDF
+        CriticalComms = CriticalComms And &HFFDF
     End Function
 
     Private Function CommsEventHandler_CriticalEnd7() As Boolean
-        CriticalComms = CriticalComms And &HBF
+        CriticalComms = CriticalComms And &HFFBF
     End Function
 
     Private Function CommsEventHandler_CriticalEnd8() As Boolean
-        CriticalComms = CriticalComms And &H7F
+        CriticalComms = CriticalComms And &HFF7F
     End Function
 
     Private Function CommsEventHandler_CriticalEnd9() As Boolean
