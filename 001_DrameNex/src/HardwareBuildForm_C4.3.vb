@@ -47,7 +47,7 @@ Partial Friend Class HardwareBuildForm_C4
         ' The Tag was set by UpdateWarning. Resetting copies the stored default text back.
         Dim tb As TextBox = CType(sender.Tag, TextBox)
         If MsgBox("Current value is not the default " + tb.Tag + vbCrLf + vbCrLf + _
-                  "Reset to default?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
+                  "Reset to default?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
             tb.Text = CType(tb.Tag, String)
         End If
     End Sub
@@ -252,6 +252,7 @@ Partial Friend Class HardwareBuildForm_C4
 
             ExpansionSignalsDirTextBox.Text = ConvertByteToBinaryString(HWMAP_EXTEXP_DIR, 5)
             ExpansionSignalsLevelTextBox.Text = ConvertByteToBinaryString(HWMAP_EXTEXP_LEVEL, 5)
+            UpdateWarnings()
 
             UpdateChannelMappingAndShadow = True
         End If
@@ -597,6 +598,7 @@ Partial Friend Class HardwareBuildForm_C4
             SetExp8ChVoltage(CByte(Exp8ChVoltageCalNUD.Value))
             SetExp8ChOffset(CByte(Exp8ChOffsetCalNUD.Value))
         End Select
+        chvf.Dispose()
     End Sub
 
     Private Sub SetExp8ChVoltage(ByVal voltage As Byte)
