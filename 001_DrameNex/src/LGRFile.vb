@@ -527,6 +527,7 @@
   Friend Function LGRMemoryArrayToString(ByVal baseaddress As UShort, ByVal length As Integer) As String
     Dim s As String = ""
     Dim tabptr As Integer = TableOffsetFromAddress(baseaddress)
+    If tabptr = 0 Then Return s
     For i As Integer = 0 To length - 1
       Dim c As Byte = Tables(tabptr + i)
       If c = 0 Then Exit For
