@@ -3238,6 +3238,10 @@ Module Logger_C4_Protocol
                 ' The mirror must be updated before the write is queued, because WriteFromMem
                 ' packets copy their data from the mirror when they are built.
                 C4_Memory(n) = newmemory(n)
+                If blockstart > 0 AndAlso n - blockstart >= C4_DataBlockSize Then
+                    C4_CQAddWrite(blockstart, blockend - blockstart + 1, EventHandlerTypes.CommsEvent.None, 1)
+                    blockstart = 0
+                End If
                 If blockstart = 0 Then blockstart = n
                 blockend = n
                 lingercount = 0
