@@ -91,7 +91,7 @@ Friend Sub Refresh(ByVal linenumber As Int16)
         For j As Integer = 0 To MAXINFOFIELDS - 1
             Me.DisplayMainFields(j).Valid = False
         Next
-    ElseIf linenumber > 2 Then
+    ElseIf linenumber > 2 And linenumber <= 18 Then
         'If a line within channel 1-8 data (> line 2) changed then we need to recompute channel and scaling
         'On the assumption may have changed field identification. Must do pair 1-7, 9-16, etc. but also must
         'rescan for those after this, because channel start/end lines may have moved
@@ -155,7 +155,9 @@ Private Sub ScanLine(ByVal linenumber As Int16)
         Dim k As Int16 = 0
         'Scaling field pairs from here cycle 0 to 5
         While c <= Len(Me.Lines(linenumber))
-            If Me.GetFieldPair(linenumber, c, nplf) Then
+            ' The even line's own pairs follow the odd line's in the display table, up to its
+            ' MAXDISPLAYFIELDS slots.
+            If Me.GetFieldPair(linenumber, c, nplf) AndAlso j < MAXDISPLAYFIELDS Then
                 nplf.Valid = True
                 nplf.AffectsScaling = True
                 Me.DisplayChannelFields(channel, j) = nplf
