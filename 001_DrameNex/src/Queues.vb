@@ -30,18 +30,24 @@ Module Queues
         CommsQueue_Updated()
     End Sub
     Friend Function CommsQueue_Preview() As Byte()
-        If CQRequests.Count = 0 Then Return New Byte(0) {}
-        Return CQRequests.Item(0)
+        CQLock.TryEnterReadLock(-1)
+        Try
+            If CQRequests.Count = 0 Then Return New Byte(0) {}
+            Return CQRequests.Item(0)
+        Finally
+            CQLock.ExitReadLock()
+        End Try
     End Function
 
     Friend Sub CommsQueue_Pluck(ByRef command As Byte(), ByRef handler As EventHandlerTypes.CommsEvent)
         ' An empty queue yields a single zero byte and CommsEvent.None.
+        CQLock.TryEnterWriteLock(-1)
         If CQRequests.Count = 0 Then
             command = New Byte(0) {}
             handler = EventHandlerTypes.CommsEvent.None
+            CQLock.ExitWriteLock()
             Return
         End If
-        CQLock.TryEnterWriteLock(-1)
         ' Copies the bytes so the caller gets an array separate from the queued one.
         ReDim command(CQRequests(0).Length - 1)
         Buffer.BlockCopy(CQRequests(0), 0, command, 0, CQRequests(0).Length)
