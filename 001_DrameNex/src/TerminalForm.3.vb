@@ -363,7 +363,11 @@ Partial Friend Class TerminalForm
                         If class_error = 0 Then
                             my_data(0) = &H8
                             class_error = N4WriteCommand(my_data, 0, 94, 1)
-                            CharTextBox.AppendText("Logger reset" & ControlChars.CrLf)
+                            If class_error = 0 Then
+                                CharTextBox.AppendText("Logger reset" & ControlChars.CrLf)
+                            Else
+                                CharTextBox.AppendText(N4_ErrorToString(class_error) & ControlChars.CrLf)
+                            End If
                         Else
                             CharTextBox.AppendText(N4_ErrorToString(class_error) & ControlChars.CrLf)
                         End If
@@ -624,6 +628,9 @@ Partial Friend Class TerminalForm
                                 Dim s As String = Encoding.UTF8.GetString(queue.GetRange(i + 1, 2).ToArray)
                                 queue(i) = Val("&H" & s)
                                 queue.RemoveRange(i + 1, 2)
+                                ' Step past the decoded byte so one equal to "$" is not taken as
+                                ' a code.
+                                i += 1
                             Else
                                 ' An incomplete code at the end is dropped with the rest.
                                 queue.RemoveRange(i, queue.Count - i)
