@@ -69,7 +69,7 @@ Partial Friend Class TerminalForm
     End Sub
 
     Private Sub CopyToolTipToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Edit_CopyToolTipToolStripMenuItem.Click, CopyToolTipToolStripMenuItem.Click
-        If CopiedToolTip.Length > 0 Then Clipboard.SetText(CopiedToolTip)
+        If Len(CopiedToolTip) > 0 Then Clipboard.SetText(CopiedToolTip)
     End Sub
 
     Private Sub PasteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Edit_PasteToolStripMenuItem.Click, PasteToolStripMenuItem.Click
@@ -97,7 +97,9 @@ Partial Friend Class TerminalForm
     End Sub
 
     Private Sub ToolTip1_Draw(ByVal sender As ToolTip, ByVal e As System.Windows.Forms.DrawToolTipEventArgs) Handles ToolTip1.Draw
-        e.Graphics.FillRectangle(New SolidBrush(sender.BackColor), e.Bounds)
+        Using BackBrush As New SolidBrush(sender.BackColor)
+            e.Graphics.FillRectangle(BackBrush, e.Bounds)
+        End Using
         e.Graphics.DrawRectangle(Pens.Black, e.Bounds)
         TextRenderer.DrawText( _
             e.Graphics, e.ToolTipText, SystemFonts.DefaultFont, e.Bounds, _
