@@ -225,7 +225,7 @@ SM3:        If Form1a.TerminalIMSI.Length > 0 Then
                         CGREGerr = RegStatus2 <> RegState.Searching And RegStatus2 <> RegState.NotSearching And RegStatus2 <> RegState.Denied
                         If RegStatus2 <> LastRegStatus2 OrElse (RegStatus2 = RegState.Searching Or RegStatus2 = RegState.NotSearching Or RegStatus2 = RegState.Denied) Then
                             RegString2 = nSecs.ToString("+0 sec")
-                            If RegStatus1 = RegState.NotSupported Then
+                            If RegStatus2 = RegState.NotSupported Then
                                 RegString2 &= ", GPRS not supported"
                             Else
                                 RegString2 = RegString2 + ", " + RegStateToString(RegStatus2)
