@@ -233,7 +233,7 @@ Partial Friend Class TerminalForm
                         actmode = 1
                         nbpref = True
                     Case 31         '4G/3G/2G
-                        actmode = 5
+                        actmode = 6
                 End Select
 
                 If (nbpref = True) Then
