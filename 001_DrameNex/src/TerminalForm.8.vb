@@ -64,7 +64,7 @@ Partial Friend Class TerminalForm
                         Comms.SerialPort1.BaudRate = 9600
                         Comms.LoggedSerialStringWrite("G" & vbCr)
                         RxClear()
-                        Comms.LoggedSerialStringWrite("AT+IFC=0,0")
+                        Comms.LoggedSerialStringWrite("AT+IFC=0,0" & vbCr)
                         RxClear()
                         If ModemCmd("AT&W", -1) Then GoTo Done
                         CharTextBox.AppendText("OK" & vbCrLf)
