@@ -301,7 +301,7 @@ ExitCommsSession:
         'receive response    'max response length is 263 bytes
         CmdTimeout = Date.Now.AddSeconds(1 + (10 * (txpktlength + 6) / SerialPort1.BaudRate))
         While SerialBytesToRead() < 6
-            If SerialPortError Then Return Logger_N4_Protocol.N4_Error.NoResponse
+            If SerialPortError Then N4_CommsBusy = False : Return Logger_N4_Protocol.N4_Error.NoResponse
             If Date.Compare(Date.Now, CmdTimeout) > 0 Then
                 Dim bytesavailable As Integer = SerialBytesToRead()
                 LoggedDiscardInBuffer()
@@ -317,7 +317,7 @@ ExitCommsSession:
         ' For a 255-byte payload at 9600bps this allows 0.3 + 10*257/9600, about 0.57 s.
         CmdTimeout = Date.Now.AddSeconds(0.3 + (10 * (bytestoread + 2) / SerialPort1.BaudRate))
         While SerialBytesToRead() < bytestoread + 2
-            If SerialPortError Then Return Logger_N4_Protocol.N4_Error.NoResponse
+            If SerialPortError Then N4_CommsBusy = False : Return Logger_N4_Protocol.N4_Error.NoResponse
             If Date.Compare(Date.Now, CmdTimeout) > 0 Then
                 LoggedDiscardInBuffer()
                 N4_CommsBusy = False
