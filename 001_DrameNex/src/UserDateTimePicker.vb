@@ -14,8 +14,10 @@ Public Class UserDateTimePicker
     Protected Overrides Sub OnPaint(e As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(e)
         ' Covers everything the base painted, so only Text shows, drawn 2 pixels down.
-        e.Graphics.FillRectangle(New SolidBrush(BackColor), ClientRectangle)
-        e.Graphics.DrawString(Text, Font, New SolidBrush(ForeColor), 0, 2)
+        Using backBrush As New SolidBrush(BackColor), foreBrush As New SolidBrush(ForeColor)
+            e.Graphics.FillRectangle(backBrush, ClientRectangle)
+            e.Graphics.DrawString(Text, Font, foreBrush, 0, 2)
+        End Using
     End Sub
 
 
