@@ -295,7 +295,11 @@ Public Class MoreJobsTests
         Try
             SetSimulator(f, "C450")   ' a Cello with the pressure-control alarm features
             RunSimulatorWith(f, {Logger_C4_Protocol.ChType.Voltage_LoRes})   ' a channel that low-point pressure control can use
+            ' 65000 messages sent before this month and 1000 in it (little-endian words at 710 and 712)
+            Simulator_C4.Simu_Memory(710) = &HE8 : Simulator_C4.Simu_Memory(711) = &HFD
+            Simulator_C4.Simu_Memory(712) = &HE8 : Simulator_C4.Simu_Memory(713) = &H3
             ConnectToSimulator(f)
+            Assert.Equal("66000", f.MsgsSentLabel.Text)
             ShowTab(f, f.C4_RemoteCommsTab)
             f.C4_RCTabControl.SelectedTab = f.C4_RCBearerTab
             Pump(3)

@@ -143,6 +143,11 @@ Public Class N4JobsTests
             ShowTab(f, f.N4_PressureControlTab)
             PumpUntil(Function() f.N4_PresCon_StatusTab.Enabled AndAlso f.N4_OutletTargetValueNUD.Enabled, "pressure control tab read")
             Assert.Equal("Start Control", f.N4_StartStopControlButton.Text)
+            ' the switch time stepped up from the day's last 15-minute slot stays in it
+            f.N4_SwitchTimeDateTimePicker.Value = New Date(2000, 1, 1, 23, 45, 0)
+            f.N4_SwitchTimeDateTimePicker.Value = New Date(2000, 1, 1, 23, 46, 0)
+            Assert.Equal(New Date(2000, 1, 1, 23, 45, 0), f.N4_SwitchTimeDateTimePicker.Value)
+            PumpUntilState(7, Function(t) t(5) = 95, "switch time written as slot 95")
             f.N4_OutletTargetValueNUD.Value = f.N4_OutletTargetValueNUD.Maximum / 2
             f.N4_StartStopControlButton.PerformClick()
             PumpUntilState(7, Function(t) (t(18) And 1) = 1, "control started")

@@ -148,6 +148,36 @@ Public Class RulesTests
         np.CopyTo(copy)
         Assert.Equal(6S, copy.Count)
         Assert.Equal("Elm    ", copy.GetValueText(copy.SiteNameField))
+
+        ' The scaling line's shown pairs follow the six of the line before, as far as the seven display slots go.
+        Dim full As New NotepadClass
+        full.Add("Banner")
+        full.Add("Site name:\X\")
+        full.Add("A:\1\B:\2\C:\3\D:\4\E:\5\F:\6\")
+        full.Add("Meas:\Flow\Unit:\l/s\")
+        Assert.Equal("Flow", full.GetValueText(full.DisplayChannelFields(0, 6)))
+        Assert.Equal("l/s", full.GetScalingText(0, 1))
+    End Sub
+
+    <Fact>
+    Public Sub WriteMemoryDiffsQueuesChangedBytesInBlocksThatFitAPacket()
+        Dim savedMemory = CType(C4_Memory.Clone(), Byte())
+        Try
+            Queues.CommsQueue_Clear()
+            Dim changed = CType(C4_Memory.Clone(), Byte())
+            For a = 100 To 399 : changed(a) = CByte(changed(a) Xor &H5A) : Next   ' 300 bytes, as a rewritten table
+            Assert.True(WriteMemoryDiffs(changed, 60, 500))
+            Dim written = 0
+            For Each cmd In Queues.CQRequests
+                Assert.Equal(100 + written, cmd(1) * 256 + cmd(2))
+                Assert.InRange(CInt(cmd(3)), 1, C4_DataBlockSize)
+                written += cmd(3)
+            Next
+            Assert.Equal(300, written)
+        Finally
+            Queues.CommsQueue_Clear()
+            Array.Copy(savedMemory, C4_Memory, savedMemory.Length)
+        End Try
     End Sub
 
     <Fact>

@@ -312,9 +312,13 @@ Public Class TabJobsTests
         Dim savedFS = ""
         Try
             SetSimulator(f, "R250", "REGULO")
+            RunSimulatorWithChannels(f)
+            ' a weekly outlet profile (code 64512 - 10080) while the point count under the weekly flag of byte 259 is 0
+            Simulator_C4.Simu_Memory(259) = &H80 : Simulator_C4.Simu_Memory(261) = &HD4 : Simulator_C4.Simu_Memory(262) = &HA0
             ConnectToSimulator(f)
             savedFS = Options.CurrentOptions.ReservoirFullScale
             ShowTab(f, f.C4_PressureControlTab)
+            PumpUntil(Function() f.C4_OutletModeComboBox.Text = ControlModeText(ControlMode.TimePressureProfile), "outlet mode read")
             Dim cntflg = Logger_C4_Protocol.CNTFLG
             Assert.Equal(0, Simulator_C4.Simu_Memory(cntflg) And &H80)
             PumpUntil(Function() f.C4_ControlStatusLabel.Text = "STANDBY" AndAlso f.C4_StartStopControlButton.Enabled, "Start Control offered")

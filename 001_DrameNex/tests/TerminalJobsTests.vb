@@ -203,12 +203,12 @@ Public Class TerminalJobsTests
             PumpUntil(Function() Form1a.FunctionKeysObj IsNot Nothing AndAlso Form1a.FunctionKeysObj.Visible, "function keys window")
             page = Options.CurrentOptions.FnKeyCurrentPageIndex
             old = Options.CurrentOptions.FnKeyString(page, 0)
-            Form1a.FunctionKeysObj.KeysTableLayoutPanel.GetControlFromPosition(1, 0).Text = "$0DC"
+            Form1a.FunctionKeysObj.KeysTableLayoutPanel.GetControlFromPosition(1, 0).Text = "$0DC$24"   ' $24 is a "$" to send
             Form1a.FunctionKeysObj.CloseButton.PerformClick()
             Pump(5)
             RaiseEv(t, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.F1))
             PumpUntil(Function() t.CharTextBox.Text.Contains("C440"), "the logger answers the key's string")
-            Assert.Contains("PC>  '\rC'", StubText())
+            Assert.Contains("PC>  '\rC$'", StubText())
         Finally
             If old IsNot Nothing Then Options.CurrentOptions.FnKeyString(page, 0) = old
             CloseAll(f)
