@@ -51,7 +51,7 @@ Partial Class Form1
         Ch2_DialOnClearCheckBox.Location = New System.Drawing.Point(336, 67)
         Ch2_DialOnClearCheckBox.Name = "Ch2_DialOnClearCheckBox"
         Ch2_DialOnClearCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
-        Ch2_DialOnClearCheckBox.TabIndex = COTIMETICK
+        Ch2_DialOnClearCheckBox.TabIndex = 20
         Ch2_DialOnClearCheckBox.UseVisualStyleBackColor = True
         '
         'Ch2_DialOnAlarmCheckBox
@@ -291,7 +291,7 @@ Partial Class Form1
         N4_RepeatIntervalNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         N4_RepeatIntervalNUD.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         N4_RepeatIntervalNUD.Name = "N4_RepeatIntervalNUD"
-        N4_RepeatIntervalNUD.Size = New System.Drawing.Size(45, COTIMETICK)
+        N4_RepeatIntervalNUD.Size = New System.Drawing.Size(45, 20)
         N4_RepeatIntervalNUD.TabIndex = 69
         N4_RepeatIntervalNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         N4_RepeatIntervalNUD.Value = New Decimal(New Integer() {1, 0, 0, 0})
@@ -310,7 +310,7 @@ Partial Class Form1
         N4_NumberOfRepeatsNUD.Location = New System.Drawing.Point(208, 69)
         N4_NumberOfRepeatsNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         N4_NumberOfRepeatsNUD.Name = "N4_NumberOfRepeatsNUD"
-        N4_NumberOfRepeatsNUD.Size = New System.Drawing.Size(45, COTIMETICK)
+        N4_NumberOfRepeatsNUD.Size = New System.Drawing.Size(45, 20)
         N4_NumberOfRepeatsNUD.TabIndex = 27
         N4_NumberOfRepeatsNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -326,7 +326,7 @@ Partial Class Form1
         'N4_DataOnAlarmCheckBox
         '
         N4_DataOnAlarmCheckBox.AutoSize = True
-        N4_DataOnAlarmCheckBox.Location = New System.Drawing.Point(COTIMETICK, 70)
+        N4_DataOnAlarmCheckBox.Location = New System.Drawing.Point(20, 70)
         N4_DataOnAlarmCheckBox.Name = "N4_DataOnAlarmCheckBox"
         N4_DataOnAlarmCheckBox.Size = New System.Drawing.Size(127, 17)
         N4_DataOnAlarmCheckBox.TabIndex = 25
@@ -364,7 +364,7 @@ Partial Class Form1
         'N4_SubDailyDataCheckBox
         '
         N4_SubDailyDataCheckBox.AutoSize = True
-        N4_SubDailyDataCheckBox.Location = New System.Drawing.Point(COTIMETICK, 46)
+        N4_SubDailyDataCheckBox.Location = New System.Drawing.Point(20, 46)
         N4_SubDailyDataCheckBox.Name = "N4_SubDailyDataCheckBox"
         N4_SubDailyDataCheckBox.Size = New System.Drawing.Size(157, 17)
         N4_SubDailyDataCheckBox.TabIndex = 21
@@ -374,7 +374,7 @@ Partial Class Form1
         'N4_RegularCheckBox
         '
         N4_RegularCheckBox.AutoSize = True
-        N4_RegularCheckBox.Location = New System.Drawing.Point(COTIMETICK, 22)
+        N4_RegularCheckBox.Location = New System.Drawing.Point(20, 22)
         N4_RegularCheckBox.Name = "N4_RegularCheckBox"
         N4_RegularCheckBox.Size = New System.Drawing.Size(113, 17)
         N4_RegularCheckBox.TabIndex = ALARMLV_COLUMN_REPEATDATASEND_ENABLED
@@ -398,7 +398,7 @@ Partial Class Form1
         N4_RegularWakeupTimePicker.Location = New System.Drawing.Point(254, 19)
         N4_RegularWakeupTimePicker.Name = "N4_RegularWakeupTimePicker"
         N4_RegularWakeupTimePicker.ShowUpDown = True
-        N4_RegularWakeupTimePicker.Size = New System.Drawing.Size(58, COTIMETICK)
+        N4_RegularWakeupTimePicker.Size = New System.Drawing.Size(58, 20)
         N4_RegularWakeupTimePicker.TabIndex = 18
         N4_RegularWakeupTimePicker.Value = New Date(2000, 1, 1, 0, 0, 0, 0)
         '
@@ -427,7 +427,7 @@ Partial Class Form1
         N4_RegularDayComboBox.Location = New System.Drawing.Point(348, 19)
         N4_RegularDayComboBox.Name = "N4_RegularDayComboBox"
         N4_RegularDayComboBox.Size = New System.Drawing.Size(57, 21)
-        N4_RegularDayComboBox.TabIndex = COTIMETICK
+        N4_RegularDayComboBox.TabIndex = 20
         '
         'N4_RCTabControl
         '
@@ -493,7 +493,7 @@ Partial Class Form1
         N4_MQTTBrokerUserNameTextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_MQTTBrokerUserNameTextBox.Location = New System.Drawing.Point(78, 41)
         N4_MQTTBrokerUserNameTextBox.Name = "N4_MQTTBrokerUserNameTextBox"
-        N4_MQTTBrokerUserNameTextBox.Size = New System.Drawing.Size(125, COTIMETICK)
+        N4_MQTTBrokerUserNameTextBox.Size = New System.Drawing.Size(125, 20)
         N4_MQTTBrokerUserNameTextBox.TabIndex = 5
         '
         'N4_MQTTBrokerPasswordTextBox
@@ -502,7 +502,7 @@ Partial Class Form1
         N4_MQTTBrokerPasswordTextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_MQTTBrokerPasswordTextBox.Location = New System.Drawing.Point(78, 65)
         N4_MQTTBrokerPasswordTextBox.Name = "N4_MQTTBrokerPasswordTextBox"
-        N4_MQTTBrokerPasswordTextBox.Size = New System.Drawing.Size(125, COTIMETICK)
+        N4_MQTTBrokerPasswordTextBox.Size = New System.Drawing.Size(125, 20)
         N4_MQTTBrokerPasswordTextBox.TabIndex = 7
         '
         'Label65
@@ -516,7 +516,7 @@ Partial Class Form1
         '
         'Label147
         '
-        Label147.Location = New System.Drawing.Point(6, COTIMETICK)
+        Label147.Location = New System.Drawing.Point(6, 20)
         Label147.Name = "Label147"
         Label147.Size = New System.Drawing.Size(66, ALARMLV_COLUMN_GAP)
         Label147.TabIndex = 0
@@ -529,7 +529,7 @@ Partial Class Form1
         N4_MQTTBrokerURLTextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_MQTTBrokerURLTextBox.Location = New System.Drawing.Point(78, 17)
         N4_MQTTBrokerURLTextBox.Name = "N4_MQTTBrokerURLTextBox"
-        N4_MQTTBrokerURLTextBox.Size = New System.Drawing.Size(257, COTIMETICK)
+        N4_MQTTBrokerURLTextBox.Size = New System.Drawing.Size(257, 20)
         N4_MQTTBrokerURLTextBox.TabIndex = 1
         '
         'N4_MQTTBrokerPortTextBox
@@ -538,12 +538,12 @@ Partial Class Form1
         N4_MQTTBrokerPortTextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_MQTTBrokerPortTextBox.Location = New System.Drawing.Point(396, 17)
         N4_MQTTBrokerPortTextBox.Name = "N4_MQTTBrokerPortTextBox"
-        N4_MQTTBrokerPortTextBox.Size = New System.Drawing.Size(47, COTIMETICK)
+        N4_MQTTBrokerPortTextBox.Size = New System.Drawing.Size(47, 20)
         N4_MQTTBrokerPortTextBox.TabIndex = 3
         '
         'Label149
         '
-        Label149.Location = New System.Drawing.Point(346, COTIMETICK)
+        Label149.Location = New System.Drawing.Point(346, 20)
         Label149.Name = "Label149"
         Label149.Size = New System.Drawing.Size(44, ALARMLV_COLUMN_GAP)
         Label149.TabIndex = 2
@@ -589,7 +589,7 @@ Partial Class Form1
         N4_APNUserNameTextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_APNUserNameTextBox.Location = New System.Drawing.Point(78, 42)
         N4_APNUserNameTextBox.Name = "N4_APNUserNameTextBox"
-        N4_APNUserNameTextBox.Size = New System.Drawing.Size(125, COTIMETICK)
+        N4_APNUserNameTextBox.Size = New System.Drawing.Size(125, 20)
         N4_APNUserNameTextBox.TabIndex = 3
         '
         'N4_APNPasswordTextBox
@@ -598,7 +598,7 @@ Partial Class Form1
         N4_APNPasswordTextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_APNPasswordTextBox.Location = New System.Drawing.Point(78, 66)
         N4_APNPasswordTextBox.Name = "N4_APNPasswordTextBox"
-        N4_APNPasswordTextBox.Size = New System.Drawing.Size(125, COTIMETICK)
+        N4_APNPasswordTextBox.Size = New System.Drawing.Size(125, 20)
         N4_APNPasswordTextBox.TabIndex = 5
         N4_APNPasswordTextBox.UseSystemPasswordChar = True
         '
@@ -608,7 +608,7 @@ Partial Class Form1
         N4_APNServerTextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_APNServerTextBox.Location = New System.Drawing.Point(78, 18)
         N4_APNServerTextBox.Name = "N4_APNServerTextBox"
-        N4_APNServerTextBox.Size = New System.Drawing.Size(212, COTIMETICK)
+        N4_APNServerTextBox.Size = New System.Drawing.Size(212, 20)
         N4_APNServerTextBox.TabIndex = 1
         '
         'Label155
@@ -638,7 +638,7 @@ Partial Class Form1
         'N4_DailyModemResetCheckBox
         '
         N4_DailyModemResetCheckBox.AutoSize = True
-        N4_DailyModemResetCheckBox.Location = New System.Drawing.Point(COTIMETICK, 34)
+        N4_DailyModemResetCheckBox.Location = New System.Drawing.Point(20, 34)
         N4_DailyModemResetCheckBox.Name = "N4_DailyModemResetCheckBox"
         N4_DailyModemResetCheckBox.Size = New System.Drawing.Size(124, 17)
         N4_DailyModemResetCheckBox.TabIndex = 1
@@ -673,7 +673,7 @@ Partial Class Form1
         'N4_IPWakeupEnableCheckBox
         '
         N4_IPWakeupEnableCheckBox.AutoSize = True
-        N4_IPWakeupEnableCheckBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_AVAILABLE, COTIMETICK)
+        N4_IPWakeupEnableCheckBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_AVAILABLE, 20)
         N4_IPWakeupEnableCheckBox.Name = "N4_IPWakeupEnableCheckBox"
         N4_IPWakeupEnableCheckBox.Size = New System.Drawing.Size(59, 17)
         N4_IPWakeupEnableCheckBox.TabIndex = 0
@@ -695,7 +695,7 @@ Partial Class Form1
         N4_IPWakeupPortTextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_IPWakeupPortTextBox.Location = New System.Drawing.Point(61, 65)
         N4_IPWakeupPortTextBox.Name = "N4_IPWakeupPortTextBox"
-        N4_IPWakeupPortTextBox.Size = New System.Drawing.Size(47, COTIMETICK)
+        N4_IPWakeupPortTextBox.Size = New System.Drawing.Size(47, 20)
         N4_IPWakeupPortTextBox.TabIndex = 4
         '
         'Label157
@@ -713,7 +713,7 @@ Partial Class Form1
         N4_IPWakeupURLTextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_IPWakeupURLTextBox.Location = New System.Drawing.Point(61, 41)
         N4_IPWakeupURLTextBox.Name = "N4_IPWakeupURLTextBox"
-        N4_IPWakeupURLTextBox.Size = New System.Drawing.Size(212, COTIMETICK)
+        N4_IPWakeupURLTextBox.Size = New System.Drawing.Size(212, 20)
         N4_IPWakeupURLTextBox.TabIndex = 2
         '
         'Label61
@@ -728,7 +728,7 @@ Partial Class Form1
         'N4_MAOCheckBox
         '
         N4_MAOCheckBox.AutoSize = True
-        N4_MAOCheckBox.Location = New System.Drawing.Point(COTIMETICK, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
+        N4_MAOCheckBox.Location = New System.Drawing.Point(20, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
         N4_MAOCheckBox.Name = "N4_MAOCheckBox"
         N4_MAOCheckBox.Size = New System.Drawing.Size(205, 17)
         N4_MAOCheckBox.TabIndex = 0
@@ -752,7 +752,7 @@ Partial Class Form1
         'N4_SMSWakeupEnableCheckBox
         '
         N4_SMSWakeupEnableCheckBox.AutoSize = True
-        N4_SMSWakeupEnableCheckBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_AVAILABLE, COTIMETICK)
+        N4_SMSWakeupEnableCheckBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_AVAILABLE, 20)
         N4_SMSWakeupEnableCheckBox.Name = "N4_SMSWakeupEnableCheckBox"
         N4_SMSWakeupEnableCheckBox.Size = New System.Drawing.Size(59, 17)
         N4_SMSWakeupEnableCheckBox.TabIndex = 0
@@ -774,7 +774,7 @@ Partial Class Form1
         N4_SMSAcceptNo2TextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_SMSAcceptNo2TextBox.Location = New System.Drawing.Point(86, 65)
         N4_SMSAcceptNo2TextBox.Name = "N4_SMSAcceptNo2TextBox"
-        N4_SMSAcceptNo2TextBox.Size = New System.Drawing.Size(125, COTIMETICK)
+        N4_SMSAcceptNo2TextBox.Size = New System.Drawing.Size(125, 20)
         N4_SMSAcceptNo2TextBox.TabIndex = 4
         '
         'Label72
@@ -792,7 +792,7 @@ Partial Class Form1
         N4_SMSAcceptNo1TextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_SMSAcceptNo1TextBox.Location = New System.Drawing.Point(86, 41)
         N4_SMSAcceptNo1TextBox.Name = "N4_SMSAcceptNo1TextBox"
-        N4_SMSAcceptNo1TextBox.Size = New System.Drawing.Size(125, COTIMETICK)
+        N4_SMSAcceptNo1TextBox.Size = New System.Drawing.Size(125, 20)
         N4_SMSAcceptNo1TextBox.TabIndex = 2
         '
         'N4_RemoteCommsLoggerGroupBox
@@ -837,7 +837,7 @@ Partial Class Form1
         'N4_Dialout1WarningLabel
         '
         N4_Dialout1WarningLabel.AutoSize = True
-        N4_Dialout1WarningLabel.Location = New System.Drawing.Point(255, COTIMETICK)
+        N4_Dialout1WarningLabel.Location = New System.Drawing.Point(255, 20)
         N4_Dialout1WarningLabel.Name = "N4_Dialout1WarningLabel"
         N4_Dialout1WarningLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
         N4_Dialout1WarningLabel.TabIndex = 67
@@ -877,7 +877,7 @@ Partial Class Form1
         '
         Label73.Location = New System.Drawing.Point(6, 16)
         Label73.Name = "Label73"
-        Label73.Size = New System.Drawing.Size(107, COTIMETICK)
+        Label73.Size = New System.Drawing.Size(107, 20)
         Label73.TabIndex = 0
         Label73.Text = "Dial-out number 1:"
         Label73.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -886,7 +886,7 @@ Partial Class Form1
         '
         DialOutNumber3Label.Location = New System.Drawing.Point(6, 64)
         DialOutNumber3Label.Name = "DialOutNumber3Label"
-        DialOutNumber3Label.Size = New System.Drawing.Size(107, COTIMETICK)
+        DialOutNumber3Label.Size = New System.Drawing.Size(107, 20)
         DialOutNumber3Label.TabIndex = 4
         DialOutNumber3Label.Text = "x:"
         DialOutNumber3Label.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -897,7 +897,7 @@ Partial Class Form1
         N4_Dialout1TextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_Dialout1TextBox.Location = New System.Drawing.Point(119, 17)
         N4_Dialout1TextBox.Name = "N4_Dialout1TextBox"
-        N4_Dialout1TextBox.Size = New System.Drawing.Size(90, COTIMETICK)
+        N4_Dialout1TextBox.Size = New System.Drawing.Size(90, 20)
         N4_Dialout1TextBox.TabIndex = 1
         ToolTip1.SetToolTip(N4_Dialout1TextBox, "x")
         '
@@ -907,7 +907,7 @@ Partial Class Form1
         N4_Dialout3TextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_Dialout3TextBox.Location = New System.Drawing.Point(119, 65)
         N4_Dialout3TextBox.Name = "N4_Dialout3TextBox"
-        N4_Dialout3TextBox.Size = New System.Drawing.Size(90, COTIMETICK)
+        N4_Dialout3TextBox.Size = New System.Drawing.Size(90, 20)
         N4_Dialout3TextBox.TabIndex = 5
         ToolTip1.SetToolTip(N4_Dialout3TextBox, "x")
         '
@@ -917,7 +917,7 @@ Partial Class Form1
         N4_Dialout2TextBox.ContextMenuStrip = TextBoxContextMenuStrip
         N4_Dialout2TextBox.Location = New System.Drawing.Point(119, 41)
         N4_Dialout2TextBox.Name = "N4_Dialout2TextBox"
-        N4_Dialout2TextBox.Size = New System.Drawing.Size(90, COTIMETICK)
+        N4_Dialout2TextBox.Size = New System.Drawing.Size(90, 20)
         N4_Dialout2TextBox.TabIndex = 3
         ToolTip1.SetToolTip(N4_Dialout2TextBox, "x")
         '
@@ -925,7 +925,7 @@ Partial Class Form1
         '
         Label83.Location = New System.Drawing.Point(6, LIVEINPUTPERSISTTIME)
         Label83.Name = "Label83"
-        Label83.Size = New System.Drawing.Size(107, COTIMETICK)
+        Label83.Size = New System.Drawing.Size(107, 20)
         Label83.TabIndex = 2
         Label83.Text = "Dial-out number 2:"
         Label83.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -938,7 +938,7 @@ Partial Class Form1
         N4_PowerTab.Location = New System.Drawing.Point(4, 22)
         N4_PowerTab.Name = "N4_PowerTab"
         N4_PowerTab.Size = New System.Drawing.Size(608, 456)
-        N4_PowerTab.TabIndex = COTIMETICK
+        N4_PowerTab.TabIndex = 20
         N4_PowerTab.Text = "Power"
         '
         'N4_PowerTab_CellModGroupBox
@@ -1060,7 +1060,7 @@ Partial Class Form1
         EM_PVBattery_ThresholdNUD.Location = New System.Drawing.Point(227, 134)
         EM_PVBattery_ThresholdNUD.Maximum = New Decimal(New Integer() {ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 0, 0, 0})
         EM_PVBattery_ThresholdNUD.Name = "EM_PVBattery_ThresholdNUD"
-        EM_PVBattery_ThresholdNUD.Size = New System.Drawing.Size(52, COTIMETICK)
+        EM_PVBattery_ThresholdNUD.Size = New System.Drawing.Size(52, 20)
         EM_PVBattery_ThresholdNUD.TabIndex = 135
         EM_PVBattery_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         EM_PVBattery_ThresholdNUD.Value = New Decimal(New Integer() {ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, 0, 0, 0})

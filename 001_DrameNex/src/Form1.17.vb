@@ -489,7 +489,7 @@ Partial Friend Class Form1
     End Sub
 
     Private Sub C4_PowerTab_Paint(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.PaintEventArgs) Handles C4_PowerTab.Paint
-        Dim r As New Rectangle(276, 188, COTIMETICK, COTIMETICK)
+        Dim r As New Rectangle(276, 188, 20, 20)
         ' The pie starts at 12 o'clock and sweeps back by 6 degrees per second left in the minute.
         ' At second 15 the sweep is -270 degrees, and at second 0 it is a full circle, which is
         ' when the power parameters are re-read.

@@ -457,7 +457,7 @@ Partial Friend Class Form1
 
     Private Sub C4_RemoteCommsTab_C4_M0477()
         ' The ICCID is read as 20 bytes starting at 1143.
-        ICCIDTextBox.Text = MemoryArrayToString(1143, COTIMETICK)
+        ICCIDTextBox.Text = MemoryArrayToString(1143, 20)
         IssuerLabel.Text = FindSIMIssuerFromICCID(ICCIDTextBox.Text).LongNameAndCountry
     End Sub
 

@@ -16,7 +16,7 @@ Partial Friend Class Form1
         ECframe.Top = Me.Top + 53
         ECframe.Height = Me.Height - 80
         ECframe.Left = Me.Left + ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED
-        ECframe.Width = Me.Width - COTIMETICK
+        ECframe.Width = Me.Width - 20
         ECframe.HelpFile = "ErrorCategories.rtf"
         ECframe.ShowDialog()
         ECframe.Dispose()

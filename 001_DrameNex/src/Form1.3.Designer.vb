@@ -514,7 +514,7 @@ Partial Class Form1
         Me.PasswordTextBox.Location = New System.Drawing.Point(73, 8)
         Me.PasswordTextBox.MaxLength = 64
         Me.PasswordTextBox.Name = "PasswordTextBox"
-        Me.PasswordTextBox.Size = New System.Drawing.Size(140, COTIMETICK)
+        Me.PasswordTextBox.Size = New System.Drawing.Size(140, 20)
         Me.PasswordTextBox.TabIndex = 6
         Me.PasswordTextBox.UseSystemPasswordChar = True
         '
@@ -579,7 +579,7 @@ Partial Class Form1
         '
         'Label145
         '
-        Me.Label145.Location = New System.Drawing.Point(COTIMETICK, 5)
+        Me.Label145.Location = New System.Drawing.Point(20, 5)
         Me.Label145.Name = "Label145"
         Me.Label145.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
         Me.Label145.TabIndex = 1
@@ -599,7 +599,7 @@ Partial Class Form1
         '
         'Label140
         '
-        Me.Label140.Location = New System.Drawing.Point(COTIMETICK, 29)
+        Me.Label140.Location = New System.Drawing.Point(20, 29)
         Me.Label140.Name = "Label140"
         Me.Label140.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
         Me.Label140.TabIndex = 2
@@ -680,7 +680,7 @@ Partial Class Form1
         '
         'ClockLabel
         '
-        Me.ClockLabel.Location = New System.Drawing.Point(5, COTIMETICK)
+        Me.ClockLabel.Location = New System.Drawing.Point(5, 20)
         Me.ClockLabel.Name = "ClockLabel"
         Me.ClockLabel.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
         Me.ClockLabel.TabIndex = 0
@@ -700,7 +700,7 @@ Partial Class Form1
         '
         Me.PCClockLabel.AutoSize = True
         Me.PCClockLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.PCClockLabel.Location = New System.Drawing.Point(72, COTIMETICK)
+        Me.PCClockLabel.Location = New System.Drawing.Point(72, 20)
         Me.PCClockLabel.Name = "PCClockLabel"
         Me.PCClockLabel.Size = New System.Drawing.Size(140, ALARMLV_COLUMN_GAP)
         Me.PCClockLabel.TabIndex = 1
@@ -759,7 +759,7 @@ Partial Class Form1
         '
         'Label4
         '
-        Me.Label4.Location = New System.Drawing.Point(5, COTIMETICK)
+        Me.Label4.Location = New System.Drawing.Point(5, 20)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
         Me.Label4.TabIndex = 0
@@ -770,7 +770,7 @@ Partial Class Form1
         '
         Me.StatusLabel.AutoSize = True
         Me.StatusLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.StatusLabel.Location = New System.Drawing.Point(72, COTIMETICK)
+        Me.StatusLabel.Location = New System.Drawing.Point(72, 20)
         Me.StatusLabel.Name = "StatusLabel"
         Me.StatusLabel.Size = New System.Drawing.Size(172, ALARMLV_COLUMN_GAP)
         Me.StatusLabel.TabIndex = 1
@@ -859,7 +859,7 @@ Partial Class Form1
         Me.C4_LoggerVersionLabel.AutoSize = True
         Me.C4_LoggerVersionLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_LoggerVersionLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.C4_LoggerVersionLabel.Location = New System.Drawing.Point(89, COTIMETICK)
+        Me.C4_LoggerVersionLabel.Location = New System.Drawing.Point(89, 20)
         Me.C4_LoggerVersionLabel.Name = "C4_LoggerVersionLabel"
         Me.C4_LoggerVersionLabel.Size = New System.Drawing.Size(54, ALARMLV_COLUMN_GAP)
         Me.C4_LoggerVersionLabel.TabIndex = 1
@@ -878,7 +878,7 @@ Partial Class Form1
         'Label1
         '
         Me.Label1.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Label1.Location = New System.Drawing.Point(7, COTIMETICK)
+        Me.Label1.Location = New System.Drawing.Point(7, 20)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
         Me.Label1.TabIndex = 0
@@ -915,7 +915,7 @@ Partial Class Form1
         '
         Me.NpMainPromptLabel7.Location = New System.Drawing.Point(7, 182)
         Me.NpMainPromptLabel7.Name = "NpMainPromptLabel7"
-        Me.NpMainPromptLabel7.Size = New System.Drawing.Size(111, COTIMETICK)
+        Me.NpMainPromptLabel7.Size = New System.Drawing.Size(111, 20)
         Me.NpMainPromptLabel7.TabIndex = ALARMLV_COLUMN_GAP
         Me.NpMainPromptLabel7.Text = "Site Ref:"
         Me.NpMainPromptLabel7.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -926,7 +926,7 @@ Partial Class Form1
         Me.NpMainValueTextBox7.ContextMenuStrip = Me.TextBoxContextMenuStrip
         Me.NpMainValueTextBox7.Location = New System.Drawing.Point(124, 183)
         Me.NpMainValueTextBox7.Name = "NpMainValueTextBox7"
-        Me.NpMainValueTextBox7.Size = New System.Drawing.Size(447, COTIMETICK)
+        Me.NpMainValueTextBox7.Size = New System.Drawing.Size(447, 20)
         Me.NpMainValueTextBox7.TabIndex = ALARMLV_COLUMN_PROFILE_AVAILABLE
         '
         'TextBoxContextMenuStrip

@@ -190,8 +190,8 @@ Partial Friend Class Form1
                     If N4_ChannelsTab_AlarmEnableCheckBoxes(c, sub_c) IsNot Nothing Then
                         Dim alarmenablebyte As Byte = CByte(1 << sub_c)
                         ' The same bit selects a given alarm in both bytes: alarm enables come
-                        ' from table(COTIMETICK) and dial-on-alarm from table(21).
-                        N4_ChannelsTab_AlarmEnableCheckBoxes(c, sub_c).Checked = (table(COTIMETICK) And alarmenablebyte) > 0
+                        ' from table(20) and dial-on-alarm from table(21).
+                        N4_ChannelsTab_AlarmEnableCheckBoxes(c, sub_c).Checked = (table(20) And alarmenablebyte) > 0
                         N4_ChannelsTab_DialOnAlarmCheckBoxes(c, sub_c).Checked = (table(21) And alarmenablebyte) > 0
                     End If
                 Next

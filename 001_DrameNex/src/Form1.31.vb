@@ -8,8 +8,6 @@ Partial Friend Class Form1
 
     Private N4_ChannelsTab_StoredPointsLabels() As Label
 
-    Private Const COTIMETICK As Integer = 20
-
     Private ITabSnapshot(7) As UInteger
 
     Friend Sub UpdateRateToolStripStatusLabel()
@@ -134,7 +132,7 @@ Partial Friend Class Form1
                     For Index As Integer = 2 To listview.Columns.Count
                         ' A padding of spaces still trims to empty, so LVUpdateColumn treats these
                         ' cells as blank.
-                        LVI.SubItems.Add(IIf(initwithspaces, Space(COTIMETICK), ""))
+                        LVI.SubItems.Add(IIf(initwithspaces, Space(20), ""))
                     Next
                 End If
             End If

@@ -98,7 +98,7 @@ Partial Class Form1
         Me.PumpTimeoutNUD.Location = New System.Drawing.Point(111, 27)
         Me.PumpTimeoutNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 65536})
         Me.PumpTimeoutNUD.Name = "PumpTimeoutNUD"
-        Me.PumpTimeoutNUD.Size = New System.Drawing.Size(48, COTIMETICK)
+        Me.PumpTimeoutNUD.Size = New System.Drawing.Size(48, 20)
         Me.PumpTimeoutNUD.TabIndex = 4
         Me.PumpTimeoutNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -107,7 +107,7 @@ Partial Class Form1
         Me.ReservoirThresholdNUD.Location = New System.Drawing.Point(111, 3)
         Me.ReservoirThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.ReservoirThresholdNUD.Name = "ReservoirThresholdNUD"
-        Me.ReservoirThresholdNUD.Size = New System.Drawing.Size(60, COTIMETICK)
+        Me.ReservoirThresholdNUD.Size = New System.Drawing.Size(60, 20)
         Me.ReservoirThresholdNUD.TabIndex = 1
         Me.ReservoirThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -158,7 +158,7 @@ Partial Class Form1
         Me.C4_ExhaustTimeoutNUD.Location = New System.Drawing.Point(102, 47)
         Me.C4_ExhaustTimeoutNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.C4_ExhaustTimeoutNUD.Name = "C4_ExhaustTimeoutNUD"
-        Me.C4_ExhaustTimeoutNUD.Size = New System.Drawing.Size(48, COTIMETICK)
+        Me.C4_ExhaustTimeoutNUD.Size = New System.Drawing.Size(48, 20)
         Me.C4_ExhaustTimeoutNUD.TabIndex = 4
         Me.C4_ExhaustTimeoutNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -167,7 +167,7 @@ Partial Class Form1
         Me.C4_InletTimeoutNUD.Location = New System.Drawing.Point(102, 23)
         Me.C4_InletTimeoutNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.C4_InletTimeoutNUD.Name = "C4_InletTimeoutNUD"
-        Me.C4_InletTimeoutNUD.Size = New System.Drawing.Size(48, COTIMETICK)
+        Me.C4_InletTimeoutNUD.Size = New System.Drawing.Size(48, 20)
         Me.C4_InletTimeoutNUD.TabIndex = 1
         Me.C4_InletTimeoutNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -222,7 +222,7 @@ Partial Class Form1
         Me.C4_ControlStatusLabel.ForeColor = System.Drawing.SystemColors.ControlText
         Me.C4_ControlStatusLabel.Location = New System.Drawing.Point(220, 7)
         Me.C4_ControlStatusLabel.Name = "C4_ControlStatusLabel"
-        Me.C4_ControlStatusLabel.Size = New System.Drawing.Size(85, COTIMETICK)
+        Me.C4_ControlStatusLabel.Size = New System.Drawing.Size(85, 20)
         Me.C4_ControlStatusLabel.TabIndex = 1
         Me.C4_ControlStatusLabel.Text = PC_CONTROLLING
         Me.C4_ControlStatusLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -324,7 +324,7 @@ Partial Class Form1
         Me.WiFiInactivityTimeoutNUD.Location = New System.Drawing.Point(129, 34)
         Me.WiFiInactivityTimeoutNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.WiFiInactivityTimeoutNUD.Name = "WiFiInactivityTimeoutNUD"
-        Me.WiFiInactivityTimeoutNUD.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.WiFiInactivityTimeoutNUD.Size = New System.Drawing.Size(52, 20)
         Me.WiFiInactivityTimeoutNUD.TabIndex = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
         Me.WiFiInactivityTimeoutNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -351,7 +351,7 @@ Partial Class Form1
         Me.WiFiNoConnectTimeoutNUD.Location = New System.Drawing.Point(129, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
         Me.WiFiNoConnectTimeoutNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.WiFiNoConnectTimeoutNUD.Name = "WiFiNoConnectTimeoutNUD"
-        Me.WiFiNoConnectTimeoutNUD.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.WiFiNoConnectTimeoutNUD.Size = New System.Drawing.Size(52, 20)
         Me.WiFiNoConnectTimeoutNUD.TabIndex = 9
         Me.WiFiNoConnectTimeoutNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -378,7 +378,7 @@ Partial Class Form1
         '
         Me.WiFiPasswordTextBox.Location = New System.Drawing.Point(110, 47)
         Me.WiFiPasswordTextBox.Name = "WiFiPasswordTextBox"
-        Me.WiFiPasswordTextBox.Size = New System.Drawing.Size(100, COTIMETICK)
+        Me.WiFiPasswordTextBox.Size = New System.Drawing.Size(100, 20)
         Me.WiFiPasswordTextBox.TabIndex = 6
         Me.WiFiPasswordTextBox.UseSystemPasswordChar = True
         '
@@ -402,7 +402,7 @@ Partial Class Form1
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(21, COTIMETICK)
+        Me.Label5.Location = New System.Drawing.Point(21, 20)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
         Me.Label5.TabIndex = 3
@@ -494,7 +494,7 @@ Partial Class Form1
         Me.N4_EMUserIDNUD.Location = New System.Drawing.Point(90, 66)
         Me.N4_EMUserIDNUD.Maximum = New Decimal(New Integer() {-1, 0, 0, 0})
         Me.N4_EMUserIDNUD.Name = "N4_EMUserIDNUD"
-        Me.N4_EMUserIDNUD.Size = New System.Drawing.Size(84, COTIMETICK)
+        Me.N4_EMUserIDNUD.Size = New System.Drawing.Size(84, 20)
         Me.N4_EMUserIDNUD.TabIndex = ALARMLV_COLUMN_REPEATDATASEND_ENABLED
         Me.N4_EMUserIDNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.N4_EMUserIDNUD.Value = New Decimal(New Integer() {222222222, 0, 0, 0})
@@ -524,7 +524,7 @@ Partial Class Form1
         Me.N4_EMVersionLabel.AutoSize = True
         Me.N4_EMVersionLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.N4_EMVersionLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.N4_EMVersionLabel.Location = New System.Drawing.Point(89, COTIMETICK)
+        Me.N4_EMVersionLabel.Location = New System.Drawing.Point(89, 20)
         Me.N4_EMVersionLabel.Name = "N4_EMVersionLabel"
         Me.N4_EMVersionLabel.Size = New System.Drawing.Size(83, ALARMLV_COLUMN_GAP)
         Me.N4_EMVersionLabel.TabIndex = 1
@@ -543,7 +543,7 @@ Partial Class Form1
         'Label153
         '
         Me.Label153.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Label153.Location = New System.Drawing.Point(7, COTIMETICK)
+        Me.Label153.Location = New System.Drawing.Point(7, 20)
         Me.Label153.Name = "Label153"
         Me.Label153.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
         Me.Label153.TabIndex = 0
@@ -618,7 +618,7 @@ Partial Class Form1
         '
         'N4_ClockLabel
         '
-        Me.N4_ClockLabel.Location = New System.Drawing.Point(25, COTIMETICK)
+        Me.N4_ClockLabel.Location = New System.Drawing.Point(25, 20)
         Me.N4_ClockLabel.Name = "N4_ClockLabel"
         Me.N4_ClockLabel.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
         Me.N4_ClockLabel.TabIndex = 0
@@ -638,7 +638,7 @@ Partial Class Form1
         '
         Me.N4_PCClockLabel.AutoSize = True
         Me.N4_PCClockLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.N4_PCClockLabel.Location = New System.Drawing.Point(92, COTIMETICK)
+        Me.N4_PCClockLabel.Location = New System.Drawing.Point(92, 20)
         Me.N4_PCClockLabel.Name = "N4_PCClockLabel"
         Me.N4_PCClockLabel.Size = New System.Drawing.Size(140, ALARMLV_COLUMN_GAP)
         Me.N4_PCClockLabel.TabIndex = 1
@@ -711,14 +711,14 @@ Partial Class Form1
         Me.N4_LoggerUserCountNUD.Location = New System.Drawing.Point(90, 90)
         Me.N4_LoggerUserCountNUD.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
         Me.N4_LoggerUserCountNUD.Name = "N4_LoggerUserCountNUD"
-        Me.N4_LoggerUserCountNUD.Size = New System.Drawing.Size(60, COTIMETICK)
+        Me.N4_LoggerUserCountNUD.Size = New System.Drawing.Size(60, 20)
         Me.N4_LoggerUserCountNUD.TabIndex = ALARMLV_COLUMN_PROFILE_AVAILABLE
         Me.N4_LoggerUserCountNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.N4_LoggerUserCountNUD.Value = New Decimal(New Integer() {22222, 0, 0, 0})
         '
         'Label66
         '
-        Me.Label66.Location = New System.Drawing.Point(219, COTIMETICK)
+        Me.Label66.Location = New System.Drawing.Point(219, 20)
         Me.Label66.Name = "Label66"
         Me.Label66.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
         Me.Label66.TabIndex = 0
@@ -729,7 +729,7 @@ Partial Class Form1
         '
         Me.N4_StatusLabel.AutoSize = True
         Me.N4_StatusLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.N4_StatusLabel.Location = New System.Drawing.Point(288, COTIMETICK)
+        Me.N4_StatusLabel.Location = New System.Drawing.Point(288, 20)
         Me.N4_StatusLabel.Name = "N4_StatusLabel"
         Me.N4_StatusLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
         Me.N4_StatusLabel.TabIndex = 1
@@ -740,7 +740,7 @@ Partial Class Form1
         Me.N4_LoggerUnitID_NUD.Location = New System.Drawing.Point(90, 42)
         Me.N4_LoggerUnitID_NUD.Maximum = New Decimal(New Integer() {65534, 0, 0, 0})
         Me.N4_LoggerUnitID_NUD.Name = "N4_LoggerUnitID_NUD"
-        Me.N4_LoggerUnitID_NUD.Size = New System.Drawing.Size(60, COTIMETICK)
+        Me.N4_LoggerUnitID_NUD.Size = New System.Drawing.Size(60, 20)
         Me.N4_LoggerUnitID_NUD.TabIndex = ALARMLV_COLUMN_GAP
         Me.N4_LoggerUnitID_NUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.N4_LoggerUnitID_NUD.Value = New Decimal(New Integer() {22222, 0, 0, 0})
@@ -778,7 +778,7 @@ Partial Class Form1
         Me.N4_LoggerVersionLabel.AutoSize = True
         Me.N4_LoggerVersionLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.N4_LoggerVersionLabel.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.N4_LoggerVersionLabel.Location = New System.Drawing.Point(89, COTIMETICK)
+        Me.N4_LoggerVersionLabel.Location = New System.Drawing.Point(89, 20)
         Me.N4_LoggerVersionLabel.Name = "N4_LoggerVersionLabel"
         Me.N4_LoggerVersionLabel.Size = New System.Drawing.Size(67, ALARMLV_COLUMN_GAP)
         Me.N4_LoggerVersionLabel.TabIndex = 1
@@ -797,7 +797,7 @@ Partial Class Form1
         'Label128
         '
         Me.Label128.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Label128.Location = New System.Drawing.Point(7, COTIMETICK)
+        Me.Label128.Location = New System.Drawing.Point(7, 20)
         Me.Label128.Name = "Label128"
         Me.Label128.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
         Me.Label128.TabIndex = 0
@@ -1034,7 +1034,7 @@ Partial Class Form1
         Me.A1_OffsetNUD.Location = New System.Drawing.Point(108, 35)
         Me.A1_OffsetNUD.Maximum = New System.Decimal(New Integer() {255, 0, 0, 0})
         Me.A1_OffsetNUD.Name = "A1_OffsetNUD"
-        Me.A1_OffsetNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.A1_OffsetNUD.Size = New System.Drawing.Size(58, 20)
         Me.A1_OffsetNUD.TabIndex = 231
         Me.A1_OffsetNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.A1_OffsetNUD.Value = New System.Decimal(New Integer() {20000, 0, 0, 131072})
@@ -1115,7 +1115,7 @@ Partial Class Form1
         '
         Me.A1_RangeTextBox.Location = New System.Drawing.Point(108, 8)
         Me.A1_RangeTextBox.Name = "A1_RangeTextBox"
-        Me.A1_RangeTextBox.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.A1_RangeTextBox.Size = New System.Drawing.Size(52, 20)
         Me.A1_RangeTextBox.TabIndex = 219
         '
         'A1_UnitComboBox

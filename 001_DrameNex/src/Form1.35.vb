@@ -25,7 +25,7 @@ Partial Friend Class Form1
         Me.A1_High_ThresholdNUD.Location = New System.Drawing.Point(65, 133)
         Me.A1_High_ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.A1_High_ThresholdNUD.Name = "A1_High_ThresholdNUD"
-        Me.A1_High_ThresholdNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.A1_High_ThresholdNUD.Size = New System.Drawing.Size(58, 20)
         Me.A1_High_ThresholdNUD.TabIndex = 175
         Me.A1_High_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -294,7 +294,7 @@ Partial Friend Class Form1
         Me.A1_Low_ThresholdNUD.Location = New System.Drawing.Point(65, 207)
         Me.A1_Low_ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.A1_Low_ThresholdNUD.Name = "A1_Low_ThresholdNUD"
-        Me.A1_Low_ThresholdNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.A1_Low_ThresholdNUD.Size = New System.Drawing.Size(58, 20)
         Me.A1_Low_ThresholdNUD.TabIndex = 191
         Me.A1_Low_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -471,7 +471,7 @@ Partial Friend Class Form1
         Me.A2_OffsetNUD.Location = New System.Drawing.Point(108, 35)
         Me.A2_OffsetNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.A2_OffsetNUD.Name = "A2_OffsetNUD"
-        Me.A2_OffsetNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.A2_OffsetNUD.Size = New System.Drawing.Size(58, 20)
         Me.A2_OffsetNUD.TabIndex = 271
         Me.A2_OffsetNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -533,7 +533,7 @@ Partial Friend Class Form1
         '
         Me.A2_RangeTextBox.Location = New System.Drawing.Point(108, 8)
         Me.A2_RangeTextBox.Name = "A2_RangeTextBox"
-        Me.A2_RangeTextBox.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.A2_RangeTextBox.Size = New System.Drawing.Size(52, 20)
         Me.A2_RangeTextBox.TabIndex = 265
         '
         'A2_UnitComboBox
@@ -596,7 +596,7 @@ Partial Friend Class Form1
         Me.A2_High_ThresholdNUD.Location = New System.Drawing.Point(65, 133)
         Me.A2_High_ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.A2_High_ThresholdNUD.Name = "A2_High_ThresholdNUD"
-        Me.A2_High_ThresholdNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.A2_High_ThresholdNUD.Size = New System.Drawing.Size(58, 20)
         Me.A2_High_ThresholdNUD.TabIndex = 217
         Me.A2_High_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -856,7 +856,7 @@ Partial Friend Class Form1
         Me.A2_Low_ThresholdNUD.Location = New System.Drawing.Point(65, 207)
         Me.A2_Low_ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.A2_Low_ThresholdNUD.Name = "A2_Low_ThresholdNUD"
-        Me.A2_Low_ThresholdNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.A2_Low_ThresholdNUD.Size = New System.Drawing.Size(58, 20)
         Me.A2_Low_ThresholdNUD.TabIndex = 233
         Me.A2_Low_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -1033,7 +1033,7 @@ Partial Friend Class Form1
         Me.A3_OffsetNUD.Location = New System.Drawing.Point(108, 35)
         Me.A3_OffsetNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.A3_OffsetNUD.Name = "A3_OffsetNUD"
-        Me.A3_OffsetNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.A3_OffsetNUD.Size = New System.Drawing.Size(58, 20)
         Me.A3_OffsetNUD.TabIndex = 313
         Me.A3_OffsetNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '

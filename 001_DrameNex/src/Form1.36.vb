@@ -10,7 +10,7 @@ Partial Friend Class Form1
         Me.A3_RateComboBox.TabIndex = 306
         Me.A3_RangeTextBox.Location = New System.Drawing.Point(108, 8)
         Me.A3_RangeTextBox.Name = "A3_RangeTextBox"
-        Me.A3_RangeTextBox.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.A3_RangeTextBox.Size = New System.Drawing.Size(52, 20)
         Me.A3_RangeTextBox.TabIndex = 307
         Me.A3_UnitComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.A3_UnitComboBox.FormattingEnabled = True
@@ -52,7 +52,7 @@ Partial Friend Class Form1
         Me.A3_High_ThresholdNUD.Location = New System.Drawing.Point(65, 133)
         Me.A3_High_ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.A3_High_ThresholdNUD.Name = "A3_High_ThresholdNUD"
-        Me.A3_High_ThresholdNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.A3_High_ThresholdNUD.Size = New System.Drawing.Size(58, 20)
         Me.A3_High_ThresholdNUD.TabIndex = 259
         Me.A3_High_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.A3_NALow_ClearButton.Location = New System.Drawing.Point(328, 252)
@@ -228,7 +228,7 @@ Partial Friend Class Form1
         Me.A3_Low_ThresholdNUD.Location = New System.Drawing.Point(65, 207)
         Me.A3_Low_ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.A3_Low_ThresholdNUD.Name = "A3_Low_ThresholdNUD"
-        Me.A3_Low_ThresholdNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.A3_Low_ThresholdNUD.Size = New System.Drawing.Size(58, 20)
         Me.A3_Low_ThresholdNUD.TabIndex = 275
         Me.A3_Low_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.A3_NAHigh_AlarmEnableCheckBox.AutoSize = True
@@ -367,7 +367,7 @@ Partial Friend Class Form1
         Me.A4_OffsetNUD.Location = New System.Drawing.Point(108, 35)
         Me.A4_OffsetNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.A4_OffsetNUD.Name = "A4_OffsetNUD"
-        Me.A4_OffsetNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.A4_OffsetNUD.Size = New System.Drawing.Size(58, 20)
         Me.A4_OffsetNUD.TabIndex = 355
         Me.A4_OffsetNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.A4_StoredPointsLabel.AutoSize = True
@@ -408,7 +408,7 @@ Partial Friend Class Form1
         Me.A4_RateComboBox.TabIndex = 348
         Me.A4_RangeTextBox.Location = New System.Drawing.Point(108, 8)
         Me.A4_RangeTextBox.Name = "A4_RangeTextBox"
-        Me.A4_RangeTextBox.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.A4_RangeTextBox.Size = New System.Drawing.Size(52, 20)
         Me.A4_RangeTextBox.TabIndex = 349
         Me.A4_UnitComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.A4_UnitComboBox.FormattingEnabled = True
@@ -450,7 +450,7 @@ Partial Friend Class Form1
         Me.A4_High_ThresholdNUD.Location = New System.Drawing.Point(65, 133)
         Me.A4_High_ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.A4_High_ThresholdNUD.Name = "A4_High_ThresholdNUD"
-        Me.A4_High_ThresholdNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.A4_High_ThresholdNUD.Size = New System.Drawing.Size(58, 20)
         Me.A4_High_ThresholdNUD.TabIndex = 301
         Me.A4_High_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.A4_NALow_ClearButton.Location = New System.Drawing.Point(328, 252)
@@ -626,7 +626,7 @@ Partial Friend Class Form1
         Me.A4_Low_ThresholdNUD.Location = New System.Drawing.Point(65, 207)
         Me.A4_Low_ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.A4_Low_ThresholdNUD.Name = "A4_Low_ThresholdNUD"
-        Me.A4_Low_ThresholdNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.A4_Low_ThresholdNUD.Size = New System.Drawing.Size(58, 20)
         Me.A4_Low_ThresholdNUD.TabIndex = 317
         Me.A4_Low_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.A4_NAHigh_AlarmEnableCheckBox.AutoSize = True

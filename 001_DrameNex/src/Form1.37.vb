@@ -23,7 +23,7 @@ Partial Friend Class Form1
         Me.N4_IoFEndTimeDateTimePicker.Location = New System.Drawing.Point(106, 89)
         Me.N4_IoFEndTimeDateTimePicker.Name = "N4_IoFEndTimeDateTimePicker"
         Me.N4_IoFEndTimeDateTimePicker.ShowUpDown = true
-        Me.N4_IoFEndTimeDateTimePicker.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.N4_IoFEndTimeDateTimePicker.Size = New System.Drawing.Size(58, 20)
         Me.N4_IoFEndTimeDateTimePicker.TabIndex = 7
         Me.N4_IoFEndTimeDateTimePicker.Value = New Date(2000, 1, 1, 0, 0, 0, 0)
         'N4_IofStartTimeDateTimePicker
@@ -32,7 +32,7 @@ Partial Friend Class Form1
         Me.N4_IofStartTimeDateTimePicker.Location = New System.Drawing.Point(106, 65)
         Me.N4_IofStartTimeDateTimePicker.Name = "N4_IofStartTimeDateTimePicker"
         Me.N4_IofStartTimeDateTimePicker.ShowUpDown = true
-        Me.N4_IofStartTimeDateTimePicker.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.N4_IofStartTimeDateTimePicker.Size = New System.Drawing.Size(58, 20)
         Me.N4_IofStartTimeDateTimePicker.TabIndex = 5
         Me.N4_IofStartTimeDateTimePicker.Value = New Date(2000, 1, 1, 0, 0, 0, 0)
         'Label269
@@ -53,7 +53,7 @@ Partial Friend Class Form1
         Me.N4_IoFThresholdNUD.Location = New System.Drawing.Point(106, 42)
         Me.N4_IoFThresholdNUD.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
         Me.N4_IoFThresholdNUD.Name = "N4_IoFThresholdNUD"
-        Me.N4_IoFThresholdNUD.Size = New System.Drawing.Size(55, COTIMETICK)
+        Me.N4_IoFThresholdNUD.Size = New System.Drawing.Size(55, 20)
         Me.N4_IoFThresholdNUD.TabIndex = 3
         Me.N4_IoFThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.N4_IoFThresholdNUD.Value = New Decimal(New Integer() {65535, 0, 0, 0})
@@ -65,14 +65,14 @@ Partial Friend Class Form1
         Me.Label267.Text = "Threshold:"
         Me.Label267.TextAlign = System.Drawing.ContentAlignment.TopRight
         'N4_IoFCurrentValueLabel
-        Me.N4_IoFCurrentValueLabel.Location = New System.Drawing.Point(106, COTIMETICK)
+        Me.N4_IoFCurrentValueLabel.Location = New System.Drawing.Point(106, 20)
         Me.N4_IoFCurrentValueLabel.Name = "N4_IoFCurrentValueLabel"
         Me.N4_IoFCurrentValueLabel.Size = New System.Drawing.Size(41, ALARMLV_COLUMN_GAP)
         Me.N4_IoFCurrentValueLabel.TabIndex = 1
         Me.N4_IoFCurrentValueLabel.Text = "00000"
         Me.N4_IoFCurrentValueLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
         'Label263
-        Me.Label263.Location = New System.Drawing.Point(9, COTIMETICK)
+        Me.Label263.Location = New System.Drawing.Point(9, 20)
         Me.Label263.Name = "Label263"
         Me.Label263.Size = New System.Drawing.Size(91, ALARMLV_COLUMN_GAP)
         Me.Label263.TabIndex = 0
@@ -105,7 +105,7 @@ Partial Friend Class Form1
         Me.N4_ControlTimeoutNUD.Location = New System.Drawing.Point(121, 66)
         Me.N4_ControlTimeoutNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.N4_ControlTimeoutNUD.Name = "N4_ControlTimeoutNUD"
-        Me.N4_ControlTimeoutNUD.Size = New System.Drawing.Size(48, COTIMETICK)
+        Me.N4_ControlTimeoutNUD.Size = New System.Drawing.Size(48, 20)
         Me.N4_ControlTimeoutNUD.TabIndex = 6
         Me.N4_ControlTimeoutNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'N4_OutletModeComboBox
@@ -123,7 +123,7 @@ Partial Friend Class Form1
         Me.N4_ControlTimeoutLabel.TabIndex = 7
         Me.N4_ControlTimeoutLabel.Text = "ops   (10 mins, 50 secs)"
         'Label331
-        Me.Label331.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, COTIMETICK)
+        Me.Label331.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 20)
         Me.Label331.Name = "Label331"
         Me.Label331.Size = New System.Drawing.Size(105, ALARMLV_COLUMN_GAP)
         Me.Label331.TabIndex = 0
@@ -185,14 +185,14 @@ Partial Friend Class Form1
         Me.Label312.AutoSize = true
         Me.Label312.Location = New System.Drawing.Point(207, 44)
         Me.Label312.Name = "Label312"
-        Me.Label312.Size = New System.Drawing.Size(COTIMETICK, ALARMLV_COLUMN_GAP)
+        Me.Label312.Size = New System.Drawing.Size(20, ALARMLV_COLUMN_GAP)
         Me.Label312.TabIndex = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
         Me.Label312.Text = "ms"
         'Label302
         Me.Label302.AutoSize = true
-        Me.Label302.Location = New System.Drawing.Point(207, COTIMETICK)
+        Me.Label302.Location = New System.Drawing.Point(207, 20)
         Me.Label302.Name = "Label302"
-        Me.Label302.Size = New System.Drawing.Size(COTIMETICK, ALARMLV_COLUMN_GAP)
+        Me.Label302.Size = New System.Drawing.Size(20, ALARMLV_COLUMN_GAP)
         Me.Label302.TabIndex = 5
         Me.Label302.Text = "ms"
         'N4_ExtendedValveOperationComboBox
@@ -206,7 +206,7 @@ Partial Friend Class Form1
         Me.N4_SettleTimeNUD.Location = New System.Drawing.Point(149, 114)
         Me.N4_SettleTimeNUD.Maximum = New Decimal(New Integer() {ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 0, 0, 0})
         Me.N4_SettleTimeNUD.Name = "N4_SettleTimeNUD"
-        Me.N4_SettleTimeNUD.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.N4_SettleTimeNUD.Size = New System.Drawing.Size(52, 20)
         Me.N4_SettleTimeNUD.TabIndex = 9
         Me.N4_SettleTimeNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'Label275
@@ -227,28 +227,28 @@ Partial Friend Class Form1
         Me.N4_ExhaustValveDeadbandNUD.DecimalPlaces = 2
         Me.N4_ExhaustValveDeadbandNUD.Location = New System.Drawing.Point(149, 42)
         Me.N4_ExhaustValveDeadbandNUD.Name = "N4_ExhaustValveDeadbandNUD"
-        Me.N4_ExhaustValveDeadbandNUD.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.N4_ExhaustValveDeadbandNUD.Size = New System.Drawing.Size(52, 20)
         Me.N4_ExhaustValveDeadbandNUD.TabIndex = 7
         Me.N4_ExhaustValveDeadbandNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'N4_ExhaustValveCoefficientNUD
         Me.N4_ExhaustValveCoefficientNUD.DecimalPlaces = 3
         Me.N4_ExhaustValveCoefficientNUD.Location = New System.Drawing.Point(149, 90)
         Me.N4_ExhaustValveCoefficientNUD.Name = "N4_ExhaustValveCoefficientNUD"
-        Me.N4_ExhaustValveCoefficientNUD.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.N4_ExhaustValveCoefficientNUD.Size = New System.Drawing.Size(52, 20)
         Me.N4_ExhaustValveCoefficientNUD.TabIndex = 3
         Me.N4_ExhaustValveCoefficientNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'N4_InletValveCoefficientNUD
         Me.N4_InletValveCoefficientNUD.DecimalPlaces = 3
         Me.N4_InletValveCoefficientNUD.Location = New System.Drawing.Point(149, 66)
         Me.N4_InletValveCoefficientNUD.Name = "N4_InletValveCoefficientNUD"
-        Me.N4_InletValveCoefficientNUD.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.N4_InletValveCoefficientNUD.Size = New System.Drawing.Size(52, 20)
         Me.N4_InletValveCoefficientNUD.TabIndex = 1
         Me.N4_InletValveCoefficientNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'N4_InletValveDeadbandNUD
         Me.N4_InletValveDeadbandNUD.DecimalPlaces = 2
         Me.N4_InletValveDeadbandNUD.Location = New System.Drawing.Point(149, 18)
         Me.N4_InletValveDeadbandNUD.Name = "N4_InletValveDeadbandNUD"
-        Me.N4_InletValveDeadbandNUD.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.N4_InletValveDeadbandNUD.Size = New System.Drawing.Size(52, 20)
         Me.N4_InletValveDeadbandNUD.TabIndex = 5
         Me.N4_InletValveDeadbandNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         'Label361
@@ -259,7 +259,7 @@ Partial Friend Class Form1
         Me.Label361.Text = "Exhaust valve coefficient:"
         Me.Label361.TextAlign = System.Drawing.ContentAlignment.TopRight
         'Label360
-        Me.Label360.Location = New System.Drawing.Point(6, COTIMETICK)
+        Me.Label360.Location = New System.Drawing.Point(6, 20)
         Me.Label360.Name = "Label360"
         Me.Label360.Size = New System.Drawing.Size(137, ALARMLV_COLUMN_GAP)
         Me.Label360.TabIndex = 4
@@ -344,7 +344,7 @@ Partial Friend Class Form1
         Me.N4_PressureControlTab_Low_AlarmTimeLabel.Location = New System.Drawing.Point(433, 130)
         Me.N4_PressureControlTab_Low_AlarmTimeLabel.Name = "N4_PressureControlTab_Low_AlarmTimeLabel"
         Me.N4_PressureControlTab_Low_AlarmTimeLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
-        Me.N4_PressureControlTab_Low_AlarmTimeLabel.TabIndex = COTIMETICK
+        Me.N4_PressureControlTab_Low_AlarmTimeLabel.TabIndex = 20
         Me.N4_PressureControlTab_Low_AlarmTimeLabel.Text = "x"
         'Label243
         Me.Label243.AutoSize = true
@@ -677,7 +677,7 @@ Partial Friend Class Form1
         Me.N4_ControlStatusLabel.ForeColor = System.Drawing.SystemColors.ControlText
         Me.N4_ControlStatusLabel.Location = New System.Drawing.Point(220, 7)
         Me.N4_ControlStatusLabel.Name = "N4_ControlStatusLabel"
-        Me.N4_ControlStatusLabel.Size = New System.Drawing.Size(85, COTIMETICK)
+        Me.N4_ControlStatusLabel.Size = New System.Drawing.Size(85, 20)
         Me.N4_ControlStatusLabel.TabIndex = 27
         Me.N4_ControlStatusLabel.Text = PC_CONTROLLING
         Me.N4_ControlStatusLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -705,7 +705,7 @@ Partial Friend Class Form1
         'LoggerToolStripMenuItem
         Me.LoggerToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ReadDataToolStripMenuItem, Me.ViewLogsToolStripMenuItem, Me.ModemToolStripMenuItem, Me.NewBatteryToolStripMenuItem, Me.ToolStripSeparator3, Me.ConfigureToolStripMenuItem, Me.ChangePasswordToolStripMenuItem, Me.LicenceKeyToolStripMenuItem, Me.FirmwareUpdateToolStripMenuItem, Me.ToolStripSeparator2, Me.FeaturesToolStripMenuItem, Me.DisconnectToolStripMenuItem, Me.ToolStripSeparator4, Me.ExitToolStripMenuItem})
         Me.LoggerToolStripMenuItem.Name = "LoggerToolStripMenuItem"
-        Me.LoggerToolStripMenuItem.Size = New System.Drawing.Size(56, COTIMETICK)
+        Me.LoggerToolStripMenuItem.Size = New System.Drawing.Size(56, 20)
         Me.LoggerToolStripMenuItem.Text = "&Logger"
         'ReadDataToolStripMenuItem
         Me.ReadDataToolStripMenuItem.Name = "ReadDataToolStripMenuItem"
@@ -839,7 +839,7 @@ Partial Friend Class Form1
         'ToolsToolStripMenuItem
         Me.ToolsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SensorToolkitToolStripMenuItem, Me.EditAlarmProfileToolStripMenuItem, Me.EditControlProfileToolStripMenuItem, Me.TerminalToolStripMenuItem, Me.OptionsToolStripMenuItem, Me.ToolsToolStripSeparator, Me.HardwareBuildToolStripMenuItem})
         Me.ToolsToolStripMenuItem.Name = "ToolsToolStripMenuItem"
-        Me.ToolsToolStripMenuItem.Size = New System.Drawing.Size(47, COTIMETICK)
+        Me.ToolsToolStripMenuItem.Size = New System.Drawing.Size(47, 20)
         Me.ToolsToolStripMenuItem.Text = "&Tools"
         'SensorToolkitToolStripMenuItem
         Me.SensorToolkitToolStripMenuItem.Name = "SensorToolkitToolStripMenuItem"

@@ -7,7 +7,7 @@ Partial Friend Class Form1
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
         Me.DevelopToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SimulatorRunToolStripMenuItem, Me.SimulatorSettingsToolStripMenuItem, Me.SimulatorControlToolStripMenuItem, Me.ToolStripSeparator12, Me.LoadLoggerInfoFileToolStripMenuItem})
         Me.DevelopToolStripMenuItem.Name = "DevelopToolStripMenuItem"
-        Me.DevelopToolStripMenuItem.Size = New System.Drawing.Size(70, COTIMETICK)
+        Me.DevelopToolStripMenuItem.Size = New System.Drawing.Size(70, 20)
         Me.DevelopToolStripMenuItem.Text = "&Simulator"
         '
         'SimulatorRunToolStripMenuItem
@@ -43,7 +43,7 @@ Partial Friend Class Form1
         '
         Me.DiagnosticsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SaveLoggerInfoToolStripMenuItem, Me.ToolStripSeparator7, Me.MemoryTestToolStripMenuItem, Me.MagneticSensorToolStripMenuItem, Me.OrientationToolStripMenuItem, Me.TempHistToolStripMenuItem, Me.WaterSamplingValveToolStripMenuItem, Me.DigitalOutputsValvesToolStripMenuItem, Me.ShowTablesToolStripMenuItem, Me.ToolStripSeparator8, Me.NotepadToolStripMenuItem, Me.CheckConfigurationToolStripMenuItem, Me.ScanHeadersToolStripMenuItem, Me.ToolStripSeparator10, Me.ShowCommsToolStripMenuItem, Me.ShowQueueToolStripMenuItem})
         Me.DiagnosticsToolStripMenuItem.Name = "DiagnosticsToolStripMenuItem"
-        Me.DiagnosticsToolStripMenuItem.Size = New System.Drawing.Size(80, COTIMETICK)
+        Me.DiagnosticsToolStripMenuItem.Size = New System.Drawing.Size(80, 20)
         Me.DiagnosticsToolStripMenuItem.Text = "&Diagnostics"
         '
         'SaveLoggerInfoToolStripMenuItem
@@ -146,7 +146,7 @@ Partial Friend Class Form1
         '
         Me.ViewToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.GraphAndValuesToolStripMenuItem, Me.OpenDataFilesDirectoryToolStripMenuItem})
         Me.ViewToolStripMenuItem.Name = "ViewToolStripMenuItem"
-        Me.ViewToolStripMenuItem.Size = New System.Drawing.Size(44, COTIMETICK)
+        Me.ViewToolStripMenuItem.Size = New System.Drawing.Size(44, 20)
         Me.ViewToolStripMenuItem.Text = "&View"
         '
         'GraphAndValuesToolStripMenuItem
@@ -166,7 +166,7 @@ Partial Friend Class Form1
         '
         Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ContentsToolStripMenuItem, Me.IndexToolStripMenuItem, Me.SearchToolStripMenuItem, Me.SnapshotToolStripMenuItem, Me.ReportIssueToolStripMenuItem, Me.toolStripSeparator5, Me.LicenceToolStripMenuItem1, Me.ToolStripSeparator13, Me.ShortcutKeysToolStripMenuItem, Me.AboutToolStripMenuItem})
         Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
-        Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(44, COTIMETICK)
+        Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(44, 20)
         Me.HelpToolStripMenuItem.Text = "&Help"
         '
         'ContentsToolStripMenuItem
@@ -378,7 +378,7 @@ Partial Friend Class Form1
         Me.NumericUpDown1.Location = New System.Drawing.Point(128, 1)
         Me.NumericUpDown1.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.NumericUpDown1.Name = "NumericUpDown1"
-        Me.NumericUpDown1.Size = New System.Drawing.Size(48, COTIMETICK)
+        Me.NumericUpDown1.Size = New System.Drawing.Size(48, 20)
         Me.NumericUpDown1.TabIndex = 4
         Me.NumericUpDown1.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -387,13 +387,13 @@ Partial Friend Class Form1
         Me.NumericUpDown2.Location = New System.Drawing.Point(143, 42)
         Me.NumericUpDown2.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.NumericUpDown2.Name = "NumericUpDown2"
-        Me.NumericUpDown2.Size = New System.Drawing.Size(48, COTIMETICK)
+        Me.NumericUpDown2.Size = New System.Drawing.Size(48, 20)
         Me.NumericUpDown2.TabIndex = 1
         Me.NumericUpDown2.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Label138
         '
-        Me.Label138.Location = New System.Drawing.Point(18, COTIMETICK)
+        Me.Label138.Location = New System.Drawing.Point(18, 20)
         Me.Label138.Name = "Label138"
         Me.Label138.Size = New System.Drawing.Size(119, ALARMLV_COLUMN_GAP)
         Me.Label138.TabIndex = 0
@@ -416,7 +416,7 @@ Partial Friend Class Form1
         Me.NumericUpDown3.Maximum = New Decimal(New Integer() {8, 0, 0, 0})
         Me.NumericUpDown3.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.NumericUpDown3.Name = "NumericUpDown3"
-        Me.NumericUpDown3.Size = New System.Drawing.Size(48, COTIMETICK)
+        Me.NumericUpDown3.Size = New System.Drawing.Size(48, 20)
         Me.NumericUpDown3.TabIndex = 1
         Me.NumericUpDown3.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.NumericUpDown3.Value = New Decimal(New Integer() {1, 0, 0, 0})
@@ -429,7 +429,7 @@ Partial Friend Class Form1
         Me.GroupBox8.Controls.Add(Me.Label138)
         Me.GroupBox8.Controls.Add(Me.Label139)
         Me.GroupBox8.Controls.Add(Me.NumericUpDown3)
-        Me.GroupBox8.Location = New System.Drawing.Point(160, COTIMETICK)
+        Me.GroupBox8.Location = New System.Drawing.Point(160, 20)
         Me.GroupBox8.Name = "GroupBox8"
         Me.GroupBox8.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.GroupBox8.Size = New System.Drawing.Size(294, 96)

@@ -215,10 +215,10 @@ Partial Friend Class Form1
             DiscardReadInFlight = True      ' next response will not have been with this enable flag, so ignore it
             ' Not binds tighter than And, and And tighter than Or, so only the tagged bit changes.
             ' With &B101 and mask 4 unchecked, the result is &B001.
-            table(COTIMETICK) = table(COTIMETICK) And Not bitmask Or IIf(sender.Checked, bitmask, 0)       ' changing one of the 8 enable flags
+            table(20) = table(20) And Not bitmask Or IIf(sender.Checked, bitmask, 0)       ' changing one of the 8 enable flags
             ' The N4_ChannelsTabUpdate event follows this write, so the tab is refreshed after the
             ' enable flag changes. The dial-on-alarm write below raises no event.
-            N4_CQAddWrite(tabnum, COTIMETICK, 1, EventHandlerTypes.CommsEvent.N4_ChannelsTabUpdate, CommPriority.WriteDataWithReceipt_KeepSerialOrder)
+            N4_CQAddWrite(tabnum, 20, 1, EventHandlerTypes.CommsEvent.N4_ChannelsTabUpdate, CommPriority.WriteDataWithReceipt_KeepSerialOrder)
         End If
     End Sub
 
@@ -475,7 +475,7 @@ Partial Friend Class Form1
 
         For i As Integer = 0 To 7
             Dim mask As Byte = 1 << i
-            N4_DigitalAlarmsTab_AlarmEnableCheckBoxes(i).Checked = (table(COTIMETICK) And mask) > 0
+            N4_DigitalAlarmsTab_AlarmEnableCheckBoxes(i).Checked = (table(20) And mask) > 0
             N4_DigitalAlarmsTab_DialOnAlarmCheckBoxes(i).Checked = (table(21) And mask) > 0
             N4_DigitalAlarmsTab_DialOnClearCheckBoxes(i).Checked = (table(22) And mask) > 0
         Next
@@ -518,8 +518,8 @@ Partial Friend Class Form1
             Dim mask As Byte = 1 << i
             ' Live state (byte 18) takes priority: red if active, else green if the alarm is
             ' enabled, else blank. The status indicator uses the latch byte 19 the same way.
-            SetIndicator(N4_DigitalAlarmsTab_LivePictureBoxes(i), IIf((table(18) And mask) > 0, IndicatorMode.Red, IIf((table(COTIMETICK) And mask) > 0, IndicatorMode.Green, IndicatorMode.Blank)))
-            SetIndicator(N4_DigitalAlarmsTab_AlarmStatusPictureBoxes(i), IIf((table(19) And mask) > 0, IndicatorMode.Red, IIf((table(COTIMETICK) And mask) > 0, IndicatorMode.Green, IndicatorMode.Blank)))
+            SetIndicator(N4_DigitalAlarmsTab_LivePictureBoxes(i), IIf((table(18) And mask) > 0, IndicatorMode.Red, IIf((table(20) And mask) > 0, IndicatorMode.Green, IndicatorMode.Blank)))
+            SetIndicator(N4_DigitalAlarmsTab_AlarmStatusPictureBoxes(i), IIf((table(19) And mask) > 0, IndicatorMode.Red, IIf((table(20) And mask) > 0, IndicatorMode.Green, IndicatorMode.Blank)))
             ' Each time is 5 bytes. First times run from byte 23 and last times from byte 63, e.g.
             ' Ch3 (i = 2) uses bytes 33 and 73.
             N4_DigitalAlarmsTab_FirstTimeLabels(i).Text = N4_TimeToText(table, 23 + 5 * i)
@@ -555,8 +555,8 @@ Partial Friend Class Form1
             Dim table As Byte() = N4_Tables(DigitalAlarmsTableNumber)
 
             DiscardReadInFlight = True      ' next response will not have been with this enable flag, so ignore it
-            table(COTIMETICK) = table(COTIMETICK) And Not mask Or IIf(sender.Checked, mask, 0)       ' changing one of the 8 enable flags
-            N4_CQAddWrite(DigitalAlarmsTableNumber, COTIMETICK, 1, EventHandlerTypes.CommsEvent.N4_DigAlmTabUpdate, CommPriority.WriteDataWithReceipt_KeepSerialOrder)      ' have to read the current alarms so we can see what has changed
+            table(20) = table(20) And Not mask Or IIf(sender.Checked, mask, 0)       ' changing one of the 8 enable flags
+            N4_CQAddWrite(DigitalAlarmsTableNumber, 20, 1, EventHandlerTypes.CommsEvent.N4_DigAlmTabUpdate, CommPriority.WriteDataWithReceipt_KeepSerialOrder)      ' have to read the current alarms so we can see what has changed
         End If
     End Sub
 

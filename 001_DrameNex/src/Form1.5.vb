@@ -52,12 +52,12 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
     Private Sub TestDigitalAlarmsButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TestDigitalAlarmsButton.Click
         Dim table As Byte() = N4_Tables(DigitalAlarmsTableNumber)
         Dim message As String = "Prepare to test Digital Alarms:" & vbCrLf & vbCrLf
-        If table(COTIMETICK) < DigitalAlarmsAllEnables Then
+        If table(20) < DigitalAlarmsAllEnables Then
             message &= "  ● Enable all channels" & vbCrLf
         End If
         ' The saved values are taken even if the user answers No, but not while a test is already
         ' running. Stop only uses them after a confirmed start has enabled its button.
-        If Not StopTestDigitalAlarmsButton.Enabled Then DigitalAlarmsSaveEnables = table(COTIMETICK)
+        If Not StopTestDigitalAlarmsButton.Enabled Then DigitalAlarmsSaveEnables = table(20)
         If N4_ScanTimeNUD.Value > 1 Then
             message &= "  ● Set Scan Time to 1 sec" & vbCrLf
         End If
@@ -68,7 +68,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
         message &= "  ● Start logging"
         ' The default button is No because the test may clear logged data.
         If MsgBox(message, vbExclamation Or vbYesNo Or vbDefaultButton2) = vbYes Then
-            If table(COTIMETICK) < DigitalAlarmsAllEnables Then
+            If table(20) < DigitalAlarmsAllEnables Then
                 ' Disabling the panel makes the checkbox handlers skip, so the whole enable byte
                 ' goes out in the single write below.
                 N4_DigitalAlarmsTab_Panel.Enabled = False
@@ -78,8 +78,8 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
                 Next
                 N4_DigitalAlarmsTab_Panel.Enabled = True
                 DiscardReadInFlight = True
-                table(COTIMETICK) = DigitalAlarmsAllEnables
-                N4_CQAddWrite(DigitalAlarmsTableNumber, COTIMETICK, 1, CommsEvent.N4_DigAlmTabUpdate, 3)
+                table(20) = DigitalAlarmsAllEnables
+                N4_CQAddWrite(DigitalAlarmsTableNumber, 20, 1, CommsEvent.N4_DigAlmTabUpdate, 3)
             End If
             ' Queue order is scan time, then clear, then start, so logging begins on an empty log
             ' at 1 s.
@@ -110,8 +110,8 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
                 Next
                 N4_DigitalAlarmsTab_Panel.Enabled = True
                 DiscardReadInFlight = True
-                table(COTIMETICK) = DigitalAlarmsSaveEnables
-                N4_CQAddWrite(DigitalAlarmsTableNumber, COTIMETICK, 1, CommsEvent.N4_DigAlmTabUpdate, 3)
+                table(20) = DigitalAlarmsSaveEnables
+                N4_CQAddWrite(DigitalAlarmsTableNumber, 20, 1, CommsEvent.N4_DigAlmTabUpdate, 3)
             End If
             N4_ScanTimeNUD.Value = DigitalAlarmsSaveScanTime
             N4_StopLogging()

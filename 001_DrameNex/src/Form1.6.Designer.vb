@@ -150,7 +150,7 @@ Partial Class Form1
         Me.C4_OutletNameLabel.Location = New System.Drawing.Point(0, 18)
         Me.C4_OutletNameLabel.Name = "C4_OutletNameLabel"
         Me.C4_OutletNameLabel.Size = New System.Drawing.Size(160, 18)
-        Me.C4_OutletNameLabel.TabIndex = COTIMETICK
+        Me.C4_OutletNameLabel.TabIndex = 20
         Me.C4_OutletNameLabel.Text = "Outlet Pressure"
         Me.C4_OutletNameLabel.TextAlign = System.Drawing.ContentAlignment.TopCenter
         '
@@ -262,7 +262,7 @@ Partial Class Form1
         Me.C4_LowPoint2TransmitterPictureBox.Image = CType(resources.GetObject("C4_LowPoint2TransmitterPictureBox.Image"), System.Drawing.Image)
         Me.C4_LowPoint2TransmitterPictureBox.Location = New System.Drawing.Point(44, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
         Me.C4_LowPoint2TransmitterPictureBox.Name = "C4_LowPoint2TransmitterPictureBox"
-        Me.C4_LowPoint2TransmitterPictureBox.Size = New System.Drawing.Size(COTIMETICK, 16)
+        Me.C4_LowPoint2TransmitterPictureBox.Size = New System.Drawing.Size(20, 16)
         Me.C4_LowPoint2TransmitterPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.C4_LowPoint2TransmitterPictureBox.TabIndex = 55
         Me.C4_LowPoint2TransmitterPictureBox.TabStop = False
@@ -285,7 +285,7 @@ Partial Class Form1
         Me.C4_LowPoint1TransmitterPictureBox.Image = CType(resources.GetObject("C4_LowPoint1TransmitterPictureBox.Image"), System.Drawing.Image)
         Me.C4_LowPoint1TransmitterPictureBox.Location = New System.Drawing.Point(44, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
         Me.C4_LowPoint1TransmitterPictureBox.Name = "C4_LowPoint1TransmitterPictureBox"
-        Me.C4_LowPoint1TransmitterPictureBox.Size = New System.Drawing.Size(COTIMETICK, 16)
+        Me.C4_LowPoint1TransmitterPictureBox.Size = New System.Drawing.Size(20, 16)
         Me.C4_LowPoint1TransmitterPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.C4_LowPoint1TransmitterPictureBox.TabIndex = 54
         Me.C4_LowPoint1TransmitterPictureBox.TabStop = False
@@ -442,7 +442,7 @@ Partial Class Form1
         Me.C4_InletThresholdNUD.Location = New System.Drawing.Point(63, 27)
         Me.C4_InletThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.C4_InletThresholdNUD.Name = "C4_InletThresholdNUD"
-        Me.C4_InletThresholdNUD.Size = New System.Drawing.Size(60, COTIMETICK)
+        Me.C4_InletThresholdNUD.Size = New System.Drawing.Size(60, 20)
         Me.C4_InletThresholdNUD.TabIndex = 42
         Me.C4_InletThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -473,7 +473,7 @@ Partial Class Form1
         Me.C4_InletTargetValueNUD.Location = New System.Drawing.Point(63, 3)
         Me.C4_InletTargetValueNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.C4_InletTargetValueNUD.Name = "C4_InletTargetValueNUD"
-        Me.C4_InletTargetValueNUD.Size = New System.Drawing.Size(60, COTIMETICK)
+        Me.C4_InletTargetValueNUD.Size = New System.Drawing.Size(60, 20)
         Me.C4_InletTargetValueNUD.TabIndex = 39
         Me.C4_InletTargetValueNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -528,7 +528,7 @@ Partial Class Form1
         Me.C4_OutletThresholdNUD.Location = New System.Drawing.Point(63, 27)
         Me.C4_OutletThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.C4_OutletThresholdNUD.Name = "C4_OutletThresholdNUD"
-        Me.C4_OutletThresholdNUD.Size = New System.Drawing.Size(60, COTIMETICK)
+        Me.C4_OutletThresholdNUD.Size = New System.Drawing.Size(60, 20)
         Me.C4_OutletThresholdNUD.TabIndex = 35
         Me.C4_OutletThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -570,7 +570,7 @@ Partial Class Form1
         Me.C4_OutletTargetValueNUD.Location = New System.Drawing.Point(63, 3)
         Me.C4_OutletTargetValueNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.C4_OutletTargetValueNUD.Name = "C4_OutletTargetValueNUD"
-        Me.C4_OutletTargetValueNUD.Size = New System.Drawing.Size(60, COTIMETICK)
+        Me.C4_OutletTargetValueNUD.Size = New System.Drawing.Size(60, 20)
         Me.C4_OutletTargetValueNUD.TabIndex = 32
         Me.C4_OutletTargetValueNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -723,7 +723,7 @@ Partial Class Form1
         Me.C4_FlowThresholdNUD.Location = New System.Drawing.Point(63, 27)
         Me.C4_FlowThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.C4_FlowThresholdNUD.Name = "C4_FlowThresholdNUD"
-        Me.C4_FlowThresholdNUD.Size = New System.Drawing.Size(60, COTIMETICK)
+        Me.C4_FlowThresholdNUD.Size = New System.Drawing.Size(60, 20)
         Me.C4_FlowThresholdNUD.TabIndex = 35
         Me.C4_FlowThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -765,7 +765,7 @@ Partial Class Form1
         Me.C4_FlowTargetValueNUD.Location = New System.Drawing.Point(63, 3)
         Me.C4_FlowTargetValueNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.C4_FlowTargetValueNUD.Name = "C4_FlowTargetValueNUD"
-        Me.C4_FlowTargetValueNUD.Size = New System.Drawing.Size(60, COTIMETICK)
+        Me.C4_FlowTargetValueNUD.Size = New System.Drawing.Size(60, 20)
         Me.C4_FlowTargetValueNUD.TabIndex = 32
         Me.C4_FlowTargetValueNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -877,7 +877,7 @@ Partial Class Form1
         Me.Daily2to1DateTimePicker.MaxDate = New Date(2099, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, 31, 0, 0, 0, 0)
         Me.Daily2to1DateTimePicker.MinDate = New Date(2000, 1, 1, 0, 0, 0, 0)
         Me.Daily2to1DateTimePicker.Name = "Daily2to1DateTimePicker"
-        Me.Daily2to1DateTimePicker.Size = New System.Drawing.Size(135, COTIMETICK)
+        Me.Daily2to1DateTimePicker.Size = New System.Drawing.Size(135, 20)
         Me.Daily2to1DateTimePicker.TabIndex = 34
         '
         'Daily1to2DateTimePicker
@@ -889,7 +889,7 @@ Partial Class Form1
         Me.Daily1to2DateTimePicker.MaxDate = New Date(2099, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, 31, 0, 0, 0, 0)
         Me.Daily1to2DateTimePicker.MinDate = New Date(2000, 1, 1, 0, 0, 0, 0)
         Me.Daily1to2DateTimePicker.Name = "Daily1to2DateTimePicker"
-        Me.Daily1to2DateTimePicker.Size = New System.Drawing.Size(135, COTIMETICK)
+        Me.Daily1to2DateTimePicker.Size = New System.Drawing.Size(135, 20)
         Me.Daily1to2DateTimePicker.TabIndex = 33
         '
         'Daily2to1CheckBox

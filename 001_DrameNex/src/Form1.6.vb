@@ -130,7 +130,7 @@ Partial Friend Class Form1
         For i As Integer = 0 To 7
             If N4_PowerTab_Logger_AlarmEnableCheckBoxes(i) IsNot Nothing Then
                 Dim bit As Byte = CByte(1 << i)
-                N4_PowerTab_Logger_AlarmEnableCheckBoxes(i).Checked = CBool(t(COTIMETICK) And bit)
+                N4_PowerTab_Logger_AlarmEnableCheckBoxes(i).Checked = CBool(t(20) And bit)
                 N4_PowerTab_Logger_DialOnAlarmCheckBoxes(i).Checked = CBool(t(21) And bit)
             End If
         Next
@@ -147,7 +147,7 @@ Partial Friend Class Form1
         For i As Integer = 0 To 7
             If N4_PowerTab_EM_AlarmEnableCheckBoxes(i) IsNot Nothing Then
                 Dim bit As Byte = CByte(1 << i)
-                N4_PowerTab_EM_AlarmEnableCheckBoxes(i).Checked = CBool(t(COTIMETICK) And bit)
+                N4_PowerTab_EM_AlarmEnableCheckBoxes(i).Checked = CBool(t(20) And bit)
                 N4_PowerTab_EM_DialOnAlarmCheckBoxes(i).Checked = CBool(t(21) And bit)
             End If
         Next
@@ -171,7 +171,7 @@ Partial Friend Class Form1
                 ' Red means the alarm bit in byte 19 is set, and it wins over everything else.
                 ' Green means the alarm is enabled but not raised. Blank means it is neither.
                 SetIndicator(N4_PowerTab_Logger_AlarmStatusPictureBoxes(i),
-                             CType(IIf(CBool(t(19) And bit), IndicatorMode.Red, IIf(CBool(t(COTIMETICK) And bit), IndicatorMode.Green, IndicatorMode.Blank)), IndicatorMode))
+                             CType(IIf(CBool(t(19) And bit), IndicatorMode.Red, IIf(CBool(t(20) And bit), IndicatorMode.Green, IndicatorMode.Blank)), IndicatorMode))
             End If
         Next
     End Sub
@@ -196,7 +196,7 @@ Partial Friend Class Form1
             If N4_PowerTab_EM_AlarmStatusPictureBoxes(i) IsNot Nothing Then
                 Dim bit As Byte = CByte(1 << i)
                 SetIndicator(N4_PowerTab_EM_AlarmStatusPictureBoxes(i),
-                             CType(IIf(CBool(t(19) And bit), IndicatorMode.Red, IIf(CBool(t(COTIMETICK) And bit), IndicatorMode.Green, IndicatorMode.Blank)), IndicatorMode))
+                             CType(IIf(CBool(t(19) And bit), IndicatorMode.Red, IIf(CBool(t(20) And bit), IndicatorMode.Green, IndicatorMode.Blank)), IndicatorMode))
             End If
         Next
     End Sub
@@ -226,8 +226,8 @@ Partial Friend Class Form1
             Dim t() As Byte = Logger_N4_Protocol.N4_Tables(0)
             ' This is a read-modify-write of the cached byte. Only this control's bit changes, but
             ' the whole byte is sent, so the other alarms keep whatever was last read.
-            t(COTIMETICK) = (t(COTIMETICK) And Not bit) Or IIf(sender.Checked, bit, 0)
-            Logger_N4_Protocol.N4_CQAddWrite(0, COTIMETICK, 1, EventHandlerTypes.CommsEvent.N4_LoggerPowerStatus, 1)
+            t(20) = (t(20) And Not bit) Or IIf(sender.Checked, bit, 0)
+            Logger_N4_Protocol.N4_CQAddWrite(0, 20, 1, EventHandlerTypes.CommsEvent.N4_LoggerPowerStatus, 1)
         End If
     End Sub
 
@@ -279,8 +279,8 @@ Partial Friend Class Form1
         If sender.Enabled Then
             Dim bit As Byte = sender.Tag
             Dim t() As Byte = Logger_N4_Protocol.N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
-            t(COTIMETICK) = (t(COTIMETICK) And Not bit) Or IIf(sender.Checked, bit, 0)
-            Logger_N4_Protocol.N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, COTIMETICK, 1, EventHandlerTypes.CommsEvent.N4_EMPowerStatus, 1)
+            t(20) = (t(20) And Not bit) Or IIf(sender.Checked, bit, 0)
+            Logger_N4_Protocol.N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 20, 1, EventHandlerTypes.CommsEvent.N4_EMPowerStatus, 1)
         End If
 
     End Sub

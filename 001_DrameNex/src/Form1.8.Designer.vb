@@ -35,7 +35,7 @@ Partial Class Form1
         '
         Me.DF_RangeTextBox.Location = New System.Drawing.Point(108, 8)
         Me.DF_RangeTextBox.Name = "DF_RangeTextBox"
-        Me.DF_RangeTextBox.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.DF_RangeTextBox.Size = New System.Drawing.Size(52, 20)
         Me.DF_RangeTextBox.TabIndex = 277
         '
         'DF_UnitComboBox
@@ -71,7 +71,7 @@ Partial Class Form1
         Me.DF_High_ThresholdNUD.Location = New System.Drawing.Point(65, 133)
         Me.DF_High_ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.DF_High_ThresholdNUD.Name = "DF_High_ThresholdNUD"
-        Me.DF_High_ThresholdNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.DF_High_ThresholdNUD.Size = New System.Drawing.Size(58, 20)
         Me.DF_High_ThresholdNUD.TabIndex = 234
         Me.DF_High_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -340,7 +340,7 @@ Partial Class Form1
         Me.DF_Low_ThresholdNUD.Location = New System.Drawing.Point(65, 207)
         Me.DF_Low_ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.DF_Low_ThresholdNUD.Name = "DF_Low_ThresholdNUD"
-        Me.DF_Low_ThresholdNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.DF_Low_ThresholdNUD.Size = New System.Drawing.Size(58, 20)
         Me.DF_Low_ThresholdNUD.TabIndex = 249
         Me.DF_Low_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -549,7 +549,7 @@ Partial Class Form1
         '
         Me.C1_RangeTextBox.Location = New System.Drawing.Point(108, 8)
         Me.C1_RangeTextBox.Name = "C1_RangeTextBox"
-        Me.C1_RangeTextBox.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.C1_RangeTextBox.Size = New System.Drawing.Size(52, 20)
         Me.C1_RangeTextBox.TabIndex = 390
         '
         'C1_UnitComboBox
@@ -612,7 +612,7 @@ Partial Class Form1
         Me.C1_High_ThresholdNUD.Location = New System.Drawing.Point(65, 133)
         Me.C1_High_ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.C1_High_ThresholdNUD.Name = "C1_High_ThresholdNUD"
-        Me.C1_High_ThresholdNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.C1_High_ThresholdNUD.Size = New System.Drawing.Size(58, 20)
         Me.C1_High_ThresholdNUD.TabIndex = 343
         Me.C1_High_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -872,7 +872,7 @@ Partial Class Form1
         Me.C1_Low_ThresholdNUD.Location = New System.Drawing.Point(65, 207)
         Me.C1_Low_ThresholdNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.C1_Low_ThresholdNUD.Name = "C1_Low_ThresholdNUD"
-        Me.C1_Low_ThresholdNUD.Size = New System.Drawing.Size(58, COTIMETICK)
+        Me.C1_Low_ThresholdNUD.Size = New System.Drawing.Size(58, 20)
         Me.C1_Low_ThresholdNUD.TabIndex = 359
         Me.C1_Low_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
@@ -1082,7 +1082,7 @@ Partial Class Form1
         '
         Me.C2_RangeTextBox.Location = New System.Drawing.Point(108, 8)
         Me.C2_RangeTextBox.Name = "C2_RangeTextBox"
-        Me.C2_RangeTextBox.Size = New System.Drawing.Size(52, COTIMETICK)
+        Me.C2_RangeTextBox.Size = New System.Drawing.Size(52, 20)
         Me.C2_RangeTextBox.TabIndex = 432
         '
         'C2_UnitComboBox

@@ -727,7 +727,7 @@ Partial Friend Class Form1
 
     ''' <summary>
     ''' Each control's Tag holds the alarm's bit mask. The same mask selects the bit in byte
-    ''' COTIMETICK here, in byte 19 for the clear button and in byte 21 for dial-on-alarm, so all
+    ''' 20 here, in byte 19 for the clear button and in byte 21 for dial-on-alarm, so all
     ''' three controls of one alarm must share it.
     ''' </summary>
     Private Sub N4_PressureControlTab_AlarmEnableCheckBox_CheckedChanged(ByVal sender As CheckBox, ByVal e As EventArgs) Handles NA_FTCLow_AlarmEnableCheckBox.CheckedChanged, NA_FTCHigh_AlarmEnableCheckBox.CheckedChanged, FTCLow_AlarmEnableCheckBox.CheckedChanged, FTCHigh_AlarmEnableCheckBox.CheckedChanged, CurrentlyFTCLow_AlarmEnableCheckBox.CheckedChanged, CurrentlyFTCHigh_AlarmEnableCheckBox.CheckedChanged, InferenceOfFlow_AlarmEnableCheckBox.CheckedChanged
@@ -741,8 +741,8 @@ Partial Friend Class Form1
 
             this_table = N4_Tables(PressureControlTableNumber)
             Comms.DiscardReadInFlight = True
-            this_table(COTIMETICK) = CByte(this_table(COTIMETICK) And Not mask) Or (IIf(sender.Checked, mask, &H0))
-            N4_CQAddWrite(PressureControlTableNumber, COTIMETICK, 1, CommsEvent.N4_PresConTabUpdate, 3)
+            this_table(20) = CByte(this_table(20) And Not mask) Or (IIf(sender.Checked, mask, &H0))
+            N4_CQAddWrite(PressureControlTableNumber, 20, 1, CommsEvent.N4_PresConTabUpdate, 3)
 
         End If
 
