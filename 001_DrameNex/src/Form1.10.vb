@@ -12,10 +12,10 @@ Partial Class Form1
         ' While the control is disabled, value changes are neither stored nor queued. Setting the
         ' control from code while it is disabled therefore sends nothing.
         If N4_DataOnAlarmCheckBox.Enabled Then
-            Dim alarmTable As Byte() = N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+            Dim alarmTable As Byte() = N4_Tables(15)
             ' Bit 2 = Enable repeat data send when any Alarmlevel is active
             alarmTable(65) = (alarmTable(65) And Not CByte(4)) Or IIf(N4_DataOnAlarmCheckBox.Checked, CByte(4), 0)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 65, 1, EventHandlerTypes.CommsEvent.None, 1)
+            N4_CQAddWrite(15, 65, 1, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
@@ -23,16 +23,16 @@ Partial Class Form1
         If N4_NumberOfRepeatsNUD.Enabled Then
             ' The NumericUpDown value is narrowed to a single byte, so the control's range must
             ' stay within 0 to 255.
-            N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)(61) = N4_NumberOfRepeatsNUD.Value
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 61, 1, EventHandlerTypes.CommsEvent.None, 1)
+            N4_Tables(15)(61) = N4_NumberOfRepeatsNUD.Value
+            N4_CQAddWrite(15, 61, 1, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_RepeatIntervalNUD_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_RepeatIntervalNUD.ValueChanged
         If N4_RepeatIntervalNUD.Enabled Then
             ' Narrowed to one byte like the repeat count, so 0 to 255 only.
-            N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)(62) = N4_RepeatIntervalNUD.Value
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 62, 1, EventHandlerTypes.CommsEvent.None, 1)
+            N4_Tables(15)(62) = N4_RepeatIntervalNUD.Value
+            N4_CQAddWrite(15, 62, 1, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
@@ -73,31 +73,31 @@ Partial Class Form1
     End Function
 
     Private Sub N4_APNURLTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_APNServerTextBox.TextChanged
-        If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) Is Nothing = False AndAlso N4_APNServerTextBox.Enabled Then
+        If N4_Tables(15) Is Nothing = False AndAlso N4_APNServerTextBox.Enabled Then
             ' The field is 32 bytes at offset 69 (69 to 100). NUL padding overwrites every byte of
             ' the old value, so "ab" is stored as 'a','b' plus 30 NULs, and empty text clears the
             ' field completely. PadRight never shortens, so the text must stay within 32
             ' characters, since only 32 bytes are queued.
-            StringToArray(N4_APNServerTextBox.Text.PadRight(32, CChar(vbNullChar)), N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), 69)
+            StringToArray(N4_APNServerTextBox.Text.PadRight(32, CChar(vbNullChar)), N4_Tables(15), 69)
             ' Offset and length must equal the start index and pad width used just above, or part
             ' of the field goes unsent.
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 69, 32, EventHandlerTypes.CommsEvent.None, 1)
+            N4_CQAddWrite(15, 69, 32, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_APNUserNameTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_APNUserNameTextBox.TextChanged
-        If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) Is Nothing = False AndAlso N4_APNUserNameTextBox.Enabled Then
-            StringToArray(N4_APNUserNameTextBox.Text.PadRight(16, CChar(vbNullChar)), N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), 101)
+        If N4_Tables(15) Is Nothing = False AndAlso N4_APNUserNameTextBox.Enabled Then
+            StringToArray(N4_APNUserNameTextBox.Text.PadRight(16, CChar(vbNullChar)), N4_Tables(15), 101)
             ' APN user name is 16 bytes at 101 to 116, directly after the APN server field.
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 101, 16, EventHandlerTypes.CommsEvent.None, 1)
+            N4_CQAddWrite(15, 101, 16, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_APNPasswordTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_APNPasswordTextBox.TextChanged
-        If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) Is Nothing = False AndAlso N4_APNPasswordTextBox.Enabled Then
+        If N4_Tables(15) Is Nothing = False AndAlso N4_APNPasswordTextBox.Enabled Then
             ' APN password is 16 bytes at 117 to 132.
-            StringToArray(N4_APNPasswordTextBox.Text.PadRight(16, CChar(vbNullChar)), N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), 117)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 117, 16, EventHandlerTypes.CommsEvent.None, 1)
+            StringToArray(N4_APNPasswordTextBox.Text.PadRight(16, CChar(vbNullChar)), N4_Tables(15), 117)
+            N4_CQAddWrite(15, 117, 16, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
@@ -108,53 +108,53 @@ Partial Class Form1
     End Sub
 
     Private Sub N4_MAOCheckBox_CheckedChanged(ByVal sender As System.Windows.Forms.CheckBox, ByVal e As System.EventArgs) Handles N4_MAOCheckBox.CheckedChanged
-        Dim alarmTable As Byte() = N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        Dim alarmTable As Byte() = N4_Tables(15)
         If alarmTable IsNot Nothing And sender.Enabled Then
             alarmTable(65) = (alarmTable(65) And Not CByte(8)) Or IIf(N4_MAOCheckBox.Checked, CByte(8), 0)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 65, 1, EventHandlerTypes.CommsEvent.None, 1)
+            N4_CQAddWrite(15, 65, 1, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_DailyModemResetCheckBox_CheckedChanged(ByVal sender As System.Windows.Forms.CheckBox, ByVal e As System.EventArgs) Handles N4_DailyModemResetCheckBox.CheckedChanged
-        Dim alarmTable As Byte() = N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        Dim alarmTable As Byte() = N4_Tables(15)
         If alarmTable IsNot Nothing And sender.Enabled Then
             ' Byte 66 is a separate flag byte from 65. Here only the value-4 bit is changed and
             ' its other bits are kept.
             alarmTable(66) = (alarmTable(66) And Not CByte(4)) Or IIf(N4_DailyModemResetCheckBox.Checked, CByte(4), 0)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 66, 1, EventHandlerTypes.CommsEvent.None, 1)
+            N4_CQAddWrite(15, 66, 1, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_MQTTBrokerURLTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_MQTTBrokerURLTextBox.TextChanged
-        If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) Is Nothing = False AndAlso N4_MQTTBrokerURLTextBox.Enabled Then
+        If N4_Tables(15) Is Nothing = False AndAlso N4_MQTTBrokerURLTextBox.Enabled Then
             ' MQTT broker URL is 40 bytes at 133 to 172.
-            StringToArray(N4_MQTTBrokerURLTextBox.Text.PadRight(40, CChar(vbNullChar)), N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), 133)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 133, 40, EventHandlerTypes.CommsEvent.None, 1)
+            StringToArray(N4_MQTTBrokerURLTextBox.Text.PadRight(40, CChar(vbNullChar)), N4_Tables(15), 133)
+            N4_CQAddWrite(15, 133, 40, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_MQTTBrokerPortTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_MQTTBrokerPortTextBox.TextChanged
-        If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) Is Nothing = False AndAlso N4_MQTTBrokerPortTextBox.Enabled Then
+        If N4_Tables(15) Is Nothing = False AndAlso N4_MQTTBrokerPortTextBox.Enabled Then
             ' The port is stored as up to 5 ASCII digits, not a binary number. "1883" becomes
             ' '1','8','8','3',NUL, and 5 digits cover 65535.
-            StringToArray(N4_MQTTBrokerPortTextBox.Text.PadRight(5, CChar(vbNullChar)), N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), 173)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 173, 5, EventHandlerTypes.CommsEvent.None, 1)
+            StringToArray(N4_MQTTBrokerPortTextBox.Text.PadRight(5, CChar(vbNullChar)), N4_Tables(15), 173)
+            N4_CQAddWrite(15, 173, 5, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_MQTTBrokerUserNameTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_MQTTBrokerUserNameTextBox.TextChanged
-        If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) Is Nothing = False AndAlso N4_MQTTBrokerUserNameTextBox.Enabled Then
+        If N4_Tables(15) Is Nothing = False AndAlso N4_MQTTBrokerUserNameTextBox.Enabled Then
             ' MQTT user name is 16 bytes at 178 to 193.
-            StringToArray(N4_MQTTBrokerUserNameTextBox.Text.PadRight(16, CChar(vbNullChar)), N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), 178)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 178, 16, EventHandlerTypes.CommsEvent.None, 1)
+            StringToArray(N4_MQTTBrokerUserNameTextBox.Text.PadRight(16, CChar(vbNullChar)), N4_Tables(15), 178)
+            N4_CQAddWrite(15, 178, 16, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_MQTTBrokerPasswordTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_MQTTBrokerPasswordTextBox.TextChanged
-        If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) Is Nothing = False AndAlso N4_MQTTBrokerPasswordTextBox.Enabled Then
+        If N4_Tables(15) Is Nothing = False AndAlso N4_MQTTBrokerPasswordTextBox.Enabled Then
             ' MQTT password is 16 bytes at 194 to 209.
-            StringToArray(N4_MQTTBrokerPasswordTextBox.Text.PadRight(16, CChar(vbNullChar)), N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), 194)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 194, 16, EventHandlerTypes.CommsEvent.None, 1)
+            StringToArray(N4_MQTTBrokerPasswordTextBox.Text.PadRight(16, CChar(vbNullChar)), N4_Tables(15), 194)
+            N4_CQAddWrite(15, 194, 16, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
@@ -171,51 +171,51 @@ Partial Class Form1
     End Sub
 
     Private Sub N4_SMSWakeupEnableCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_SMSWakeupEnableCheckBox.CheckedChanged
-        Dim alarmTable As Byte() = N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        Dim alarmTable As Byte() = N4_Tables(15)
         If alarmTable IsNot Nothing And sender.Enabled Then
             alarmTable(65) = (alarmTable(65) And Not CByte(16)) Or IIf(N4_SMSWakeupEnableCheckBox.Checked, CByte(16), 0)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 65, 1, EventHandlerTypes.CommsEvent.None, 1)
+            N4_CQAddWrite(15, 65, 1, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_SMSAcceptNo1TextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_SMSAcceptNo1TextBox.TextChanged
-        If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) Is Nothing = False AndAlso N4_SMSAcceptNo1TextBox.Enabled Then
+        If N4_Tables(15) Is Nothing = False AndAlso N4_SMSAcceptNo1TextBox.Enabled Then
             ' SMS accept number 1 is 16 bytes at 215 to 230.
-            StringToArray(N4_SMSAcceptNo1TextBox.Text.PadRight(16, CChar(vbNullChar)), N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), 215)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 215, 16, EventHandlerTypes.CommsEvent.None, 1)
+            StringToArray(N4_SMSAcceptNo1TextBox.Text.PadRight(16, CChar(vbNullChar)), N4_Tables(15), 215)
+            N4_CQAddWrite(15, 215, 16, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_SMSAcceptNo2TextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_SMSAcceptNo2TextBox.TextChanged
-        If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) Is Nothing = False AndAlso N4_SMSAcceptNo2TextBox.Enabled Then
+        If N4_Tables(15) Is Nothing = False AndAlso N4_SMSAcceptNo2TextBox.Enabled Then
             ' SMS accept number 2 is 16 bytes at 231 to 246.
-            StringToArray(N4_SMSAcceptNo2TextBox.Text.PadRight(16, CChar(vbNullChar)), N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), 231)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 231, 16, EventHandlerTypes.CommsEvent.None, 1)
+            StringToArray(N4_SMSAcceptNo2TextBox.Text.PadRight(16, CChar(vbNullChar)), N4_Tables(15), 231)
+            N4_CQAddWrite(15, 231, 16, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_IPWakeupEnableCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_IPWakeupEnableCheckBox.CheckedChanged
-        Dim alarmTable As Byte() = N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        Dim alarmTable As Byte() = N4_Tables(15)
         If alarmTable IsNot Nothing And sender.Enabled Then
             alarmTable(65) = (alarmTable(65) And Not CByte(32)) Or IIf(N4_IPWakeupEnableCheckBox.Checked, CByte(32), 0)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 65, 1, EventHandlerTypes.CommsEvent.None, 1)
+            N4_CQAddWrite(15, 65, 1, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_IPWakeupURLTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_IPWakeupURLTextBox.TextChanged
-        If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) Is Nothing = False AndAlso N4_IPWakeupURLTextBox.Enabled Then
+        If N4_Tables(15) Is Nothing = False AndAlso N4_IPWakeupURLTextBox.Enabled Then
             ' IP wake-up URL is 32 bytes at 247 to 278.
-            StringToArray(N4_IPWakeupURLTextBox.Text.PadRight(32, CChar(vbNullChar)), N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), 247)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 247, 32, EventHandlerTypes.CommsEvent.None, 1)
+            StringToArray(N4_IPWakeupURLTextBox.Text.PadRight(32, CChar(vbNullChar)), N4_Tables(15), 247)
+            N4_CQAddWrite(15, 247, 32, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_IPWakeupPortTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles N4_IPWakeupPortTextBox.TextChanged
-        If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) Is Nothing = False AndAlso N4_IPWakeupPortTextBox.Enabled Then
+        If N4_Tables(15) Is Nothing = False AndAlso N4_IPWakeupPortTextBox.Enabled Then
             ' IP wake-up port uses the same 5-character ASCII form as the MQTT port, at 279 to
             ' 283.
-            StringToArray(N4_IPWakeupPortTextBox.Text.PadRight(5, CChar(vbNullChar)), N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), 279)
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 279, 5, EventHandlerTypes.CommsEvent.None, 1)
+            StringToArray(N4_IPWakeupPortTextBox.Text.PadRight(5, CChar(vbNullChar)), N4_Tables(15), 279)
+            N4_CQAddWrite(15, 279, 5, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 

@@ -23,7 +23,7 @@ Partial Class Form1
         Label178.AutoSize = True
         Label178.Location = New System.Drawing.Point(9, 67)
         Label178.Name = "Label178"
-        Label178.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Label178.Size = New System.Drawing.Size(13, 13)
         Label178.TabIndex = 16
         Label178.Text = "2"
         '
@@ -32,7 +32,7 @@ Partial Class Form1
         Ch2_LastTimeLabel.AutoSize = True
         Ch2_LastTimeLabel.Location = New System.Drawing.Point(478, 67)
         Ch2_LastTimeLabel.Name = "Ch2_LastTimeLabel"
-        Ch2_LastTimeLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Ch2_LastTimeLabel.Size = New System.Drawing.Size(12, 13)
         Ch2_LastTimeLabel.TabIndex = 22
         Ch2_LastTimeLabel.Text = "x"
         '
@@ -41,7 +41,7 @@ Partial Class Form1
         Ch2_FirstTimeLabel.AutoSize = True
         Ch2_FirstTimeLabel.Location = New System.Drawing.Point(379, 67)
         Ch2_FirstTimeLabel.Name = "Ch2_FirstTimeLabel"
-        Ch2_FirstTimeLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Ch2_FirstTimeLabel.Size = New System.Drawing.Size(12, 13)
         Ch2_FirstTimeLabel.TabIndex = 21
         Ch2_FirstTimeLabel.Text = "x"
         '
@@ -50,7 +50,7 @@ Partial Class Form1
         Ch2_DialOnClearCheckBox.AutoSize = True
         Ch2_DialOnClearCheckBox.Location = New System.Drawing.Point(336, 67)
         Ch2_DialOnClearCheckBox.Name = "Ch2_DialOnClearCheckBox"
-        Ch2_DialOnClearCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Ch2_DialOnClearCheckBox.Size = New System.Drawing.Size(15, 14)
         Ch2_DialOnClearCheckBox.TabIndex = 20
         Ch2_DialOnClearCheckBox.UseVisualStyleBackColor = True
         '
@@ -59,7 +59,7 @@ Partial Class Form1
         Ch2_DialOnAlarmCheckBox.AutoSize = True
         Ch2_DialOnAlarmCheckBox.Location = New System.Drawing.Point(280, 67)
         Ch2_DialOnAlarmCheckBox.Name = "Ch2_DialOnAlarmCheckBox"
-        Ch2_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Ch2_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Ch2_DialOnAlarmCheckBox.TabIndex = 19
         Ch2_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -68,7 +68,7 @@ Partial Class Form1
         Ch2_AlarmEnableCheckBox.AutoSize = True
         Ch2_AlarmEnableCheckBox.Location = New System.Drawing.Point(56, 67)
         Ch2_AlarmEnableCheckBox.Name = "Ch2_AlarmEnableCheckBox"
-        Ch2_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Ch2_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Ch2_AlarmEnableCheckBox.TabIndex = 17
         Ch2_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -84,9 +84,9 @@ Partial Class Form1
         'Label177
         '
         Label177.AutoSize = True
-        Label177.Location = New System.Drawing.Point(214, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Label177.Location = New System.Drawing.Point(214, 11)
         Label177.Name = "Label177"
-        Label177.Size = New System.Drawing.Size(31, ALARMLV_COLUMN_GAP)
+        Label177.Size = New System.Drawing.Size(31, 13)
         Label177.TabIndex = 4
         Label177.Text = "Clear"
         '
@@ -95,7 +95,7 @@ Partial Class Form1
         Ch1_NoLabel.AutoSize = True
         Ch1_NoLabel.Location = New System.Drawing.Point(9, 41)
         Ch1_NoLabel.Name = "Ch1_NoLabel"
-        Ch1_NoLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Ch1_NoLabel.Size = New System.Drawing.Size(13, 13)
         Ch1_NoLabel.TabIndex = 9
         Ch1_NoLabel.Text = "1"
         '
@@ -104,8 +104,8 @@ Partial Class Form1
         Ch1_LastTimeLabel.AutoSize = True
         Ch1_LastTimeLabel.Location = New System.Drawing.Point(478, 41)
         Ch1_LastTimeLabel.Name = "Ch1_LastTimeLabel"
-        Ch1_LastTimeLabel.Size = New System.Drawing.Size(83, ALARMLV_COLUMN_GAP)
-        Ch1_LastTimeLabel.TabIndex = ALARMLV_COLUMN_REPEATDATASEND_ENABLED
+        Ch1_LastTimeLabel.Size = New System.Drawing.Size(83, 13)
+        Ch1_LastTimeLabel.TabIndex = 15
         Ch1_LastTimeLabel.Text = "22/12/24 20:33"
         '
         'Ch1_FirstTimeLabel
@@ -113,8 +113,8 @@ Partial Class Form1
         Ch1_FirstTimeLabel.AutoSize = True
         Ch1_FirstTimeLabel.Location = New System.Drawing.Point(379, 41)
         Ch1_FirstTimeLabel.Name = "Ch1_FirstTimeLabel"
-        Ch1_FirstTimeLabel.Size = New System.Drawing.Size(83, ALARMLV_COLUMN_GAP)
-        Ch1_FirstTimeLabel.TabIndex = ALARMLV_COLUMN_PROFILE_AVAILABLE
+        Ch1_FirstTimeLabel.Size = New System.Drawing.Size(83, 13)
+        Ch1_FirstTimeLabel.TabIndex = 14
         Ch1_FirstTimeLabel.Text = "22/12/24 20:33"
         '
         'Ch1_DialOnClearCheckBox
@@ -122,8 +122,8 @@ Partial Class Form1
         Ch1_DialOnClearCheckBox.AutoSize = True
         Ch1_DialOnClearCheckBox.Location = New System.Drawing.Point(336, 41)
         Ch1_DialOnClearCheckBox.Name = "Ch1_DialOnClearCheckBox"
-        Ch1_DialOnClearCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
-        Ch1_DialOnClearCheckBox.TabIndex = ALARMLV_COLUMN_GAP
+        Ch1_DialOnClearCheckBox.Size = New System.Drawing.Size(15, 14)
+        Ch1_DialOnClearCheckBox.TabIndex = 13
         Ch1_DialOnClearCheckBox.UseVisualStyleBackColor = True
         '
         'Ch1_DialOnAlarmCheckBox
@@ -131,8 +131,8 @@ Partial Class Form1
         Ch1_DialOnAlarmCheckBox.AutoSize = True
         Ch1_DialOnAlarmCheckBox.Location = New System.Drawing.Point(280, 41)
         Ch1_DialOnAlarmCheckBox.Name = "Ch1_DialOnAlarmCheckBox"
-        Ch1_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
-        Ch1_DialOnAlarmCheckBox.TabIndex = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+        Ch1_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
+        Ch1_DialOnAlarmCheckBox.TabIndex = 12
         Ch1_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
         'Ch1_AlarmEnableCheckBox
@@ -140,8 +140,8 @@ Partial Class Form1
         Ch1_AlarmEnableCheckBox.AutoSize = True
         Ch1_AlarmEnableCheckBox.Location = New System.Drawing.Point(56, 41)
         Ch1_AlarmEnableCheckBox.Name = "Ch1_AlarmEnableCheckBox"
-        Ch1_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
-        Ch1_AlarmEnableCheckBox.TabIndex = ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED
+        Ch1_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
+        Ch1_AlarmEnableCheckBox.TabIndex = 10
         Ch1_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
         'Ch1_ClearButton
@@ -149,25 +149,25 @@ Partial Class Form1
         Ch1_ClearButton.Location = New System.Drawing.Point(214, COGRAPHHEIGHT)
         Ch1_ClearButton.Name = "Ch1_ClearButton"
         Ch1_ClearButton.Size = New System.Drawing.Size(33, 23)
-        Ch1_ClearButton.TabIndex = ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED
+        Ch1_ClearButton.TabIndex = 11
         Ch1_ClearButton.Text = "X"
         Ch1_ClearButton.UseVisualStyleBackColor = True
         '
         'Label176
         '
         Label176.AutoSize = True
-        Label176.Location = New System.Drawing.Point(494, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Label176.Location = New System.Drawing.Point(494, 11)
         Label176.Name = "Label176"
-        Label176.Size = New System.Drawing.Size(53, ALARMLV_COLUMN_GAP)
+        Label176.Size = New System.Drawing.Size(53, 13)
         Label176.TabIndex = 8
         Label176.Text = "Last Time"
         '
         'Label175
         '
         Label175.AutoSize = True
-        Label175.Location = New System.Drawing.Point(395, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Label175.Location = New System.Drawing.Point(395, 11)
         Label175.Name = "Label175"
-        Label175.Size = New System.Drawing.Size(52, ALARMLV_COLUMN_GAP)
+        Label175.Size = New System.Drawing.Size(52, 13)
         Label175.TabIndex = 7
         Label175.Text = "First Time"
         '
@@ -204,9 +204,9 @@ Partial Class Form1
         'Label171
         '
         Label171.AutoSize = True
-        Label171.Location = New System.Drawing.Point(44, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Label171.Location = New System.Drawing.Point(44, 11)
         Label171.Name = "Label171"
-        Label171.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, ALARMLV_COLUMN_GAP)
+        Label171.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
         Label171.TabIndex = 1
         Label171.Text = "Enable"
         Label171.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -214,18 +214,18 @@ Partial Class Form1
         'Label170
         '
         Label170.AutoSize = True
-        Label170.Location = New System.Drawing.Point(106, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Label170.Location = New System.Drawing.Point(106, 11)
         Label170.Name = "Label170"
-        Label170.Size = New System.Drawing.Size(27, ALARMLV_COLUMN_GAP)
+        Label170.Size = New System.Drawing.Size(27, 13)
         Label170.TabIndex = 2
         Label170.Text = PC_LIVE
         '
         'Label169
         '
         Label169.AutoSize = True
-        Label169.Location = New System.Drawing.Point(6, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Label169.Location = New System.Drawing.Point(6, 11)
         Label169.Name = "Label169"
-        Label169.Size = New System.Drawing.Size(24, ALARMLV_COLUMN_GAP)
+        Label169.Size = New System.Drawing.Size(24, 13)
         Label169.TabIndex = 0
         Label169.Text = "No."
         '
@@ -271,7 +271,7 @@ Partial Class Form1
         '
         Label298.Location = New System.Drawing.Point(291, 71)
         Label298.Name = "Label298"
-        Label298.Size = New System.Drawing.Size(75, ALARMLV_COLUMN_GAP)
+        Label298.Size = New System.Drawing.Size(75, 13)
         Label298.TabIndex = 71
         Label298.Text = "at intervals of"
         Label298.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -281,7 +281,7 @@ Partial Class Form1
         Label293.AutoSize = True
         Label293.Location = New System.Drawing.Point(423, 71)
         Label293.Name = "Label293"
-        Label293.Size = New System.Drawing.Size(COGRAPHLEFT, ALARMLV_COLUMN_GAP)
+        Label293.Size = New System.Drawing.Size(COGRAPHLEFT, 13)
         Label293.TabIndex = 70
         Label293.Text = "mins"
         '
@@ -301,7 +301,7 @@ Partial Class Form1
         Label282.AutoSize = True
         Label282.Location = New System.Drawing.Point(259, 71)
         Label282.Name = "Label282"
-        Label282.Size = New System.Drawing.Size(34, ALARMLV_COLUMN_GAP)
+        Label282.Size = New System.Drawing.Size(34, 13)
         Label282.TabIndex = 68
         Label282.Text = "times,"
         '
@@ -318,7 +318,7 @@ Partial Class Form1
         '
         Label277.Location = New System.Drawing.Point(147, 71)
         Label277.Name = "Label277"
-        Label277.Size = New System.Drawing.Size(55, ALARMLV_COLUMN_GAP)
+        Label277.Size = New System.Drawing.Size(55, 13)
         Label277.TabIndex = 26
         Label277.Text = "Repeat"
         Label277.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -346,7 +346,7 @@ Partial Class Form1
         '
         Label283.Location = New System.Drawing.Point(283, 47)
         Label283.Name = "Label283"
-        Label283.Size = New System.Drawing.Size(53, ALARMLV_COLUMN_GAP)
+        Label283.Size = New System.Drawing.Size(53, 13)
         Label283.TabIndex = 23
         Label283.Text = "Sync to:"
         Label283.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -377,7 +377,7 @@ Partial Class Form1
         N4_RegularCheckBox.Location = New System.Drawing.Point(20, 22)
         N4_RegularCheckBox.Name = "N4_RegularCheckBox"
         N4_RegularCheckBox.Size = New System.Drawing.Size(113, 17)
-        N4_RegularCheckBox.TabIndex = ALARMLV_COLUMN_REPEATDATASEND_ENABLED
+        N4_RegularCheckBox.TabIndex = 15
         N4_RegularCheckBox.Text = "Send data every..."
         N4_RegularCheckBox.UseVisualStyleBackColor = True
         '
@@ -406,7 +406,7 @@ Partial Class Form1
         '
         N4_RegularDayLabel.Location = New System.Drawing.Point(315, 22)
         N4_RegularDayLabel.Name = "N4_RegularDayLabel"
-        N4_RegularDayLabel.Size = New System.Drawing.Size(27, ALARMLV_COLUMN_GAP)
+        N4_RegularDayLabel.Size = New System.Drawing.Size(27, 13)
         N4_RegularDayLabel.TabIndex = 19
         N4_RegularDayLabel.Text = "on"
         N4_RegularDayLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -415,7 +415,7 @@ Partial Class Form1
         '
         N4_RegularTimeLabel.Location = New System.Drawing.Point(226, 22)
         N4_RegularTimeLabel.Name = "N4_RegularTimeLabel"
-        N4_RegularTimeLabel.Size = New System.Drawing.Size(22, ALARMLV_COLUMN_GAP)
+        N4_RegularTimeLabel.Size = New System.Drawing.Size(22, 13)
         N4_RegularTimeLabel.TabIndex = 17
         N4_RegularTimeLabel.Text = "at"
         N4_RegularTimeLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -437,7 +437,7 @@ Partial Class Form1
         N4_RCTabControl.Name = "N4_RCTabControl"
         N4_RCTabControl.SelectedIndex = 0
         N4_RCTabControl.Size = New System.Drawing.Size(555, 240)
-        N4_RCTabControl.TabIndex = ALARMLV_COLUMN_PROFILE_AVAILABLE
+        N4_RCTabControl.TabIndex = 14
         '
         'N4_RCBearerTab
         '
@@ -462,7 +462,7 @@ Partial Class Form1
         N4_MQTTBrokerGroupBox.Controls.Add(Me.N4_MQTTBrokerURLTextBox)
         N4_MQTTBrokerGroupBox.Controls.Add(Me.N4_MQTTBrokerPortTextBox)
         N4_MQTTBrokerGroupBox.Controls.Add(Me.Label149)
-        N4_MQTTBrokerGroupBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_AVAILABLE, 107)
+        N4_MQTTBrokerGroupBox.Location = New System.Drawing.Point(14, 107)
         N4_MQTTBrokerGroupBox.Name = "N4_MQTTBrokerGroupBox"
         N4_MQTTBrokerGroupBox.Size = New System.Drawing.Size(456, 94)
         N4_MQTTBrokerGroupBox.TabIndex = 2
@@ -482,7 +482,7 @@ Partial Class Form1
         '
         Label64.Location = New System.Drawing.Point(8, 44)
         Label64.Name = "Label64"
-        Label64.Size = New System.Drawing.Size(64, ALARMLV_COLUMN_GAP)
+        Label64.Size = New System.Drawing.Size(64, 13)
         Label64.TabIndex = 4
         Label64.Text = "User name:"
         Label64.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -509,7 +509,7 @@ Partial Class Form1
         '
         Label65.Location = New System.Drawing.Point(6, 68)
         Label65.Name = "Label65"
-        Label65.Size = New System.Drawing.Size(66, ALARMLV_COLUMN_GAP)
+        Label65.Size = New System.Drawing.Size(66, 13)
         Label65.TabIndex = 6
         Label65.Text = "Password:"
         Label65.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -518,7 +518,7 @@ Partial Class Form1
         '
         Label147.Location = New System.Drawing.Point(6, 20)
         Label147.Name = "Label147"
-        Label147.Size = New System.Drawing.Size(66, ALARMLV_COLUMN_GAP)
+        Label147.Size = New System.Drawing.Size(66, 13)
         Label147.TabIndex = 0
         Label147.Text = "URL/IP:"
         Label147.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -545,7 +545,7 @@ Partial Class Form1
         '
         Label149.Location = New System.Drawing.Point(346, 20)
         Label149.Name = "Label149"
-        Label149.Size = New System.Drawing.Size(44, ALARMLV_COLUMN_GAP)
+        Label149.Size = New System.Drawing.Size(44, 13)
         Label149.TabIndex = 2
         Label149.Text = "Port:"
         Label149.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -558,7 +558,7 @@ Partial Class Form1
         N4_APNGroupBox.Controls.Add(Me.N4_APNPasswordTextBox)
         N4_APNGroupBox.Controls.Add(Me.N4_APNServerTextBox)
         N4_APNGroupBox.Controls.Add(Me.Label155)
-        N4_APNGroupBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_AVAILABLE, 6)
+        N4_APNGroupBox.Location = New System.Drawing.Point(14, 6)
         N4_APNGroupBox.Name = "N4_APNGroupBox"
         N4_APNGroupBox.Size = New System.Drawing.Size(301, 95)
         N4_APNGroupBox.TabIndex = 0
@@ -569,7 +569,7 @@ Partial Class Form1
         '
         Label151.Location = New System.Drawing.Point(8, 21)
         Label151.Name = "Label151"
-        Label151.Size = New System.Drawing.Size(64, ALARMLV_COLUMN_GAP)
+        Label151.Size = New System.Drawing.Size(64, 13)
         Label151.TabIndex = 0
         Label151.Text = "Server:"
         Label151.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -578,7 +578,7 @@ Partial Class Form1
         '
         Label154.Location = New System.Drawing.Point(8, 45)
         Label154.Name = "Label154"
-        Label154.Size = New System.Drawing.Size(64, ALARMLV_COLUMN_GAP)
+        Label154.Size = New System.Drawing.Size(64, 13)
         Label154.TabIndex = 2
         Label154.Text = "User name:"
         Label154.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -615,7 +615,7 @@ Partial Class Form1
         '
         Label155.Location = New System.Drawing.Point(6, 69)
         Label155.Name = "Label155"
-        Label155.Size = New System.Drawing.Size(66, ALARMLV_COLUMN_GAP)
+        Label155.Size = New System.Drawing.Size(66, 13)
         Label155.TabIndex = 4
         Label155.Text = "Password:"
         Label155.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -652,7 +652,7 @@ Partial Class Form1
         N4_IMEITextBox.Location = New System.Drawing.Point(50, 176)
         N4_IMEITextBox.Name = "N4_IMEITextBox"
         N4_IMEITextBox.ReadOnly = True
-        N4_IMEITextBox.Size = New System.Drawing.Size(114, ALARMLV_COLUMN_GAP)
+        N4_IMEITextBox.Size = New System.Drawing.Size(114, 13)
         N4_IMEITextBox.TabIndex = 5
         N4_IMEITextBox.Text = "123"
         '
@@ -673,7 +673,7 @@ Partial Class Form1
         'N4_IPWakeupEnableCheckBox
         '
         N4_IPWakeupEnableCheckBox.AutoSize = True
-        N4_IPWakeupEnableCheckBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_AVAILABLE, 20)
+        N4_IPWakeupEnableCheckBox.Location = New System.Drawing.Point(14, 20)
         N4_IPWakeupEnableCheckBox.Name = "N4_IPWakeupEnableCheckBox"
         N4_IPWakeupEnableCheckBox.Size = New System.Drawing.Size(59, 17)
         N4_IPWakeupEnableCheckBox.TabIndex = 0
@@ -684,7 +684,7 @@ Partial Class Form1
         '
         Label156.Location = New System.Drawing.Point(6, 68)
         Label156.Name = "Label156"
-        Label156.Size = New System.Drawing.Size(49, ALARMLV_COLUMN_GAP)
+        Label156.Size = New System.Drawing.Size(49, 13)
         Label156.TabIndex = 3
         Label156.Text = "Port:"
         Label156.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -702,7 +702,7 @@ Partial Class Form1
         '
         Label157.Location = New System.Drawing.Point(3, 44)
         Label157.Name = "Label157"
-        Label157.Size = New System.Drawing.Size(52, ALARMLV_COLUMN_GAP)
+        Label157.Size = New System.Drawing.Size(52, 13)
         Label157.TabIndex = 1
         Label157.Text = "URL/IP:"
         Label157.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -720,7 +720,7 @@ Partial Class Form1
         '
         Label61.Location = New System.Drawing.Point(2, 176)
         Label61.Name = "Label61"
-        Label61.Size = New System.Drawing.Size(42, ALARMLV_COLUMN_GAP)
+        Label61.Size = New System.Drawing.Size(42, 13)
         Label61.TabIndex = 4
         Label61.Text = "IMEI:"
         Label61.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -728,7 +728,7 @@ Partial Class Form1
         'N4_MAOCheckBox
         '
         N4_MAOCheckBox.AutoSize = True
-        N4_MAOCheckBox.Location = New System.Drawing.Point(20, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
+        N4_MAOCheckBox.Location = New System.Drawing.Point(20, 10)
         N4_MAOCheckBox.Name = "N4_MAOCheckBox"
         N4_MAOCheckBox.Size = New System.Drawing.Size(205, 17)
         N4_MAOCheckBox.TabIndex = 0
@@ -742,7 +742,7 @@ Partial Class Form1
         SMSWakeupGroupBox.Controls.Add(Me.N4_SMSAcceptNo2TextBox)
         SMSWakeupGroupBox.Controls.Add(Me.Label72)
         SMSWakeupGroupBox.Controls.Add(Me.N4_SMSAcceptNo1TextBox)
-        SMSWakeupGroupBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_GAP, 62)
+        SMSWakeupGroupBox.Location = New System.Drawing.Point(13, 62)
         SMSWakeupGroupBox.Name = "SMSWakeupGroupBox"
         SMSWakeupGroupBox.Size = New System.Drawing.Size(227, 94)
         SMSWakeupGroupBox.TabIndex = 3
@@ -752,7 +752,7 @@ Partial Class Form1
         'N4_SMSWakeupEnableCheckBox
         '
         N4_SMSWakeupEnableCheckBox.AutoSize = True
-        N4_SMSWakeupEnableCheckBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_AVAILABLE, 20)
+        N4_SMSWakeupEnableCheckBox.Location = New System.Drawing.Point(14, 20)
         N4_SMSWakeupEnableCheckBox.Name = "N4_SMSWakeupEnableCheckBox"
         N4_SMSWakeupEnableCheckBox.Size = New System.Drawing.Size(59, 17)
         N4_SMSWakeupEnableCheckBox.TabIndex = 0
@@ -763,7 +763,7 @@ Partial Class Form1
         '
         Label77.Location = New System.Drawing.Point(3, 68)
         Label77.Name = "Label77"
-        Label77.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Label77.Size = New System.Drawing.Size(77, 13)
         Label77.TabIndex = 3
         Label77.Text = "Accept No.2:"
         Label77.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -781,7 +781,7 @@ Partial Class Form1
         '
         Label72.Location = New System.Drawing.Point(3, 44)
         Label72.Name = "Label72"
-        Label72.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Label72.Size = New System.Drawing.Size(77, 13)
         Label72.TabIndex = 1
         Label72.Text = "Accept No.1:"
         Label72.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -821,7 +821,7 @@ Partial Class Form1
         N4_Dialout3WarningLabel.AutoSize = True
         N4_Dialout3WarningLabel.Location = New System.Drawing.Point(255, 68)
         N4_Dialout3WarningLabel.Name = "N4_Dialout3WarningLabel"
-        N4_Dialout3WarningLabel.Size = New System.Drawing.Size(109, ALARMLV_COLUMN_GAP)
+        N4_Dialout3WarningLabel.Size = New System.Drawing.Size(109, 13)
         N4_Dialout3WarningLabel.TabIndex = 69
         N4_Dialout3WarningLabel.Text = "Need at least 2 digits."
         '
@@ -830,7 +830,7 @@ Partial Class Form1
         N4_Dialout2WarningLabel.AutoSize = True
         N4_Dialout2WarningLabel.Location = New System.Drawing.Point(255, 44)
         N4_Dialout2WarningLabel.Name = "N4_Dialout2WarningLabel"
-        N4_Dialout2WarningLabel.Size = New System.Drawing.Size(109, ALARMLV_COLUMN_GAP)
+        N4_Dialout2WarningLabel.Size = New System.Drawing.Size(109, 13)
         N4_Dialout2WarningLabel.TabIndex = 68
         N4_Dialout2WarningLabel.Text = "Need at least 2 digits."
         '
@@ -839,7 +839,7 @@ Partial Class Form1
         N4_Dialout1WarningLabel.AutoSize = True
         N4_Dialout1WarningLabel.Location = New System.Drawing.Point(255, 20)
         N4_Dialout1WarningLabel.Name = "N4_Dialout1WarningLabel"
-        N4_Dialout1WarningLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        N4_Dialout1WarningLabel.Size = New System.Drawing.Size(12, 13)
         N4_Dialout1WarningLabel.TabIndex = 67
         N4_Dialout1WarningLabel.Text = "x"
         '
@@ -978,10 +978,10 @@ Partial Class Form1
         N4_PowerTab_CellModGroupBox.Controls.Add(Me.EM_ExtPwr_ThresholdNUD)
         N4_PowerTab_CellModGroupBox.Controls.Add(Me.Label191)
         N4_PowerTab_CellModGroupBox.Controls.Add(Me.N4_ValvePowerCheckBox)
-        N4_PowerTab_CellModGroupBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 209)
+        N4_PowerTab_CellModGroupBox.Location = New System.Drawing.Point(10, 209)
         N4_PowerTab_CellModGroupBox.Name = "N4_PowerTab_CellModGroupBox"
         N4_PowerTab_CellModGroupBox.Size = New System.Drawing.Size(586, 235)
-        N4_PowerTab_CellModGroupBox.TabIndex = ALARMLV_COLUMN_GAP
+        N4_PowerTab_CellModGroupBox.TabIndex = 13
         N4_PowerTab_CellModGroupBox.TabStop = False
         N4_PowerTab_CellModGroupBox.Text = "Cellular module"
         '
@@ -989,7 +989,7 @@ Partial Class Form1
         '
         EM_HLC_LiveLabel.Location = New System.Drawing.Point(166, 60)
         EM_HLC_LiveLabel.Name = "EM_HLC_LiveLabel"
-        EM_HLC_LiveLabel.Size = New System.Drawing.Size(45, ALARMLV_COLUMN_GAP)
+        EM_HLC_LiveLabel.Size = New System.Drawing.Size(45, 13)
         EM_HLC_LiveLabel.TabIndex = 142
         EM_HLC_LiveLabel.Text = "3.00 V"
         EM_HLC_LiveLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -999,7 +999,7 @@ Partial Class Form1
         Label194.ForeColor = System.Drawing.SystemColors.ControlText
         Label194.Location = New System.Drawing.Point(78, 60)
         Label194.Name = "Label194"
-        Label194.Size = New System.Drawing.Size(75, ALARMLV_COLUMN_GAP)
+        Label194.Size = New System.Drawing.Size(75, 13)
         Label194.TabIndex = 141
         Label194.Text = "HLC:"
         Label194.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1048,7 +1048,7 @@ Partial Class Form1
         '
         EM_PVBattery_LiveLabel.Location = New System.Drawing.Point(166, 136)
         EM_PVBattery_LiveLabel.Name = "EM_PVBattery_LiveLabel"
-        EM_PVBattery_LiveLabel.Size = New System.Drawing.Size(45, ALARMLV_COLUMN_GAP)
+        EM_PVBattery_LiveLabel.Size = New System.Drawing.Size(45, 13)
         EM_PVBattery_LiveLabel.TabIndex = 136
         EM_PVBattery_LiveLabel.Text = "12.00 V"
         EM_PVBattery_LiveLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1058,12 +1058,12 @@ Partial Class Form1
         EM_PVBattery_ThresholdNUD.DecimalPlaces = 2
         EM_PVBattery_ThresholdNUD.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
         EM_PVBattery_ThresholdNUD.Location = New System.Drawing.Point(227, 134)
-        EM_PVBattery_ThresholdNUD.Maximum = New Decimal(New Integer() {ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 0, 0, 0})
+        EM_PVBattery_ThresholdNUD.Maximum = New Decimal(New Integer() {15, 0, 0, 0})
         EM_PVBattery_ThresholdNUD.Name = "EM_PVBattery_ThresholdNUD"
         EM_PVBattery_ThresholdNUD.Size = New System.Drawing.Size(52, 20)
         EM_PVBattery_ThresholdNUD.TabIndex = 135
         EM_PVBattery_ThresholdNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        EM_PVBattery_ThresholdNUD.Value = New Decimal(New Integer() {ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, 0, 0, 0})
+        EM_PVBattery_ThresholdNUD.Value = New Decimal(New Integer() {12, 0, 0, 0})
         '
         'EM_PVBatteryNALow_ClearButton
         '
@@ -1079,7 +1079,7 @@ Partial Class Form1
         EM_PVBatteryNALow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         EM_PVBatteryNALow_AlarmStatusPictureBox.Location = New System.Drawing.Point(386, 160)
         EM_PVBatteryNALow_AlarmStatusPictureBox.Name = "EM_PVBatteryNALow_AlarmStatusPictureBox"
-        EM_PVBatteryNALow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        EM_PVBatteryNALow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         EM_PVBatteryNALow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         EM_PVBatteryNALow_AlarmStatusPictureBox.TabIndex = 133
         EM_PVBatteryNALow_AlarmStatusPictureBox.TabStop = False
@@ -1089,7 +1089,7 @@ Partial Class Form1
         EM_PVBatteryNALow_DialOnAlarmCheckBox.AutoSize = True
         EM_PVBatteryNALow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(498, 160)
         EM_PVBatteryNALow_DialOnAlarmCheckBox.Name = "EM_PVBatteryNALow_DialOnAlarmCheckBox"
-        EM_PVBatteryNALow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        EM_PVBatteryNALow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         EM_PVBatteryNALow_DialOnAlarmCheckBox.TabIndex = 132
         EM_PVBatteryNALow_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -1098,7 +1098,7 @@ Partial Class Form1
         EM_PVBatteryNALow_AlarmEnableCheckBox.AutoSize = True
         EM_PVBatteryNALow_AlarmEnableCheckBox.Location = New System.Drawing.Point(330, 160)
         EM_PVBatteryNALow_AlarmEnableCheckBox.Name = "EM_PVBatteryNALow_AlarmEnableCheckBox"
-        EM_PVBatteryNALow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        EM_PVBatteryNALow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         EM_PVBatteryNALow_AlarmEnableCheckBox.TabIndex = 131
         EM_PVBatteryNALow_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -1116,7 +1116,7 @@ Partial Class Form1
         EM_PVBatteryLow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         EM_PVBatteryLow_AlarmStatusPictureBox.Location = New System.Drawing.Point(386, 136)
         EM_PVBatteryLow_AlarmStatusPictureBox.Name = "EM_PVBatteryLow_AlarmStatusPictureBox"
-        EM_PVBatteryLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        EM_PVBatteryLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         EM_PVBatteryLow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         EM_PVBatteryLow_AlarmStatusPictureBox.TabIndex = 129
         EM_PVBatteryLow_AlarmStatusPictureBox.TabStop = False
@@ -1126,7 +1126,7 @@ Partial Class Form1
         EM_PVBatteryLow_DialOnAlarmCheckBox.AutoSize = True
         EM_PVBatteryLow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(498, 136)
         EM_PVBatteryLow_DialOnAlarmCheckBox.Name = "EM_PVBatteryLow_DialOnAlarmCheckBox"
-        EM_PVBatteryLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        EM_PVBatteryLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         EM_PVBatteryLow_DialOnAlarmCheckBox.TabIndex = 128
         EM_PVBatteryLow_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -1135,7 +1135,7 @@ Partial Class Form1
         EM_PVBatteryLow_AlarmEnableCheckBox.AutoSize = True
         EM_PVBatteryLow_AlarmEnableCheckBox.Location = New System.Drawing.Point(330, 136)
         EM_PVBatteryLow_AlarmEnableCheckBox.Name = "EM_PVBatteryLow_AlarmEnableCheckBox"
-        EM_PVBatteryLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        EM_PVBatteryLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
     End Sub
 
 End Class

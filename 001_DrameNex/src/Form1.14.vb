@@ -520,7 +520,7 @@ Partial Friend Class Form1
         Dim s As String = ""
 
         If CurrentFeatures_C4.FullHardwareOptions = True Then
-            If (C4_Memory(2789) And ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED) = 0 Then
+            If (C4_Memory(2789) And 12) = 0 Then
                 s = "No power available from batteries or external source."
             End If
 
@@ -609,7 +609,7 @@ Partial Friend Class Form1
         clock = clock.AddSeconds(C4_Memory(16387))
         ' The millisecond part also adds a fixed 100 plus 110000 \ BaudRate. At 9600 baud that
         ' last term is 11.
-        clock = clock.AddMilliseconds(C4_Memory(16384) * ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED + 100.0 + 11 * 10000 \ SerialPort1.BaudRate)
+        clock = clock.AddMilliseconds(C4_Memory(16384) * 10 + 100.0 + 11 * 10000 \ SerialPort1.BaudRate)
 
         ' The offset lets the seconds tick advance the logger clock from the PC clock without
         ' reading the logger again.
@@ -638,12 +638,12 @@ Partial Friend Class Form1
 
             ' The day name comes from the logger's own byte, not from LoggerClock. The time is
             ' shown with the clock adjustment applied.
-            LoggerClockLabel.Text = tempTime.AddDays(LoggerDayOfWeek).ToString("ddd ") & LoggerClock.AddSeconds(C4_LoggerClockAdjust \ ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED).ToString("dd MMM yyyy  HH:mm:ss")
+            LoggerClockLabel.Text = tempTime.AddDays(LoggerDayOfWeek).ToString("ddd ") & LoggerClock.AddSeconds(C4_LoggerClockAdjust \ 10).ToString("dd MMM yyyy  HH:mm:ss")
 
             If C4_LoggerClockAdjust <> 0 Then
                 Dim TS As TimeSpan
                 ' The span is built from the absolute value, so the sign is added separately.
-                TS = New TimeSpan(0, 0, Math.Abs(C4_LoggerClockAdjust) \ ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
+                TS = New TimeSpan(0, 0, Math.Abs(C4_LoggerClockAdjust) \ 10)
 
                 LoggerClockLabel.Text &= "  (adjusted " & IIf(C4_LoggerClockAdjust > 0, "+", "-") & TS.ToString("m\:ss") & ")"
             End If

@@ -365,11 +365,11 @@ Partial Friend Class Form1
     Private Sub ReadParametersFor_C4_PowerTab()
         ' A length of 11 reads 2789 to 2799, which covers every power byte decoded below except
         ' 20504.
-        C4_CQAddRead(2789, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED, EventHandlerTypes.CommsEvent.C4_M0AE5, 1)			 'Get everything regardless
+        C4_CQAddRead(2789, 11, EventHandlerTypes.CommsEvent.C4_M0AE5, 1)			 'Get everything regardless
     End Sub
 
     Friend Sub C4_PowerTab_KeepAwake()				 'Read power parameters
-        C4_CQAddRead(2789, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED, EventHandlerTypes.CommsEvent.C4_M0AE5, 1)			 'Get everything regardless
+        C4_CQAddRead(2789, 11, EventHandlerTypes.CommsEvent.C4_M0AE5, 1)			 'Get everything regardless
     End Sub
 
     '_____________________________________________________________________________

@@ -56,10 +56,10 @@ Partial Friend Class Form1
         PCSLine16 = New Point() {New Point(C4_Flow2Panel.Location.X, C4_OutletCrossLocation.Y + CrossSize \ 2), _
                                  New Point(C4_OutletCrossLocation.X + CrossSize - 2 + ArrowSize, C4_OutletCrossLocation.Y + CrossSize \ 2)}
         PCSLine17 = New Point() {New Point(C4_PRVPictureBox.Location.X + 63, C4_PRVPictureBox.Location.Y + 67 + 2), _
-                                 New Point(C4_PRVPictureBox.Location.X + 63, C4_BypassValvePictureBox.Location.Y + ALARMLV_COLUMN_GAP), _
-                                 New Point(C4_BypassValvePictureBox.Location.X, C4_BypassValvePictureBox.Location.Y + ALARMLV_COLUMN_GAP)}
-        PCSLine18 = New Point() {New Point(C4_BypassValvePictureBox.Location.X + C4_BypassValvePictureBox.Width, C4_BypassValvePictureBox.Location.Y + ALARMLV_COLUMN_GAP), _
-                                 New Point(C4_PRVPictureBox.Location.X + 181, C4_BypassValvePictureBox.Location.Y + ALARMLV_COLUMN_GAP), _
+                                 New Point(C4_PRVPictureBox.Location.X + 63, C4_BypassValvePictureBox.Location.Y + 13), _
+                                 New Point(C4_BypassValvePictureBox.Location.X, C4_BypassValvePictureBox.Location.Y + 13)}
+        PCSLine18 = New Point() {New Point(C4_BypassValvePictureBox.Location.X + C4_BypassValvePictureBox.Width, C4_BypassValvePictureBox.Location.Y + 13), _
+                                 New Point(C4_PRVPictureBox.Location.X + 181, C4_BypassValvePictureBox.Location.Y + 13), _
                                  New Point(C4_PRVPictureBox.Location.X + 181, C4_PRVPictureBox.Location.Y + 67 + 2)}
         PCSLine19 = New Point() {New Point(LowPoint1Label.Location.X + LowPoint1Label.Width \ 2, LowPoint1Label.Location.Y + LowPoint1Label.Height), _
                                  New Point(LowPoint1Label.Location.X + LowPoint1Label.Width \ 2, C4_OutletTargetPanel.Location.Y + 2 - ArrowSize)}
@@ -180,10 +180,10 @@ Partial Friend Class Form1
         ' *** Send Read Requests ***
 
         'Needed for ramping...
-        If CurrentFeatures_C4.IsModulo Then C4_CQAddRead(&HFBF1, ALARMLV_COLUMN_PROFILE_AVAILABLE, EventHandlerTypes.CommsEvent.None, 1)
+        If CurrentFeatures_C4.IsModulo Then C4_CQAddRead(&HFBF1, 14, EventHandlerTypes.CommsEvent.None, 1)
 
         'Needed for the initial config setup...
-        C4_CQAddRead(&HFDC0, ALARMLV_COLUMN_REPEATDATASEND_ENABLED, EventHandlerTypes.CommsEvent.C4_PressureTabAll, 1)
+        C4_CQAddRead(&HFDC0, 15, EventHandlerTypes.CommsEvent.C4_PressureTabAll, 1)
 
     End Sub
 

@@ -8,10 +8,6 @@ Partial Friend Class Form1
     ''' </summary>
     Private Const COGRAPHWIDTH As Integer = 480
 
-    ''' <summary>
-    ''' These values are also used below as plain byte offsets and table numbers, not just as list
-    ''' columns, so renumbering one moves those reads too.
-    ''' </summary>
     Private Const ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED As Integer = 10
     Private Const ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED As Integer = 11
     Private Const ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED As Integer = 12
@@ -51,7 +47,7 @@ Partial Friend Class Form1
 
         ' Table 15 holds the remote-comms header; byte 4 is the same type code that
         ' CommsEventHandler_N4_EM maps to EM_Name.
-        RemoteCommsTable = N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        RemoteCommsTable = N4_Tables(15)
         If RemoteCommsTable IsNot Nothing Then
             ' The &H80 type builds the title from stored version numbers, e.g. Logger_Version 485
             ' and EM_Version 210 give "<EM_Name> 4.85/2.10".
@@ -85,12 +81,12 @@ Partial Friend Class Form1
                 N4_ChannelDataTables(0) = StrategiesTable(2)
                 N4_ChannelDataTables(1) = StrategiesTable(1)
                 N4_ChannelDataTables(2) = StrategiesTable(9)
-                N4_ChannelDataTables(3) = StrategiesTable(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
-                N4_ChannelDataTables(4) = StrategiesTable(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED)
+                N4_ChannelDataTables(3) = StrategiesTable(10)
+                N4_ChannelDataTables(4) = StrategiesTable(12)
                 N4_ChannelDataTables(5) = StrategiesTable(7)
                 N4_ChannelDataTables(6) = StrategiesTable(8)
-                N4_ChannelDataTables(7) = StrategiesTable(ALARMLV_COLUMN_GAP)
-                N4_ChannelDataTables(8) = StrategiesTable(ALARMLV_COLUMN_PROFILE_AVAILABLE)
+                N4_ChannelDataTables(7) = StrategiesTable(13)
+                N4_ChannelDataTables(8) = StrategiesTable(14)
 
                 If (N4_FindTableFromStrategy(N4_Strategy.DigitalOutputs) <> -1) Or _
                    (N4_FindTableFromStrategy(N4_Strategy.PressureControl) <> -1) Then
@@ -183,7 +179,7 @@ Partial Friend Class Form1
         CurrentFeatures_N4.Logger_Name = CStr(IIf(CurrentFeatures_N4.IsTellano, S_NEWLOG, LoggerName))
         ' Version is major*100 + minor from bytes 11 and 12, e.g. 4 and 85 give 485 (shown as
         ' 4.85); at most 255*100+255 = 25755, which fits in a Short.
-        CurrentFeatures_N4.Logger_Version = CShort((CInt(MRTTable(ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)) * 100) + MRTTable(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED))
+        CurrentFeatures_N4.Logger_Version = CShort((CInt(MRTTable(11)) * 100) + MRTTable(12))
         ' The threshold is 480, i.e. 4.80; MkIII below starts at &H1EF = 495.
         CurrentFeatures_N4.Logger_MkII_OrLater = (CurrentFeatures_N4.Logger_Version >= COGRAPHWIDTH)
         CurrentFeatures_N4.Logger_MkIII_OrLater = (CurrentFeatures_N4.Logger_Version >= &H1EF)
@@ -251,7 +247,7 @@ Partial Friend Class Form1
 
         Dim RemoteCommsTable As Byte()
 
-        RemoteCommsTable = N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        RemoteCommsTable = N4_Tables(15)
         Select Case RemoteCommsTable(4)
             Case 0
                 CurrentFeatures_N4.EM_Name = "EM/IP"

@@ -37,7 +37,7 @@ Partial Friend Class Form1
         ' Regulo units with these alarm-enable bits force inlet control and the cross output to
         ' standby.
         Dim RV_PIDAlarm As Boolean = CurrentFeatures_C4.IsRegulo AndAlso _
-                                     ((C4_Memory(129) And ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED) > 0 Or _
+                                     ((C4_Memory(129) And 12) > 0 Or _
                                       (CurrentFeatures_C4.AdvancedControl AndAlso (C4_Memory(284) And &H50) > 0))
         'Draw inlet control circuits if only one inlet
         Dim ULFSOpen As Boolean = False

@@ -482,9 +482,8 @@ Partial Friend Class Form1
     Private Sub ErrorCategoryNUD_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ErrorCategoryNUD.ValueChanged
         If ErrorCategoryNUD.Enabled = True Then
             ' The category goes in the upper four bits, e.g. 3 gives 48 (0x30), so values must
-            ' stay within 0-15 to fit the byte. The bits of ALARMLV_COLUMN_REPEATDATASEND_ENABLED
-            ' are kept.
-            C4_Memory(702) = (C4_Memory(702) And ALARMLV_COLUMN_REPEATDATASEND_ENABLED) + (ErrorCategoryNUD.Value * 16D)
+            ' stay within 0-15 to fit the byte. The lower four bits are kept.
+            C4_Memory(702) = (C4_Memory(702) And 15) + (ErrorCategoryNUD.Value * 16D)
             C4_CQAddWrite(702, 1, CommsEvent.None, 1)
         End If
     End Sub

@@ -15,7 +15,7 @@ Partial Friend Class Form1
         DrameNexHelp.FormInUse = True
         ECframe.Top = Me.Top + 53
         ECframe.Height = Me.Height - 80
-        ECframe.Left = Me.Left + ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED
+        ECframe.Left = Me.Left + 10
         ECframe.Width = Me.Width - 20
         ECframe.HelpFile = "ErrorCategories.rtf"
         ECframe.ShowDialog()
@@ -32,14 +32,14 @@ Partial Friend Class Form1
 
         ' A nonzero 677 that differs from the value this checkbox writes counts as set by other
         ' means. That also locks the checkbox.
-        Dim C4_TCPUDP_RxActive As Boolean = C4_Memory(677) > 0 And C4_Memory(677) <> ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+        Dim C4_TCPUDP_RxActive As Boolean = C4_Memory(677) > 0 And C4_Memory(677) <> 12
         RxMsgCheckBox.Enabled = Not (C4RxMsgFeatures Or C4_TCPUDP_RxActive)
         UpdateRxMsgText()
     End Sub
 
     Private Sub UpdateRxMsgText()
         RxMsgCheckBox.Text = "Receive SMS msgs" + IIf(C4_Memory(677) > 0, _
-                                                      " (" & C4_Memory(677) * ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED & " secs)", _
+                                                      " (" & C4_Memory(677) * 10 & " secs)", _
                                                       "")
     End Sub
 
@@ -51,7 +51,7 @@ Partial Friend Class Form1
             ' memory queues nothing.
             If RxMsgCheckBox.Checked Xor C4_Memory(677) > 0 Then
                 If RxMsgCheckBox.Checked Then
-                    C4_Memory(677) = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+                    C4_Memory(677) = 12
                 Else
                     C4_Memory(677) = 0
                 End If

@@ -350,10 +350,10 @@ Partial Friend Class Form1
                         End If
                     ElseIf inreadsection Then
                         If line.StartsWith("datfiles=") Then
-                            lineScan = Mid(line, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
+                            lineScan = Mid(line, 10)
                             PMACDataDir = RemoveDirBackSlash(lineScan)
                         ElseIf line.StartsWith("lgrfiles=") Then
-                            lineScan = Mid(line, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
+                            lineScan = Mid(line, 10)
                             PMACLoggersDir = RemoveDirBackSlash(lineScan)
                         End If
                     End If

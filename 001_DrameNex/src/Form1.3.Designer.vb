@@ -500,9 +500,9 @@ Partial Class Form1
         '
         'Label74
         '
-        Me.Label74.Location = New System.Drawing.Point(3, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label74.Location = New System.Drawing.Point(3, 11)
         Me.Label74.Name = "Label74"
-        Me.Label74.Size = New System.Drawing.Size(64, ALARMLV_COLUMN_GAP)
+        Me.Label74.Size = New System.Drawing.Size(64, 13)
         Me.Label74.TabIndex = 5
         Me.Label74.Text = "Password:"
         Me.Label74.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -546,7 +546,7 @@ Partial Class Form1
         '
         Me.GPSLocationGroupBox.Controls.Add(Me.GPSLocationPanel)
         Me.GPSLocationGroupBox.Controls.Add(Me.GPSLocationDisabled)
-        Me.GPSLocationGroupBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 379)
+        Me.GPSLocationGroupBox.Location = New System.Drawing.Point(10, 379)
         Me.GPSLocationGroupBox.Name = "GPSLocationGroupBox"
         Me.GPSLocationGroupBox.Size = New System.Drawing.Size(586, 74)
         Me.GPSLocationGroupBox.TabIndex = 5
@@ -563,7 +563,7 @@ Partial Class Form1
         Me.GPSLocationPanel.Controls.Add(Me.RecordGPSLocButton)
         Me.GPSLocationPanel.Controls.Add(Me.LongitudeLabel)
         Me.GPSLocationPanel.Controls.Add(Me.LatitudeLabel)
-        Me.GPSLocationPanel.Location = New System.Drawing.Point(1, ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        Me.GPSLocationPanel.Location = New System.Drawing.Point(1, 15)
         Me.GPSLocationPanel.Name = "GPSLocationPanel"
         Me.GPSLocationPanel.Size = New System.Drawing.Size(576, 55)
         Me.GPSLocationPanel.TabIndex = 6
@@ -573,7 +573,7 @@ Partial Class Form1
         Me.ShowMapButton.Location = New System.Drawing.Point(492, 29)
         Me.ShowMapButton.Name = "ShowMapButton"
         Me.ShowMapButton.Size = New System.Drawing.Size(75, 23)
-        Me.ShowMapButton.TabIndex = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+        Me.ShowMapButton.TabIndex = 12
         Me.ShowMapButton.Text = "Show Map"
         Me.ShowMapButton.UseVisualStyleBackColor = True
         '
@@ -581,7 +581,7 @@ Partial Class Form1
         '
         Me.Label145.Location = New System.Drawing.Point(20, 5)
         Me.Label145.Name = "Label145"
-        Me.Label145.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
+        Me.Label145.Size = New System.Drawing.Size(63, 13)
         Me.Label145.TabIndex = 1
         Me.Label145.Text = "Latitude:"
         Me.Label145.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -593,15 +593,15 @@ Partial Class Form1
         Me.GeoLocAccuracyLabel.ForeColor = System.Drawing.SystemColors.ControlText
         Me.GeoLocAccuracyLabel.Location = New System.Drawing.Point(266, 29)
         Me.GeoLocAccuracyLabel.Name = "GeoLocAccuracyLabel"
-        Me.GeoLocAccuracyLabel.Size = New System.Drawing.Size(33, ALARMLV_COLUMN_GAP)
-        Me.GeoLocAccuracyLabel.TabIndex = ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED
+        Me.GeoLocAccuracyLabel.Size = New System.Drawing.Size(33, 13)
+        Me.GeoLocAccuracyLabel.TabIndex = 11
         Me.GeoLocAccuracyLabel.Text = "±20m"
         '
         'Label140
         '
         Me.Label140.Location = New System.Drawing.Point(20, 29)
         Me.Label140.Name = "Label140"
-        Me.Label140.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
+        Me.Label140.Size = New System.Drawing.Size(63, 13)
         Me.Label140.TabIndex = 2
         Me.Label140.Text = "Longitude:"
         Me.Label140.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -610,8 +610,8 @@ Partial Class Form1
         '
         Me.GeoLocAccuracyPromptLabel.Location = New System.Drawing.Point(183, 29)
         Me.GeoLocAccuracyPromptLabel.Name = "GeoLocAccuracyPromptLabel"
-        Me.GeoLocAccuracyPromptLabel.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
-        Me.GeoLocAccuracyPromptLabel.TabIndex = ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED
+        Me.GeoLocAccuracyPromptLabel.Size = New System.Drawing.Size(77, 13)
+        Me.GeoLocAccuracyPromptLabel.TabIndex = 10
         Me.GeoLocAccuracyPromptLabel.Text = "Accuracy:"
         Me.GeoLocAccuracyPromptLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
@@ -631,7 +631,7 @@ Partial Class Form1
         Me.LongitudeLabel.ForeColor = System.Drawing.SystemColors.ControlText
         Me.LongitudeLabel.Location = New System.Drawing.Point(89, 29)
         Me.LongitudeLabel.Name = "LongitudeLabel"
-        Me.LongitudeLabel.Size = New System.Drawing.Size(55, ALARMLV_COLUMN_GAP)
+        Me.LongitudeLabel.Size = New System.Drawing.Size(55, 13)
         Me.LongitudeLabel.TabIndex = 9
         Me.LongitudeLabel.Text = "-1.573062"
         '
@@ -642,7 +642,7 @@ Partial Class Form1
         Me.LatitudeLabel.ForeColor = System.Drawing.SystemColors.ControlText
         Me.LatitudeLabel.Location = New System.Drawing.Point(89, 5)
         Me.LatitudeLabel.Name = "LatitudeLabel"
-        Me.LatitudeLabel.Size = New System.Drawing.Size(58, ALARMLV_COLUMN_GAP)
+        Me.LatitudeLabel.Size = New System.Drawing.Size(58, 13)
         Me.LatitudeLabel.TabIndex = 8
         Me.LatitudeLabel.Text = "53.091314"
         '
@@ -651,7 +651,7 @@ Partial Class Form1
         Me.GPSLocationDisabled.AutoSize = True
         Me.GPSLocationDisabled.Location = New System.Drawing.Point(141, 34)
         Me.GPSLocationDisabled.Name = "GPSLocationDisabled"
-        Me.GPSLocationDisabled.Size = New System.Drawing.Size(305, ALARMLV_COLUMN_GAP)
+        Me.GPSLocationDisabled.Size = New System.Drawing.Size(305, 13)
         Me.GPSLocationDisabled.TabIndex = 7
         Me.GPSLocationDisabled.Text = "Location information disabled. Tools > Options > Misc to enable"
         '
@@ -682,7 +682,7 @@ Partial Class Form1
         '
         Me.ClockLabel.Location = New System.Drawing.Point(5, 20)
         Me.ClockLabel.Name = "ClockLabel"
-        Me.ClockLabel.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
+        Me.ClockLabel.Size = New System.Drawing.Size(63, 13)
         Me.ClockLabel.TabIndex = 0
         Me.ClockLabel.Text = "Local time:"
         Me.ClockLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -691,7 +691,7 @@ Partial Class Form1
         '
         Me.Label6.Location = New System.Drawing.Point(5, 44)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
+        Me.Label6.Size = New System.Drawing.Size(63, 13)
         Me.Label6.TabIndex = 2
         Me.Label6.Text = "Logger:"
         Me.Label6.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -702,7 +702,7 @@ Partial Class Form1
         Me.PCClockLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.PCClockLabel.Location = New System.Drawing.Point(72, 20)
         Me.PCClockLabel.Name = "PCClockLabel"
-        Me.PCClockLabel.Size = New System.Drawing.Size(140, ALARMLV_COLUMN_GAP)
+        Me.PCClockLabel.Size = New System.Drawing.Size(140, 13)
         Me.PCClockLabel.TabIndex = 1
         Me.PCClockLabel.Text = "Wed 10 Jun 2009  10:00:02"
         '
@@ -712,7 +712,7 @@ Partial Class Form1
         Me.LoggerClockLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.LoggerClockLabel.Location = New System.Drawing.Point(72, 44)
         Me.LoggerClockLabel.Name = "LoggerClockLabel"
-        Me.LoggerClockLabel.Size = New System.Drawing.Size(212, ALARMLV_COLUMN_GAP)
+        Me.LoggerClockLabel.Size = New System.Drawing.Size(212, 13)
         Me.LoggerClockLabel.TabIndex = 3
         Me.LoggerClockLabel.Text = "Wed 10 Jun 2009  10:00:02  =20:00+20:00"
         '
@@ -752,7 +752,7 @@ Partial Class Form1
         '
         Me.Label7.Location = New System.Drawing.Point(5, 44)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
+        Me.Label7.Size = New System.Drawing.Size(63, 13)
         Me.Label7.TabIndex = 2
         Me.Label7.Text = "Mode:"
         Me.Label7.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -761,7 +761,7 @@ Partial Class Form1
         '
         Me.Label4.Location = New System.Drawing.Point(5, 20)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
+        Me.Label4.Size = New System.Drawing.Size(63, 13)
         Me.Label4.TabIndex = 0
         Me.Label4.Text = "Status:"
         Me.Label4.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -772,7 +772,7 @@ Partial Class Form1
         Me.StatusLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.StatusLabel.Location = New System.Drawing.Point(72, 20)
         Me.StatusLabel.Name = "StatusLabel"
-        Me.StatusLabel.Size = New System.Drawing.Size(172, ALARMLV_COLUMN_GAP)
+        Me.StatusLabel.Size = New System.Drawing.Size(172, 13)
         Me.StatusLabel.TabIndex = 1
         Me.StatusLabel.Text = "Waiting to start on 12/01/09 10:00"
         '
@@ -786,7 +786,7 @@ Partial Class Form1
         Me.GroupBox2.Controls.Add(Me.C4_LoggerVersionLabel)
         Me.GroupBox2.Controls.Add(Me.Label2)
         Me.GroupBox2.Controls.Add(Me.Label1)
-        Me.GroupBox2.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 3)
+        Me.GroupBox2.Location = New System.Drawing.Point(10, 3)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(180, 151)
         Me.GroupBox2.TabIndex = 0
@@ -800,8 +800,8 @@ Partial Class Form1
         Me.C4_SerialNumberTextBox.Location = New System.Drawing.Point(92, 44)
         Me.C4_SerialNumberTextBox.Name = "C4_SerialNumberTextBox"
         Me.C4_SerialNumberTextBox.ReadOnly = True
-        Me.C4_SerialNumberTextBox.Size = New System.Drawing.Size(82, ALARMLV_COLUMN_GAP)
-        Me.C4_SerialNumberTextBox.TabIndex = ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED
+        Me.C4_SerialNumberTextBox.Size = New System.Drawing.Size(82, 13)
+        Me.C4_SerialNumberTextBox.TabIndex = 11
         Me.C4_SerialNumberTextBox.Text = "20028899999"
         '
         'CopyContextMenuStrip
@@ -822,7 +822,7 @@ Partial Class Form1
         Me.TemperatureLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.TemperatureLabel.Location = New System.Drawing.Point(89, 92)
         Me.TemperatureLabel.Name = "TemperatureLabel"
-        Me.TemperatureLabel.Size = New System.Drawing.Size(30, ALARMLV_COLUMN_GAP)
+        Me.TemperatureLabel.Size = New System.Drawing.Size(30, 13)
         Me.TemperatureLabel.TabIndex = 7
         Me.TemperatureLabel.Text = "99°C"
         '
@@ -830,7 +830,7 @@ Partial Class Form1
         '
         Me.Label106.Location = New System.Drawing.Point(7, 92)
         Me.Label106.Name = "Label106"
-        Me.Label106.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label106.Size = New System.Drawing.Size(77, 13)
         Me.Label106.TabIndex = 6
         Me.Label106.Text = "Temperature:"
         Me.Label106.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -841,7 +841,7 @@ Partial Class Form1
         Me.C4_MemSizeLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_MemSizeLabel.Location = New System.Drawing.Point(89, 68)
         Me.C4_MemSizeLabel.Name = "C4_MemSizeLabel"
-        Me.C4_MemSizeLabel.Size = New System.Drawing.Size(60, ALARMLV_COLUMN_GAP)
+        Me.C4_MemSizeLabel.Size = New System.Drawing.Size(60, 13)
         Me.C4_MemSizeLabel.TabIndex = 5
         Me.C4_MemSizeLabel.Text = "222 Kbytes"
         '
@@ -849,7 +849,7 @@ Partial Class Form1
         '
         Me.Label3.Location = New System.Drawing.Point(7, 68)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label3.Size = New System.Drawing.Size(77, 13)
         Me.Label3.TabIndex = 4
         Me.Label3.Text = "Memory size:"
         Me.Label3.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -861,7 +861,7 @@ Partial Class Form1
         Me.C4_LoggerVersionLabel.ForeColor = System.Drawing.SystemColors.ControlText
         Me.C4_LoggerVersionLabel.Location = New System.Drawing.Point(89, 20)
         Me.C4_LoggerVersionLabel.Name = "C4_LoggerVersionLabel"
-        Me.C4_LoggerVersionLabel.Size = New System.Drawing.Size(54, ALARMLV_COLUMN_GAP)
+        Me.C4_LoggerVersionLabel.Size = New System.Drawing.Size(54, 13)
         Me.C4_LoggerVersionLabel.TabIndex = 1
         Me.C4_LoggerVersionLabel.Text = "Cello 0.00"
         '
@@ -870,7 +870,7 @@ Partial Class Form1
         Me.Label2.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label2.Location = New System.Drawing.Point(7, 44)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label2.Size = New System.Drawing.Size(77, 13)
         Me.Label2.TabIndex = 2
         Me.Label2.Text = "Serial Number:"
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -880,7 +880,7 @@ Partial Class Form1
         Me.Label1.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label1.Location = New System.Drawing.Point(7, 20)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label1.Size = New System.Drawing.Size(77, 13)
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "Version:"
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -904,7 +904,7 @@ Partial Class Form1
         Me.GroupBox3.Controls.Add(Me.NpMainValueTextBox2)
         Me.GroupBox3.Controls.Add(Me.NpTitleLabel)
         Me.GroupBox3.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.GroupBox3.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 160)
+        Me.GroupBox3.Location = New System.Drawing.Point(10, 160)
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Size = New System.Drawing.Size(586, 213)
         Me.GroupBox3.TabIndex = 2
@@ -916,7 +916,7 @@ Partial Class Form1
         Me.NpMainPromptLabel7.Location = New System.Drawing.Point(7, 182)
         Me.NpMainPromptLabel7.Name = "NpMainPromptLabel7"
         Me.NpMainPromptLabel7.Size = New System.Drawing.Size(111, 20)
-        Me.NpMainPromptLabel7.TabIndex = ALARMLV_COLUMN_GAP
+        Me.NpMainPromptLabel7.TabIndex = 13
         Me.NpMainPromptLabel7.Text = "Site Ref:"
         Me.NpMainPromptLabel7.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
@@ -927,7 +927,7 @@ Partial Class Form1
         Me.NpMainValueTextBox7.Location = New System.Drawing.Point(124, 183)
         Me.NpMainValueTextBox7.Name = "NpMainValueTextBox7"
         Me.NpMainValueTextBox7.Size = New System.Drawing.Size(447, 20)
-        Me.NpMainValueTextBox7.TabIndex = ALARMLV_COLUMN_PROFILE_AVAILABLE
+        Me.NpMainValueTextBox7.TabIndex = 14
         '
         'TextBoxContextMenuStrip
         '

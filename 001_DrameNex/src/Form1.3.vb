@@ -226,7 +226,7 @@ Partial Friend Class Form1
                         rawmode = True
                     Else
                         'this timetick every tab
-                        N4_CQAddRead(tble, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 22, CommsEvent.None, 1)
+                        N4_CQAddRead(tble, 10, 22, CommsEvent.None, 1)
                         tables += 1S
                     End If
                 End If
@@ -239,7 +239,7 @@ Partial Friend Class Form1
                 rawmode = True
             Else
                 'this timeticks the table
-                N4_CQAddRead(N4_ChannelDataTables(c), ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 22, CommsEvent.None, 1)
+                N4_CQAddRead(N4_ChannelDataTables(c), 10, 22, CommsEvent.None, 1)
 
                 tables = 1S
             End If
@@ -358,7 +358,7 @@ Partial Friend Class Form1
             .Maximum = CDec((254 - Scaling(channel).InputOffset) * res)
             .Minimum = CDec(-Scaling(channel).InputOffset * res)
 
-            .Value = CDec(ScaledValue(Scaling(channel), ctable(ALARMLV_COLUMN_GAP), 1, True))
+            .Value = CDec(ScaledValue(Scaling(channel), ctable(13), 1, True))
 
             .Enabled = True
         End With
@@ -372,7 +372,7 @@ Partial Friend Class Form1
             .Maximum = CDec((254 - Scaling(channel).InputOffset) * res)
             .Minimum = CDec(-Scaling(channel).InputOffset * res)
 
-            .Value = CDec(ScaledValue(Scaling(channel), ctable(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED), 1, True))
+            .Value = CDec(ScaledValue(Scaling(channel), ctable(12), 1, True))
 
             .Enabled = True
         End With
@@ -392,7 +392,7 @@ Partial Friend Class Form1
 
         ' Both counts are big-endian 16-bit values with 38 subtracted. They are shown as
         ' upload/available.
-        Dim alarmlevel_upload As UShort = CUShort(ctable(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED) * 256 + ctable(ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED))
+        Dim alarmlevel_upload As UShort = CUShort(ctable(10) * 256 + ctable(11))
         ' The test keeps CUShort from getting a negative value. IIf evaluates both arms, but the
         ' subtraction is done in Integer, so an input below 38 does not throw.
         alarmlevel_upload = CUShort(IIf(alarmlevel_upload >= 38, alarmlevel_upload - 38, 0))
@@ -437,7 +437,7 @@ Partial Friend Class Form1
 
         Dim ctable() As Byte = N4_Tables(N4_ChannelDataTables(channel))
 
-        Return ScaledValueToString(Scaling(channel), ctable(ALARMLV_COLUMN_PROFILE_AVAILABLE), 1, True, True)
+        Return ScaledValueToString(Scaling(channel), ctable(14), 1, True, True)
     End Function
 
     Private Sub N4_ChannelsTab_ListView_ItemSelectionChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemSelectionChangedEventArgs) Handles N4_ChannelsTab_ListView.ItemSelectionChanged

@@ -75,8 +75,8 @@ Partial Class Form1
                     If N4_Tables(0) IsNot Nothing Then
                         N4_CQAddRead(0, 59, 7, EventHandlerTypes.CommsEvent.N4_MRT_Clock, 1)
                     End If
-                    If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) IsNot Nothing Then
-                        N4_CQAddRead(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 48, 7, EventHandlerTypes.CommsEvent.N4_EM_Clock, 1)
+                    If N4_Tables(15) IsNot Nothing Then
+                        N4_CQAddRead(15, 48, 7, EventHandlerTypes.CommsEvent.N4_EM_Clock, 1)
                     End If
             End Select
         End If

@@ -253,7 +253,7 @@ Partial Friend Class Form1
                 End Select
             Case LVColumnType.Rate
                 Select Case SType
-                    Case ChType.Unused, ChType.Index_Only, ChType.CSO_Echo, ChType.GSM_Cells, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+                    Case ChType.Unused, ChType.Index_Only, ChType.CSO_Echo, ChType.GSM_Cells, 12
                         'nothing
                     Case ChType.State_Alarm
                         Return "1 min"
@@ -359,7 +359,7 @@ Partial Friend Class Form1
                     End If
                 End With
             Case LVColumnType.SnapshotIndex
-                If (C4_Memory(2836) And ALARMLV_COLUMN_REPEATDATASEND_ENABLED) > 0 Then
+                If (C4_Memory(2836) And 15) > 0 Then
                     With Scaling(channel)
                         If CurrentOptions.RawDisplayMode Then
                             Dim sti As Long = (CLng(ITabSnapshot(channel)) Mod 1000000000)
@@ -377,7 +377,7 @@ Partial Friend Class Form1
                 Return Scaling(channel).Unit
             Case LVColumnType.ThresholdAlarmHighValue
                 Select Case SType
-                    Case ChType.Unused, ChType.Index_Only, ChType.Transient, ChType.CSO_Echo, ChType.GSM_Cells, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+                    Case ChType.Unused, ChType.Index_Only, ChType.Transient, ChType.CSO_Echo, ChType.GSM_Cells, 12
                         'nothing
                     Case ChType.State_Alarm, ChType.State
                         Return Scaling(channel).StateHigh
@@ -396,7 +396,7 @@ Partial Friend Class Form1
                 If (C4_Memory(513 + channel) And &H8) > 0 Then Return "●"
             Case LVColumnType.ThresholdAlarmLowValue
                 Select Case SType
-                    Case ChType.Unused, ChType.Index_Only, ChType.Transient, ChType.CSO_Echo, ChType.GSM_Cells, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+                    Case ChType.Unused, ChType.Index_Only, ChType.Transient, ChType.CSO_Echo, ChType.GSM_Cells, 12
                         'nothing
                     Case ChType.State_Alarm, ChType.State
                         Return Scaling(channel).StateLow

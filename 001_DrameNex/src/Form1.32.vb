@@ -155,7 +155,7 @@ Partial Friend Class Form1
                     If Options.CurrentOptions.AllUsers Then
                         ' Masks with 12, so only bits 4 and 8 are kept. For example, type options
                         ' 13 gives "[13,12]".
-                        InfoString = InfoString & CStr(Options.CurrentTypeOptions And ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED)
+                        InfoString = InfoString & CStr(Options.CurrentTypeOptions And 12)
                     Else
                         InfoString = InfoString & "2"
                     End If

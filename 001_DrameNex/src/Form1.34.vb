@@ -25,7 +25,7 @@ Partial Class Form1
         Me.CurrentReservoirLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.CurrentReservoirLabel.Location = New System.Drawing.Point(117, 25)
         Me.CurrentReservoirLabel.Name = "CurrentReservoirLabel"
-        Me.CurrentReservoirLabel.Size = New System.Drawing.Size(COGRAPHHEIGHT, ALARMLV_COLUMN_GAP)
+        Me.CurrentReservoirLabel.Size = New System.Drawing.Size(COGRAPHHEIGHT, 13)
         Me.CurrentReservoirLabel.TabIndex = 1
         Me.CurrentReservoirLabel.Text = "100 m"
         '
@@ -33,7 +33,7 @@ Partial Class Form1
         '
         Me.Label43.Location = New System.Drawing.Point(6, 25)
         Me.Label43.Name = "Label43"
-        Me.Label43.Size = New System.Drawing.Size(105, ALARMLV_COLUMN_GAP)
+        Me.Label43.Size = New System.Drawing.Size(105, 13)
         Me.Label43.TabIndex = 0
         Me.Label43.Text = "Current pressure:"
         Me.Label43.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -69,7 +69,7 @@ Partial Class Form1
         Me.Label12.AutoSize = True
         Me.Label12.Location = New System.Drawing.Point(165, 30)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(29, ALARMLV_COLUMN_GAP)
+        Me.Label12.Size = New System.Drawing.Size(29, 13)
         Me.Label12.TabIndex = 17
         Me.Label12.Text = "secs"
         '
@@ -77,7 +77,7 @@ Partial Class Form1
         '
         Me.Label46.Location = New System.Drawing.Point(COGRAPHHEIGHT, 54)
         Me.Label46.Name = "Label46"
-        Me.Label46.Size = New System.Drawing.Size(69, ALARMLV_COLUMN_GAP)
+        Me.Label46.Size = New System.Drawing.Size(69, 13)
         Me.Label46.TabIndex = 6
         Me.Label46.Text = "Full scale:"
         Me.Label46.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -115,7 +115,7 @@ Partial Class Form1
         '
         Me.ThresholdLabel1.Location = New System.Drawing.Point(9, 4)
         Me.ThresholdLabel1.Name = "ThresholdLabel1"
-        Me.ThresholdLabel1.Size = New System.Drawing.Size(96, ALARMLV_COLUMN_GAP)
+        Me.ThresholdLabel1.Size = New System.Drawing.Size(96, 13)
         Me.ThresholdLabel1.TabIndex = 0
         Me.ThresholdLabel1.Text = "Threshold:"
         Me.ThresholdLabel1.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -124,7 +124,7 @@ Partial Class Form1
         '
         Me.PumpTimeoutLabel.Location = New System.Drawing.Point(9, COGRAPHLEFT)
         Me.PumpTimeoutLabel.Name = "PumpTimeoutLabel"
-        Me.PumpTimeoutLabel.Size = New System.Drawing.Size(96, ALARMLV_COLUMN_GAP)
+        Me.PumpTimeoutLabel.Size = New System.Drawing.Size(96, 13)
         Me.PumpTimeoutLabel.TabIndex = 3
         Me.PumpTimeoutLabel.Text = "Pump timeout:"
         Me.PumpTimeoutLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -134,7 +134,7 @@ Partial Class Form1
         Me.ReservoirThresholdUnitsLabel.AutoSize = True
         Me.ReservoirThresholdUnitsLabel.Location = New System.Drawing.Point(177, 4)
         Me.ReservoirThresholdUnitsLabel.Name = "ReservoirThresholdUnitsLabel"
-        Me.ReservoirThresholdUnitsLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.ReservoirThresholdUnitsLabel.Size = New System.Drawing.Size(15, 13)
         Me.ReservoirThresholdUnitsLabel.TabIndex = 2
         Me.ReservoirThresholdUnitsLabel.Text = "m"
         '
@@ -176,7 +176,7 @@ Partial Class Form1
         Me.C4_ExhaustTimeoutLabel.AutoSize = True
         Me.C4_ExhaustTimeoutLabel.Location = New System.Drawing.Point(157, 49)
         Me.C4_ExhaustTimeoutLabel.Name = "C4_ExhaustTimeoutLabel"
-        Me.C4_ExhaustTimeoutLabel.Size = New System.Drawing.Size(76, ALARMLV_COLUMN_GAP)
+        Me.C4_ExhaustTimeoutLabel.Size = New System.Drawing.Size(76, 13)
         Me.C4_ExhaustTimeoutLabel.TabIndex = 5
         Me.C4_ExhaustTimeoutLabel.Text = "ops   (10 secs)"
         '
@@ -184,7 +184,7 @@ Partial Class Form1
         '
         Me.Label48.Location = New System.Drawing.Point(9, 49)
         Me.Label48.Name = "Label48"
-        Me.Label48.Size = New System.Drawing.Size(87, ALARMLV_COLUMN_GAP)
+        Me.Label48.Size = New System.Drawing.Size(87, 13)
         Me.Label48.TabIndex = 3
         Me.Label48.Text = "Exhaust valve:"
         Me.Label48.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -194,7 +194,7 @@ Partial Class Form1
         Me.C4_InletTimeoutLabel.AutoSize = True
         Me.C4_InletTimeoutLabel.Location = New System.Drawing.Point(156, 25)
         Me.C4_InletTimeoutLabel.Name = "C4_InletTimeoutLabel"
-        Me.C4_InletTimeoutLabel.Size = New System.Drawing.Size(118, ALARMLV_COLUMN_GAP)
+        Me.C4_InletTimeoutLabel.Size = New System.Drawing.Size(118, 13)
         Me.C4_InletTimeoutLabel.TabIndex = 2
         Me.C4_InletTimeoutLabel.Text = "ops   (10 mins, 50 secs)"
         '
@@ -202,7 +202,7 @@ Partial Class Form1
         '
         Me.Label49.Location = New System.Drawing.Point(9, 25)
         Me.Label49.Name = "Label49"
-        Me.Label49.Size = New System.Drawing.Size(87, ALARMLV_COLUMN_GAP)
+        Me.Label49.Size = New System.Drawing.Size(87, 13)
         Me.Label49.TabIndex = 0
         Me.Label49.Text = "Inlet valve:"
         Me.Label49.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -229,9 +229,9 @@ Partial Class Form1
         '
         'Label13
         '
-        Me.Label13.Location = New System.Drawing.Point(169, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label13.Location = New System.Drawing.Point(169, 11)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(45, ALARMLV_COLUMN_GAP)
+        Me.Label13.Size = New System.Drawing.Size(45, 13)
         Me.Label13.TabIndex = 0
         Me.Label13.Text = "Status:"
         Me.Label13.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -244,7 +244,7 @@ Partial Class Form1
         Me.C4_WiFiNFCTab.Location = New System.Drawing.Point(4, 22)
         Me.C4_WiFiNFCTab.Name = "C4_WiFiNFCTab"
         Me.C4_WiFiNFCTab.Size = New System.Drawing.Size(608, 456)
-        Me.C4_WiFiNFCTab.TabIndex = ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED
+        Me.C4_WiFiNFCTab.TabIndex = 10
         Me.C4_WiFiNFCTab.Text = "WiFi"
         '
         'NFCGroupBox
@@ -263,7 +263,7 @@ Partial Class Form1
         Me.Label101.AutoSize = True
         Me.Label101.Location = New System.Drawing.Point(42, 25)
         Me.Label101.Name = "Label101"
-        Me.Label101.Size = New System.Drawing.Size(331, ALARMLV_COLUMN_GAP)
+        Me.Label101.Size = New System.Drawing.Size(331, 13)
         Me.Label101.TabIndex = 8
         Me.Label101.Text = "WiFi pairing. S/N && notepad codes. Status, lastlogs.   Local comms..."
         Me.Label101.Visible = False
@@ -298,24 +298,24 @@ Partial Class Form1
         Me.WiFiAdvancedPanel.Location = New System.Drawing.Point(6, 73)
         Me.WiFiAdvancedPanel.Name = "WiFiAdvancedPanel"
         Me.WiFiAdvancedPanel.Size = New System.Drawing.Size(490, 114)
-        Me.WiFiAdvancedPanel.TabIndex = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+        Me.WiFiAdvancedPanel.TabIndex = 12
         '
         'Label88
         '
         Me.Label88.AutoSize = True
         Me.Label88.Location = New System.Drawing.Point(101, 69)
         Me.Label88.Name = "Label88"
-        Me.Label88.Size = New System.Drawing.Size(169, ALARMLV_COLUMN_GAP)
+        Me.Label88.Size = New System.Drawing.Size(169, 13)
         Me.Label88.TabIndex = 7
         Me.Label88.Text = "Other settings: channel, mode, etc"
         Me.Label88.Visible = False
         '
         'Label99
         '
-        Me.Label99.Location = New System.Drawing.Point(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, COGRAPHHEIGHT)
+        Me.Label99.Location = New System.Drawing.Point(15, COGRAPHHEIGHT)
         Me.Label99.Name = "Label99"
-        Me.Label99.Size = New System.Drawing.Size(108, ALARMLV_COLUMN_GAP)
-        Me.Label99.TabIndex = ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED
+        Me.Label99.Size = New System.Drawing.Size(108, 13)
+        Me.Label99.TabIndex = 11
         Me.Label99.Text = "Inactivity timeout:"
         Me.Label99.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
@@ -325,7 +325,7 @@ Partial Class Form1
         Me.WiFiInactivityTimeoutNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.WiFiInactivityTimeoutNUD.Name = "WiFiInactivityTimeoutNUD"
         Me.WiFiInactivityTimeoutNUD.Size = New System.Drawing.Size(52, 20)
-        Me.WiFiInactivityTimeoutNUD.TabIndex = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+        Me.WiFiInactivityTimeoutNUD.TabIndex = 12
         Me.WiFiInactivityTimeoutNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'Label100
@@ -333,22 +333,22 @@ Partial Class Form1
         Me.Label100.AutoSize = True
         Me.Label100.Location = New System.Drawing.Point(187, COGRAPHHEIGHT)
         Me.Label100.Name = "Label100"
-        Me.Label100.Size = New System.Drawing.Size(29, ALARMLV_COLUMN_GAP)
-        Me.Label100.TabIndex = ALARMLV_COLUMN_GAP
+        Me.Label100.Size = New System.Drawing.Size(29, 13)
+        Me.Label100.TabIndex = 13
         Me.Label100.Text = "secs"
         '
         'Label89
         '
-        Me.Label89.Location = New System.Drawing.Point(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED)
+        Me.Label89.Location = New System.Drawing.Point(15, 12)
         Me.Label89.Name = "Label89"
-        Me.Label89.Size = New System.Drawing.Size(108, ALARMLV_COLUMN_GAP)
+        Me.Label89.Size = New System.Drawing.Size(108, 13)
         Me.Label89.TabIndex = 8
         Me.Label89.Text = "No-connect timeout:"
         Me.Label89.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'WiFiNoConnectTimeoutNUD
         '
-        Me.WiFiNoConnectTimeoutNUD.Location = New System.Drawing.Point(129, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
+        Me.WiFiNoConnectTimeoutNUD.Location = New System.Drawing.Point(129, 10)
         Me.WiFiNoConnectTimeoutNUD.Maximum = New Decimal(New Integer() {255, 0, 0, 0})
         Me.WiFiNoConnectTimeoutNUD.Name = "WiFiNoConnectTimeoutNUD"
         Me.WiFiNoConnectTimeoutNUD.Size = New System.Drawing.Size(52, 20)
@@ -358,10 +358,10 @@ Partial Class Form1
         'Label90
         '
         Me.Label90.AutoSize = True
-        Me.Label90.Location = New System.Drawing.Point(187, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED)
+        Me.Label90.Location = New System.Drawing.Point(187, 12)
         Me.Label90.Name = "Label90"
-        Me.Label90.Size = New System.Drawing.Size(29, ALARMLV_COLUMN_GAP)
-        Me.Label90.TabIndex = ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED
+        Me.Label90.Size = New System.Drawing.Size(29, 13)
+        Me.Label90.TabIndex = 10
         Me.Label90.Text = "secs"
         '
         'WiFiAdvancedCheckBox
@@ -370,7 +370,7 @@ Partial Class Form1
         Me.WiFiAdvancedCheckBox.Location = New System.Drawing.Point(43, 193)
         Me.WiFiAdvancedCheckBox.Name = "WiFiAdvancedCheckBox"
         Me.WiFiAdvancedCheckBox.Size = New System.Drawing.Size(116, 17)
-        Me.WiFiAdvancedCheckBox.TabIndex = ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED
+        Me.WiFiAdvancedCheckBox.TabIndex = 11
         Me.WiFiAdvancedCheckBox.Text = "Advanced Settings"
         Me.WiFiAdvancedCheckBox.UseVisualStyleBackColor = True
         '
@@ -384,7 +384,7 @@ Partial Class Form1
         '
         'StartWiFiButton
         '
-        Me.StartWiFiButton.Location = New System.Drawing.Point(408, ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        Me.StartWiFiButton.Location = New System.Drawing.Point(408, 15)
         Me.StartWiFiButton.Name = "StartWiFiButton"
         Me.StartWiFiButton.Size = New System.Drawing.Size(75, 23)
         Me.StartWiFiButton.TabIndex = 5
@@ -395,7 +395,7 @@ Partial Class Form1
         '
         Me.Label87.Location = New System.Drawing.Point(6, 50)
         Me.Label87.Name = "Label87"
-        Me.Label87.Size = New System.Drawing.Size(98, ALARMLV_COLUMN_GAP)
+        Me.Label87.Size = New System.Drawing.Size(98, 13)
         Me.Label87.TabIndex = 4
         Me.Label87.Text = "Logon password:"
         Me.Label87.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -404,7 +404,7 @@ Partial Class Form1
         '
         Me.Label5.Location = New System.Drawing.Point(21, 20)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
+        Me.Label5.Size = New System.Drawing.Size(63, 13)
         Me.Label5.TabIndex = 3
         Me.Label5.Text = "Wake on:"
         Me.Label5.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -459,7 +459,7 @@ Partial Class Form1
         Me.N4_GeneralTab.Location = New System.Drawing.Point(4, 22)
         Me.N4_GeneralTab.Name = "N4_GeneralTab"
         Me.N4_GeneralTab.Size = New System.Drawing.Size(608, 456)
-        Me.N4_GeneralTab.TabIndex = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+        Me.N4_GeneralTab.TabIndex = 12
         Me.N4_GeneralTab.Text = "General"
         '
         'N4_GeneralTab_CellModGroupBox
@@ -471,10 +471,10 @@ Partial Class Form1
         Me.N4_GeneralTab_CellModGroupBox.Controls.Add(Me.N4_EMVersionLabel)
         Me.N4_GeneralTab_CellModGroupBox.Controls.Add(Me.Label152)
         Me.N4_GeneralTab_CellModGroupBox.Controls.Add(Me.Label153)
-        Me.N4_GeneralTab_CellModGroupBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 127)
+        Me.N4_GeneralTab_CellModGroupBox.Location = New System.Drawing.Point(10, 127)
         Me.N4_GeneralTab_CellModGroupBox.Name = "N4_GeneralTab_CellModGroupBox"
         Me.N4_GeneralTab_CellModGroupBox.Size = New System.Drawing.Size(180, 94)
-        Me.N4_GeneralTab_CellModGroupBox.TabIndex = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+        Me.N4_GeneralTab_CellModGroupBox.TabIndex = 12
         Me.N4_GeneralTab_CellModGroupBox.TabStop = False
         Me.N4_GeneralTab_CellModGroupBox.Text = "Cellular module"
         '
@@ -483,7 +483,7 @@ Partial Class Form1
         Me.N4_EMUserIDWarningPictureBox.BackColor = System.Drawing.Color.Transparent
         Me.N4_EMUserIDWarningPictureBox.Cursor = System.Windows.Forms.Cursors.Hand
         Me.N4_EMUserIDWarningPictureBox.Image = Global.DrameNex.My.Resources.Resources.WarningTriangle_Red_Transparent
-        Me.N4_EMUserIDWarningPictureBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 66)
+        Me.N4_EMUserIDWarningPictureBox.Location = New System.Drawing.Point(10, 66)
         Me.N4_EMUserIDWarningPictureBox.Name = "N4_EMUserIDWarningPictureBox"
         Me.N4_EMUserIDWarningPictureBox.Size = New System.Drawing.Size(21, 19)
         Me.N4_EMUserIDWarningPictureBox.TabIndex = 65
@@ -495,7 +495,7 @@ Partial Class Form1
         Me.N4_EMUserIDNUD.Maximum = New Decimal(New Integer() {-1, 0, 0, 0})
         Me.N4_EMUserIDNUD.Name = "N4_EMUserIDNUD"
         Me.N4_EMUserIDNUD.Size = New System.Drawing.Size(84, 20)
-        Me.N4_EMUserIDNUD.TabIndex = ALARMLV_COLUMN_REPEATDATASEND_ENABLED
+        Me.N4_EMUserIDNUD.TabIndex = 15
         Me.N4_EMUserIDNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.N4_EMUserIDNUD.Value = New Decimal(New Integer() {222222222, 0, 0, 0})
         '
@@ -506,15 +506,15 @@ Partial Class Form1
         Me.N4_EMSerialNumberTextBox.Location = New System.Drawing.Point(92, 44)
         Me.N4_EMSerialNumberTextBox.Name = "N4_EMSerialNumberTextBox"
         Me.N4_EMSerialNumberTextBox.ReadOnly = True
-        Me.N4_EMSerialNumberTextBox.Size = New System.Drawing.Size(82, ALARMLV_COLUMN_GAP)
-        Me.N4_EMSerialNumberTextBox.TabIndex = ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED
+        Me.N4_EMSerialNumberTextBox.Size = New System.Drawing.Size(82, 13)
+        Me.N4_EMSerialNumberTextBox.TabIndex = 11
         Me.N4_EMSerialNumberTextBox.Text = "20028899999"
         '
         'Label150
         '
         Me.Label150.Location = New System.Drawing.Point(37, 68)
         Me.Label150.Name = "Label150"
-        Me.Label150.Size = New System.Drawing.Size(47, ALARMLV_COLUMN_GAP)
+        Me.Label150.Size = New System.Drawing.Size(47, 13)
         Me.Label150.TabIndex = 4
         Me.Label150.Text = "User ID:"
         Me.Label150.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -526,7 +526,7 @@ Partial Class Form1
         Me.N4_EMVersionLabel.ForeColor = System.Drawing.SystemColors.ControlText
         Me.N4_EMVersionLabel.Location = New System.Drawing.Point(89, 20)
         Me.N4_EMVersionLabel.Name = "N4_EMVersionLabel"
-        Me.N4_EMVersionLabel.Size = New System.Drawing.Size(83, ALARMLV_COLUMN_GAP)
+        Me.N4_EMVersionLabel.Size = New System.Drawing.Size(83, 13)
         Me.N4_EMVersionLabel.TabIndex = 1
         Me.N4_EMVersionLabel.Text = "Autogas IP 0.00"
         '
@@ -535,7 +535,7 @@ Partial Class Form1
         Me.Label152.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label152.Location = New System.Drawing.Point(7, 44)
         Me.Label152.Name = "Label152"
-        Me.Label152.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label152.Size = New System.Drawing.Size(77, 13)
         Me.Label152.TabIndex = 2
         Me.Label152.Text = "Serial Number:"
         Me.Label152.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -545,7 +545,7 @@ Partial Class Form1
         Me.Label153.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label153.Location = New System.Drawing.Point(7, 20)
         Me.Label153.Name = "Label153"
-        Me.Label153.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label153.Size = New System.Drawing.Size(77, 13)
         Me.Label153.TabIndex = 0
         Me.Label153.Text = "Version:"
         Me.Label153.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -573,7 +573,7 @@ Partial Class Form1
         Me.N4_SetLoggerClockPictureBox.Image = Global.DrameNex.My.Resources.Resources.Line_Arrow_Top_Transparent
         Me.N4_SetLoggerClockPictureBox.Location = New System.Drawing.Point(238, 47)
         Me.N4_SetLoggerClockPictureBox.Name = "N4_SetLoggerClockPictureBox"
-        Me.N4_SetLoggerClockPictureBox.Size = New System.Drawing.Size(61, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.N4_SetLoggerClockPictureBox.Size = New System.Drawing.Size(61, 14)
         Me.N4_SetLoggerClockPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.N4_SetLoggerClockPictureBox.TabIndex = 8
         Me.N4_SetLoggerClockPictureBox.TabStop = False
@@ -583,7 +583,7 @@ Partial Class Form1
         Me.N4_SetCellularModuleClockPictureBox.Image = Global.DrameNex.My.Resources.Resources.Line_Arrow_Bottom_Transparent
         Me.N4_SetCellularModuleClockPictureBox.Location = New System.Drawing.Point(238, 64)
         Me.N4_SetCellularModuleClockPictureBox.Name = "N4_SetCellularModuleClockPictureBox"
-        Me.N4_SetCellularModuleClockPictureBox.Size = New System.Drawing.Size(61, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.N4_SetCellularModuleClockPictureBox.Size = New System.Drawing.Size(61, 14)
         Me.N4_SetCellularModuleClockPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.N4_SetCellularModuleClockPictureBox.TabIndex = 7
         Me.N4_SetCellularModuleClockPictureBox.TabStop = False
@@ -592,7 +592,7 @@ Partial Class Form1
         '
         Me.N4_EMProductLabel.Location = New System.Drawing.Point(0, 68)
         Me.N4_EMProductLabel.Name = "N4_EMProductLabel"
-        Me.N4_EMProductLabel.Size = New System.Drawing.Size(88, ALARMLV_COLUMN_GAP)
+        Me.N4_EMProductLabel.Size = New System.Drawing.Size(88, 13)
         Me.N4_EMProductLabel.TabIndex = 5
         Me.N4_EMProductLabel.Text = "Cellular module:"
         Me.N4_EMProductLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -603,7 +603,7 @@ Partial Class Form1
         Me.N4_EMClockLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.N4_EMClockLabel.Location = New System.Drawing.Point(92, 68)
         Me.N4_EMClockLabel.Name = "N4_EMClockLabel"
-        Me.N4_EMClockLabel.Size = New System.Drawing.Size(140, ALARMLV_COLUMN_GAP)
+        Me.N4_EMClockLabel.Size = New System.Drawing.Size(140, 13)
         Me.N4_EMClockLabel.TabIndex = 6
         Me.N4_EMClockLabel.Text = "Wed 10 Jun 2009  10:00:02"
         '
@@ -620,7 +620,7 @@ Partial Class Form1
         '
         Me.N4_ClockLabel.Location = New System.Drawing.Point(25, 20)
         Me.N4_ClockLabel.Name = "N4_ClockLabel"
-        Me.N4_ClockLabel.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
+        Me.N4_ClockLabel.Size = New System.Drawing.Size(63, 13)
         Me.N4_ClockLabel.TabIndex = 0
         Me.N4_ClockLabel.Text = "Local time:"
         Me.N4_ClockLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -629,7 +629,7 @@ Partial Class Form1
         '
         Me.Label62.Location = New System.Drawing.Point(25, 44)
         Me.Label62.Name = "Label62"
-        Me.Label62.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
+        Me.Label62.Size = New System.Drawing.Size(63, 13)
         Me.Label62.TabIndex = 2
         Me.Label62.Text = "Logger:"
         Me.Label62.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -640,7 +640,7 @@ Partial Class Form1
         Me.N4_PCClockLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.N4_PCClockLabel.Location = New System.Drawing.Point(92, 20)
         Me.N4_PCClockLabel.Name = "N4_PCClockLabel"
-        Me.N4_PCClockLabel.Size = New System.Drawing.Size(140, ALARMLV_COLUMN_GAP)
+        Me.N4_PCClockLabel.Size = New System.Drawing.Size(140, 13)
         Me.N4_PCClockLabel.TabIndex = 1
         Me.N4_PCClockLabel.Text = "Wed 10 Jun 2009  10:00:02"
         '
@@ -650,7 +650,7 @@ Partial Class Form1
         Me.N4_LoggerClockLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.N4_LoggerClockLabel.Location = New System.Drawing.Point(92, 44)
         Me.N4_LoggerClockLabel.Name = "N4_LoggerClockLabel"
-        Me.N4_LoggerClockLabel.Size = New System.Drawing.Size(140, ALARMLV_COLUMN_GAP)
+        Me.N4_LoggerClockLabel.Size = New System.Drawing.Size(140, 13)
         Me.N4_LoggerClockLabel.TabIndex = 3
         Me.N4_LoggerClockLabel.Text = "Wed 10 Jun 2009  10:00:02"
         '
@@ -669,7 +669,7 @@ Partial Class Form1
         Me.N4_GeneralTab_LoggerGroupBox.Controls.Add(Me.N4_LoggerVersionLabel)
         Me.N4_GeneralTab_LoggerGroupBox.Controls.Add(Me.Label84)
         Me.N4_GeneralTab_LoggerGroupBox.Controls.Add(Me.Label128)
-        Me.N4_GeneralTab_LoggerGroupBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 3)
+        Me.N4_GeneralTab_LoggerGroupBox.Location = New System.Drawing.Point(10, 3)
         Me.N4_GeneralTab_LoggerGroupBox.Name = "N4_GeneralTab_LoggerGroupBox"
         Me.N4_GeneralTab_LoggerGroupBox.Size = New System.Drawing.Size(586, 118)
         Me.N4_GeneralTab_LoggerGroupBox.TabIndex = 5
@@ -693,13 +693,13 @@ Partial Class Form1
         Me.N4_ClearDataButton.Location = New System.Drawing.Point(493, 44)
         Me.N4_ClearDataButton.Name = "N4_ClearDataButton"
         Me.N4_ClearDataButton.Size = New System.Drawing.Size(80, 23)
-        Me.N4_ClearDataButton.TabIndex = ALARMLV_COLUMN_REPEATDATASEND_ENABLED
+        Me.N4_ClearDataButton.TabIndex = 15
         Me.N4_ClearDataButton.Text = "Clear data"
         Me.N4_ClearDataButton.UseVisualStyleBackColor = True
         '
         'N4_StartStopButton
         '
-        Me.N4_StartStopButton.Location = New System.Drawing.Point(493, ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        Me.N4_StartStopButton.Location = New System.Drawing.Point(493, 15)
         Me.N4_StartStopButton.Name = "N4_StartStopButton"
         Me.N4_StartStopButton.Size = New System.Drawing.Size(80, 23)
         Me.N4_StartStopButton.TabIndex = 4
@@ -712,7 +712,7 @@ Partial Class Form1
         Me.N4_LoggerUserCountNUD.Maximum = New Decimal(New Integer() {65535, 0, 0, 0})
         Me.N4_LoggerUserCountNUD.Name = "N4_LoggerUserCountNUD"
         Me.N4_LoggerUserCountNUD.Size = New System.Drawing.Size(60, 20)
-        Me.N4_LoggerUserCountNUD.TabIndex = ALARMLV_COLUMN_PROFILE_AVAILABLE
+        Me.N4_LoggerUserCountNUD.TabIndex = 14
         Me.N4_LoggerUserCountNUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.N4_LoggerUserCountNUD.Value = New Decimal(New Integer() {22222, 0, 0, 0})
         '
@@ -720,7 +720,7 @@ Partial Class Form1
         '
         Me.Label66.Location = New System.Drawing.Point(219, 20)
         Me.Label66.Name = "Label66"
-        Me.Label66.Size = New System.Drawing.Size(63, ALARMLV_COLUMN_GAP)
+        Me.Label66.Size = New System.Drawing.Size(63, 13)
         Me.Label66.TabIndex = 0
         Me.Label66.Text = "Status:"
         Me.Label66.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -731,7 +731,7 @@ Partial Class Form1
         Me.N4_StatusLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.N4_StatusLabel.Location = New System.Drawing.Point(288, 20)
         Me.N4_StatusLabel.Name = "N4_StatusLabel"
-        Me.N4_StatusLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.N4_StatusLabel.Size = New System.Drawing.Size(12, 13)
         Me.N4_StatusLabel.TabIndex = 1
         Me.N4_StatusLabel.Text = "x"
         '
@@ -741,7 +741,7 @@ Partial Class Form1
         Me.N4_LoggerUnitID_NUD.Maximum = New Decimal(New Integer() {65534, 0, 0, 0})
         Me.N4_LoggerUnitID_NUD.Name = "N4_LoggerUnitID_NUD"
         Me.N4_LoggerUnitID_NUD.Size = New System.Drawing.Size(60, 20)
-        Me.N4_LoggerUnitID_NUD.TabIndex = ALARMLV_COLUMN_GAP
+        Me.N4_LoggerUnitID_NUD.TabIndex = 13
         Me.N4_LoggerUnitID_NUD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.N4_LoggerUnitID_NUD.Value = New Decimal(New Integer() {22222, 0, 0, 0})
         '
@@ -749,7 +749,7 @@ Partial Class Form1
         '
         Me.Label75.Location = New System.Drawing.Point(7, 92)
         Me.Label75.Name = "Label75"
-        Me.Label75.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label75.Size = New System.Drawing.Size(77, 13)
         Me.Label75.TabIndex = 6
         Me.Label75.Text = "User Count:"
         Me.Label75.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -760,7 +760,7 @@ Partial Class Form1
         Me.N4_MemSizeLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.N4_MemSizeLabel.Location = New System.Drawing.Point(89, 68)
         Me.N4_MemSizeLabel.Name = "N4_MemSizeLabel"
-        Me.N4_MemSizeLabel.Size = New System.Drawing.Size(60, ALARMLV_COLUMN_GAP)
+        Me.N4_MemSizeLabel.Size = New System.Drawing.Size(60, 13)
         Me.N4_MemSizeLabel.TabIndex = 5
         Me.N4_MemSizeLabel.Text = "222 Kbytes"
         '
@@ -768,7 +768,7 @@ Partial Class Form1
         '
         Me.Label79.Location = New System.Drawing.Point(7, 68)
         Me.Label79.Name = "Label79"
-        Me.Label79.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label79.Size = New System.Drawing.Size(77, 13)
         Me.Label79.TabIndex = 4
         Me.Label79.Text = "Memory size:"
         Me.Label79.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -780,7 +780,7 @@ Partial Class Form1
         Me.N4_LoggerVersionLabel.ForeColor = System.Drawing.SystemColors.ControlText
         Me.N4_LoggerVersionLabel.Location = New System.Drawing.Point(89, 20)
         Me.N4_LoggerVersionLabel.Name = "N4_LoggerVersionLabel"
-        Me.N4_LoggerVersionLabel.Size = New System.Drawing.Size(67, ALARMLV_COLUMN_GAP)
+        Me.N4_LoggerVersionLabel.Size = New System.Drawing.Size(67, 13)
         Me.N4_LoggerVersionLabel.TabIndex = 1
         Me.N4_LoggerVersionLabel.Text = "Newlog 0.00"
         '
@@ -789,7 +789,7 @@ Partial Class Form1
         Me.Label84.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label84.Location = New System.Drawing.Point(7, 44)
         Me.Label84.Name = "Label84"
-        Me.Label84.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label84.Size = New System.Drawing.Size(77, 13)
         Me.Label84.TabIndex = 2
         Me.Label84.Text = "Unit ID:"
         Me.Label84.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -799,7 +799,7 @@ Partial Class Form1
         Me.Label128.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label128.Location = New System.Drawing.Point(7, 20)
         Me.Label128.Name = "Label128"
-        Me.Label128.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label128.Size = New System.Drawing.Size(77, 13)
         Me.Label128.TabIndex = 0
         Me.Label128.Text = "Version:"
         Me.Label128.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -810,7 +810,7 @@ Partial Class Form1
         Me.N4_GeneralTab_ScratchpadGroupBox.Controls.Add(Me.Label148)
         Me.N4_GeneralTab_ScratchpadGroupBox.Controls.Add(Me.N4_ScratchpadTextBox)
         Me.N4_GeneralTab_ScratchpadGroupBox.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.N4_GeneralTab_ScratchpadGroupBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 227)
+        Me.N4_GeneralTab_ScratchpadGroupBox.Location = New System.Drawing.Point(10, 227)
         Me.N4_GeneralTab_ScratchpadGroupBox.Name = "N4_GeneralTab_ScratchpadGroupBox"
         Me.N4_GeneralTab_ScratchpadGroupBox.Size = New System.Drawing.Size(586, 217)
         Me.N4_GeneralTab_ScratchpadGroupBox.TabIndex = 6
@@ -823,7 +823,7 @@ Partial Class Form1
         Me.N4_ScratchpadCharsUsedLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.N4_ScratchpadCharsUsedLabel.Location = New System.Drawing.Point(18, 191)
         Me.N4_ScratchpadCharsUsedLabel.Name = "N4_ScratchpadCharsUsedLabel"
-        Me.N4_ScratchpadCharsUsedLabel.Size = New System.Drawing.Size(22, ALARMLV_COLUMN_GAP)
+        Me.N4_ScratchpadCharsUsedLabel.Size = New System.Drawing.Size(22, 13)
         Me.N4_ScratchpadCharsUsedLabel.TabIndex = 16
         Me.N4_ScratchpadCharsUsedLabel.Text = "x/x"
         '
@@ -833,7 +833,7 @@ Partial Class Form1
         Me.Label148.Location = New System.Drawing.Point(18, 243)
         Me.Label148.Name = "Label148"
         Me.Label148.Size = New System.Drawing.Size(440, 23)
-        Me.Label148.TabIndex = ALARMLV_COLUMN_REPEATDATASEND_ENABLED
+        Me.Label148.TabIndex = 15
         Me.Label148.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'N4_ScratchpadTextBox
@@ -842,7 +842,7 @@ Partial Class Form1
         Me.N4_ScratchpadTextBox.BackColor = System.Drawing.SystemColors.Window
         Me.N4_ScratchpadTextBox.ContextMenuStrip = Me.TextBoxContextMenuStrip
         Me.N4_ScratchpadTextBox.Font = New System.Drawing.Font("Courier New", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.N4_ScratchpadTextBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_GAP, 19)
+        Me.N4_ScratchpadTextBox.Location = New System.Drawing.Point(13, 19)
         Me.N4_ScratchpadTextBox.Multiline = True
         Me.N4_ScratchpadTextBox.Name = "N4_ScratchpadTextBox"
         Me.N4_ScratchpadTextBox.ScrollBars = System.Windows.Forms.ScrollBars.Both
@@ -860,7 +860,7 @@ Partial Class Form1
         Me.N4_ChannelsTab.Location = New System.Drawing.Point(4, 22)
         Me.N4_ChannelsTab.Name = "N4_ChannelsTab"
         Me.N4_ChannelsTab.Size = New System.Drawing.Size(608, 456)
-        Me.N4_ChannelsTab.TabIndex = ALARMLV_COLUMN_GAP
+        Me.N4_ChannelsTab.TabIndex = 13
         Me.N4_ChannelsTab.Text = "Channels"
         '
         'N4_ReadDataButton
@@ -884,7 +884,7 @@ Partial Class Form1
         Me.N4_Channels_TabControl.Controls.Add(Me.N4_Channels_C2Tab)
         Me.N4_Channels_TabControl.Controls.Add(Me.N4_Channels_C3Tab)
         Me.N4_Channels_TabControl.Controls.Add(Me.N4_Channels_C4Tab)
-        Me.N4_Channels_TabControl.Location = New System.Drawing.Point(9, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED)
+        Me.N4_Channels_TabControl.Location = New System.Drawing.Point(9, 12)
         Me.N4_Channels_TabControl.Name = "N4_Channels_TabControl"
         Me.N4_Channels_TabControl.SelectedIndex = 0
         Me.N4_Channels_TabControl.Size = New System.Drawing.Size(590, 318)
@@ -1015,7 +1015,7 @@ Partial Class Form1
         Me.A1_OffsetUnitLabel.AutoSize = True
         Me.A1_OffsetUnitLabel.Location = New System.Drawing.Point(172, 37)
         Me.A1_OffsetUnitLabel.Name = "A1_OffsetUnitLabel"
-        Me.A1_OffsetUnitLabel.Size = New System.Drawing.Size(46, ALARMLV_COLUMN_GAP)
+        Me.A1_OffsetUnitLabel.Size = New System.Drawing.Size(46, 13)
         Me.A1_OffsetUnitLabel.TabIndex = 233
         Me.A1_OffsetUnitLabel.Text = "mbars-G"
         '
@@ -1023,7 +1023,7 @@ Partial Class Form1
         '
         Me.Label238.Location = New System.Drawing.Point(25, 37)
         Me.Label238.Name = "Label238"
-        Me.Label238.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label238.Size = New System.Drawing.Size(77, 13)
         Me.Label238.TabIndex = 232
         Me.Label238.Text = "Offset:"
         Me.Label238.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1044,7 +1044,7 @@ Partial Class Form1
         Me.A1_StoredPointsLabel.AutoSize = True
         Me.A1_StoredPointsLabel.Location = New System.Drawing.Point(328, 37)
         Me.A1_StoredPointsLabel.Name = "A1_StoredPointsLabel"
-        Me.A1_StoredPointsLabel.Size = New System.Drawing.Size(105, ALARMLV_COLUMN_GAP)
+        Me.A1_StoredPointsLabel.Size = New System.Drawing.Size(105, 13)
         Me.A1_StoredPointsLabel.TabIndex = 230
         Me.A1_StoredPointsLabel.Text = "10/1000 (4/21 days)"
         '
@@ -1052,16 +1052,16 @@ Partial Class Form1
         '
         Me.Label217.Location = New System.Drawing.Point(245, 37)
         Me.Label217.Name = "Label217"
-        Me.Label217.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label217.Size = New System.Drawing.Size(77, 13)
         Me.Label217.TabIndex = 229
         Me.Label217.Text = "Stored points:"
         Me.Label217.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Label192
         '
-        Me.Label192.Location = New System.Drawing.Point(245, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label192.Location = New System.Drawing.Point(245, 11)
         Me.Label192.Name = "Label192"
-        Me.Label192.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label192.Size = New System.Drawing.Size(77, 13)
         Me.Label192.TabIndex = 228
         Me.Label192.Text = "Rate:"
         Me.Label192.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1070,7 +1070,7 @@ Partial Class Form1
         '
         Me.Label160.Location = New System.Drawing.Point(25, 63)
         Me.Label160.Name = "Label160"
-        Me.Label160.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label160.Size = New System.Drawing.Size(77, 13)
         Me.Label160.TabIndex = 227
         Me.Label160.Text = "Live:"
         Me.Label160.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1080,7 +1080,7 @@ Partial Class Form1
         Me.A1_Low_ThresholdUnitLabel.AutoSize = True
         Me.A1_Low_ThresholdUnitLabel.Location = New System.Drawing.Point(130, 209)
         Me.A1_Low_ThresholdUnitLabel.Name = "A1_Low_ThresholdUnitLabel"
-        Me.A1_Low_ThresholdUnitLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.A1_Low_ThresholdUnitLabel.Size = New System.Drawing.Size(12, 13)
         Me.A1_Low_ThresholdUnitLabel.TabIndex = 225
         Me.A1_Low_ThresholdUnitLabel.Text = "x"
         '
@@ -1089,15 +1089,15 @@ Partial Class Form1
         Me.A1_High_ThresholdUnitLabel.AutoSize = True
         Me.A1_High_ThresholdUnitLabel.Location = New System.Drawing.Point(129, 135)
         Me.A1_High_ThresholdUnitLabel.Name = "A1_High_ThresholdUnitLabel"
-        Me.A1_High_ThresholdUnitLabel.Size = New System.Drawing.Size(47, ALARMLV_COLUMN_GAP)
+        Me.A1_High_ThresholdUnitLabel.Size = New System.Drawing.Size(47, 13)
         Me.A1_High_ThresholdUnitLabel.TabIndex = 224
         Me.A1_High_ThresholdUnitLabel.Text = "Unit:200"
         '
         'Label159
         '
-        Me.Label159.Location = New System.Drawing.Point(25, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label159.Location = New System.Drawing.Point(25, 11)
         Me.Label159.Name = "Label159"
-        Me.Label159.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label159.Size = New System.Drawing.Size(77, 13)
         Me.Label159.TabIndex = 217
         Me.Label159.Text = "Range:"
         Me.Label159.TextAlign = System.Drawing.ContentAlignment.TopRight

@@ -6,7 +6,7 @@ Partial Friend Class Form1
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponentPart10()
         Me.Label206.Name = "Label206"
-        Me.Label206.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, ALARMLV_COLUMN_GAP)
+        Me.Label206.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
         Me.Label206.TabIndex = 176
         Me.Label206.Text = "Enable"
         Me.Label206.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -16,7 +16,7 @@ Partial Friend Class Form1
         Me.A1_Low_AlarmTimeLabel.AutoSize = True
         Me.A1_Low_AlarmTimeLabel.Location = New System.Drawing.Point(437, 209)
         Me.A1_Low_AlarmTimeLabel.Name = "A1_Low_AlarmTimeLabel"
-        Me.A1_Low_AlarmTimeLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.A1_Low_AlarmTimeLabel.Size = New System.Drawing.Size(12, 13)
         Me.A1_Low_AlarmTimeLabel.TabIndex = 216
         Me.A1_Low_AlarmTimeLabel.Text = "x"
         '
@@ -43,7 +43,7 @@ Partial Friend Class Form1
         Me.Label207.AutoSize = True
         Me.Label207.Location = New System.Drawing.Point(94, 105)
         Me.Label207.Name = "Label207"
-        Me.Label207.Size = New System.Drawing.Size(54, ALARMLV_COLUMN_GAP)
+        Me.Label207.Size = New System.Drawing.Size(54, 13)
         Me.Label207.TabIndex = 177
         Me.Label207.Text = LV_THRESHOLD
         '
@@ -52,7 +52,7 @@ Partial Friend Class Form1
         Me.A1_NALow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.A1_NALow_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 257)
         Me.A1_NALow_AlarmStatusPictureBox.Name = "A1_NALow_AlarmStatusPictureBox"
-        Me.A1_NALow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.A1_NALow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.A1_NALow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.A1_NALow_AlarmStatusPictureBox.TabIndex = 214
         Me.A1_NALow_AlarmStatusPictureBox.TabStop = False
@@ -72,7 +72,7 @@ Partial Friend Class Form1
         Me.A1_NALow_DialOnAlarmCheckBox.AutoSize = True
         Me.A1_NALow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 257)
         Me.A1_NALow_DialOnAlarmCheckBox.Name = "A1_NALow_DialOnAlarmCheckBox"
-        Me.A1_NALow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A1_NALow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A1_NALow_DialOnAlarmCheckBox.TabIndex = 213
         Me.A1_NALow_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -91,7 +91,7 @@ Partial Friend Class Form1
         Me.A1_NALow_AlarmEnableCheckBox.AutoSize = True
         Me.A1_NALow_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 257)
         Me.A1_NALow_AlarmEnableCheckBox.Name = "A1_NALow_AlarmEnableCheckBox"
-        Me.A1_NALow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A1_NALow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A1_NALow_AlarmEnableCheckBox.TabIndex = 212
         Me.A1_NALow_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -100,7 +100,7 @@ Partial Friend Class Form1
         Me.Label203.AutoSize = True
         Me.Label203.Location = New System.Drawing.Point(328, 105)
         Me.Label203.Name = "Label203"
-        Me.Label203.Size = New System.Drawing.Size(31, ALARMLV_COLUMN_GAP)
+        Me.Label203.Size = New System.Drawing.Size(31, 13)
         Me.Label203.TabIndex = 179
         Me.Label203.Text = "Clear"
         '
@@ -118,7 +118,7 @@ Partial Friend Class Form1
         Me.A1_CurLow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.A1_CurLow_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 233)
         Me.A1_CurLow_AlarmStatusPictureBox.Name = "A1_CurLow_AlarmStatusPictureBox"
-        Me.A1_CurLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.A1_CurLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.A1_CurLow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.A1_CurLow_AlarmStatusPictureBox.TabIndex = 210
         Me.A1_CurLow_AlarmStatusPictureBox.TabStop = False
@@ -128,7 +128,7 @@ Partial Friend Class Form1
         Me.A1_LiveLabel.AutoSize = True
         Me.A1_LiveLabel.Location = New System.Drawing.Point(108, 63)
         Me.A1_LiveLabel.Name = "A1_LiveLabel"
-        Me.A1_LiveLabel.Size = New System.Drawing.Size(67, ALARMLV_COLUMN_GAP)
+        Me.A1_LiveLabel.Size = New System.Drawing.Size(67, 13)
         Me.A1_LiveLabel.TabIndex = 182
         Me.A1_LiveLabel.Text = "100 mbars-G"
         '
@@ -137,7 +137,7 @@ Partial Friend Class Form1
         Me.A1_CurLow_DialOnAlarmCheckBox.AutoSize = True
         Me.A1_CurLow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 233)
         Me.A1_CurLow_DialOnAlarmCheckBox.Name = "A1_CurLow_DialOnAlarmCheckBox"
-        Me.A1_CurLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A1_CurLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A1_CurLow_DialOnAlarmCheckBox.TabIndex = 209
         Me.A1_CurLow_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -146,7 +146,7 @@ Partial Friend Class Form1
         Me.A1_High_AlarmEnableCheckBox.AutoSize = True
         Me.A1_High_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 135)
         Me.A1_High_AlarmEnableCheckBox.Name = "A1_High_AlarmEnableCheckBox"
-        Me.A1_High_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A1_High_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A1_High_AlarmEnableCheckBox.TabIndex = 183
         Me.A1_High_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -155,7 +155,7 @@ Partial Friend Class Form1
         Me.A1_CurLow_AlarmEnableCheckBox.AutoSize = True
         Me.A1_CurLow_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 233)
         Me.A1_CurLow_AlarmEnableCheckBox.Name = "A1_CurLow_AlarmEnableCheckBox"
-        Me.A1_CurLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A1_CurLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A1_CurLow_AlarmEnableCheckBox.TabIndex = 208
         Me.A1_CurLow_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -164,7 +164,7 @@ Partial Friend Class Form1
         Me.A1_High_DialOnAlarmCheckBox.AutoSize = True
         Me.A1_High_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 135)
         Me.A1_High_DialOnAlarmCheckBox.Name = "A1_High_DialOnAlarmCheckBox"
-        Me.A1_High_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A1_High_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A1_High_DialOnAlarmCheckBox.TabIndex = 184
         Me.A1_High_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -182,7 +182,7 @@ Partial Friend Class Form1
         Me.A1_High_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.A1_High_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 135)
         Me.A1_High_AlarmStatusPictureBox.Name = "A1_High_AlarmStatusPictureBox"
-        Me.A1_High_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.A1_High_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.A1_High_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.A1_High_AlarmStatusPictureBox.TabIndex = 185
         Me.A1_High_AlarmStatusPictureBox.TabStop = False
@@ -192,7 +192,7 @@ Partial Friend Class Form1
         Me.A1_Low_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.A1_Low_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 209)
         Me.A1_Low_AlarmStatusPictureBox.Name = "A1_Low_AlarmStatusPictureBox"
-        Me.A1_Low_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.A1_Low_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.A1_Low_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.A1_Low_AlarmStatusPictureBox.TabIndex = 206
         Me.A1_Low_AlarmStatusPictureBox.TabStop = False
@@ -211,7 +211,7 @@ Partial Friend Class Form1
         Me.A1_Low_DialOnAlarmCheckBox.AutoSize = True
         Me.A1_Low_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 209)
         Me.A1_Low_DialOnAlarmCheckBox.Name = "A1_Low_DialOnAlarmCheckBox"
-        Me.A1_Low_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A1_Low_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A1_Low_DialOnAlarmCheckBox.TabIndex = 205
         Me.A1_Low_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -220,7 +220,7 @@ Partial Friend Class Form1
         Me.A1_CurHigh_AlarmEnableCheckBox.AutoSize = True
         Me.A1_CurHigh_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 159)
         Me.A1_CurHigh_AlarmEnableCheckBox.Name = "A1_CurHigh_AlarmEnableCheckBox"
-        Me.A1_CurHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A1_CurHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A1_CurHigh_AlarmEnableCheckBox.TabIndex = 187
         Me.A1_CurHigh_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -229,7 +229,7 @@ Partial Friend Class Form1
         Me.A1_Low_AlarmEnableCheckBox.AutoSize = True
         Me.A1_Low_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 209)
         Me.A1_Low_AlarmEnableCheckBox.Name = "A1_Low_AlarmEnableCheckBox"
-        Me.A1_Low_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A1_Low_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A1_Low_AlarmEnableCheckBox.TabIndex = 204
         Me.A1_Low_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -238,7 +238,7 @@ Partial Friend Class Form1
         Me.A1_CurHigh_DialOnAlarmCheckBox.AutoSize = True
         Me.A1_CurHigh_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 159)
         Me.A1_CurHigh_DialOnAlarmCheckBox.Name = "A1_CurHigh_DialOnAlarmCheckBox"
-        Me.A1_CurHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A1_CurHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A1_CurHigh_DialOnAlarmCheckBox.TabIndex = 188
         Me.A1_CurHigh_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -256,7 +256,7 @@ Partial Friend Class Form1
         Me.A1_CurHigh_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.A1_CurHigh_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 159)
         Me.A1_CurHigh_AlarmStatusPictureBox.Name = "A1_CurHigh_AlarmStatusPictureBox"
-        Me.A1_CurHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.A1_CurHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.A1_CurHigh_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.A1_CurHigh_AlarmStatusPictureBox.TabIndex = 189
         Me.A1_CurHigh_AlarmStatusPictureBox.TabStop = False
@@ -266,7 +266,7 @@ Partial Friend Class Form1
         Me.A1_NAHigh_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.A1_NAHigh_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 183)
         Me.A1_NAHigh_AlarmStatusPictureBox.Name = "A1_NAHigh_AlarmStatusPictureBox"
-        Me.A1_NAHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.A1_NAHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.A1_NAHigh_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.A1_NAHigh_AlarmStatusPictureBox.TabIndex = 202
         Me.A1_NAHigh_AlarmStatusPictureBox.TabStop = False
@@ -285,7 +285,7 @@ Partial Friend Class Form1
         Me.A1_NAHigh_DialOnAlarmCheckBox.AutoSize = True
         Me.A1_NAHigh_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 183)
         Me.A1_NAHigh_DialOnAlarmCheckBox.Name = "A1_NAHigh_DialOnAlarmCheckBox"
-        Me.A1_NAHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A1_NAHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A1_NAHigh_DialOnAlarmCheckBox.TabIndex = 201
         Me.A1_NAHigh_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -303,7 +303,7 @@ Partial Friend Class Form1
         Me.A1_NAHigh_AlarmEnableCheckBox.AutoSize = True
         Me.A1_NAHigh_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 183)
         Me.A1_NAHigh_AlarmEnableCheckBox.Name = "A1_NAHigh_AlarmEnableCheckBox"
-        Me.A1_NAHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A1_NAHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A1_NAHigh_AlarmEnableCheckBox.TabIndex = 200
         Me.A1_NAHigh_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -312,7 +312,7 @@ Partial Friend Class Form1
         Me.Label210.AutoSize = True
         Me.Label210.Location = New System.Drawing.Point(451, 105)
         Me.Label210.Name = "Label210"
-        Me.Label210.Size = New System.Drawing.Size(59, ALARMLV_COLUMN_GAP)
+        Me.Label210.Size = New System.Drawing.Size(59, 13)
         Me.Label210.TabIndex = 192
         Me.Label210.Text = "Alarm Time"
         '
@@ -331,7 +331,7 @@ Partial Friend Class Form1
         Me.A1_High_AlarmTimeLabel.AutoSize = True
         Me.A1_High_AlarmTimeLabel.Location = New System.Drawing.Point(437, 135)
         Me.A1_High_AlarmTimeLabel.Name = "A1_High_AlarmTimeLabel"
-        Me.A1_High_AlarmTimeLabel.Size = New System.Drawing.Size(83, ALARMLV_COLUMN_GAP)
+        Me.A1_High_AlarmTimeLabel.Size = New System.Drawing.Size(83, 13)
         Me.A1_High_AlarmTimeLabel.TabIndex = 193
         Me.A1_High_AlarmTimeLabel.Text = "22/12/24 20:33"
         '
@@ -453,7 +453,7 @@ Partial Friend Class Form1
         Me.A2_OffsetUnitLabel.AutoSize = True
         Me.A2_OffsetUnitLabel.Location = New System.Drawing.Point(172, 37)
         Me.A2_OffsetUnitLabel.Name = "A2_OffsetUnitLabel"
-        Me.A2_OffsetUnitLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.A2_OffsetUnitLabel.Size = New System.Drawing.Size(12, 13)
         Me.A2_OffsetUnitLabel.TabIndex = 273
         Me.A2_OffsetUnitLabel.Text = "x"
         '
@@ -461,7 +461,7 @@ Partial Friend Class Form1
         '
         Me.Label251.Location = New System.Drawing.Point(25, 37)
         Me.Label251.Name = "Label251"
-        Me.Label251.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label251.Size = New System.Drawing.Size(77, 13)
         Me.Label251.TabIndex = 272
         Me.Label251.Text = "Offset:"
         Me.Label251.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -480,7 +480,7 @@ Partial Friend Class Form1
         Me.A2_StoredPointsLabel.AutoSize = True
         Me.A2_StoredPointsLabel.Location = New System.Drawing.Point(328, 37)
         Me.A2_StoredPointsLabel.Name = "A2_StoredPointsLabel"
-        Me.A2_StoredPointsLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.A2_StoredPointsLabel.Size = New System.Drawing.Size(12, 13)
         Me.A2_StoredPointsLabel.TabIndex = 270
         Me.A2_StoredPointsLabel.Text = "x"
         '
@@ -488,16 +488,16 @@ Partial Friend Class Form1
         '
         Me.Label247.Location = New System.Drawing.Point(245, 37)
         Me.Label247.Name = "Label247"
-        Me.Label247.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label247.Size = New System.Drawing.Size(77, 13)
         Me.Label247.TabIndex = 269
         Me.Label247.Text = "Stored points:"
         Me.Label247.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Label195
         '
-        Me.Label195.Location = New System.Drawing.Point(245, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label195.Location = New System.Drawing.Point(245, 11)
         Me.Label195.Name = "Label195"
-        Me.Label195.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label195.Size = New System.Drawing.Size(77, 13)
         Me.Label195.TabIndex = 268
         Me.Label195.Text = "Rate:"
         Me.Label195.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -506,16 +506,16 @@ Partial Friend Class Form1
         '
         Me.Label202.Location = New System.Drawing.Point(25, 63)
         Me.Label202.Name = "Label202"
-        Me.Label202.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label202.Size = New System.Drawing.Size(77, 13)
         Me.Label202.TabIndex = 267
         Me.Label202.Text = "Live:"
         Me.Label202.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Label209
         '
-        Me.Label209.Location = New System.Drawing.Point(25, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label209.Location = New System.Drawing.Point(25, 11)
         Me.Label209.Name = "Label209"
-        Me.Label209.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label209.Size = New System.Drawing.Size(77, 13)
         Me.Label209.TabIndex = 263
         Me.Label209.Text = "Range:"
         Me.Label209.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -550,7 +550,7 @@ Partial Friend Class Form1
         Me.A2_LiveLabel.AutoSize = True
         Me.A2_LiveLabel.Location = New System.Drawing.Point(108, 63)
         Me.A2_LiveLabel.Name = "A2_LiveLabel"
-        Me.A2_LiveLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.A2_LiveLabel.Size = New System.Drawing.Size(12, 13)
         Me.A2_LiveLabel.TabIndex = 262
         Me.A2_LiveLabel.Text = "x"
         '
@@ -559,7 +559,7 @@ Partial Friend Class Form1
         Me.A2_Low_ThresholdUnitLabel.AutoSize = True
         Me.A2_Low_ThresholdUnitLabel.Location = New System.Drawing.Point(130, 209)
         Me.A2_Low_ThresholdUnitLabel.Name = "A2_Low_ThresholdUnitLabel"
-        Me.A2_Low_ThresholdUnitLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.A2_Low_ThresholdUnitLabel.Size = New System.Drawing.Size(12, 13)
         Me.A2_Low_ThresholdUnitLabel.TabIndex = 260
         Me.A2_Low_ThresholdUnitLabel.Text = "x"
         '
@@ -568,7 +568,7 @@ Partial Friend Class Form1
         Me.A2_High_ThresholdUnitLabel.AutoSize = True
         Me.A2_High_ThresholdUnitLabel.Location = New System.Drawing.Point(129, 135)
         Me.A2_High_ThresholdUnitLabel.Name = "A2_High_ThresholdUnitLabel"
-        Me.A2_High_ThresholdUnitLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.A2_High_ThresholdUnitLabel.Size = New System.Drawing.Size(12, 13)
         Me.A2_High_ThresholdUnitLabel.TabIndex = 259
         Me.A2_High_ThresholdUnitLabel.Text = "x"
         '
@@ -577,7 +577,7 @@ Partial Friend Class Form1
         Me.Label197.AutoSize = True
         Me.Label197.Location = New System.Drawing.Point(214, 105)
         Me.Label197.Name = "Label197"
-        Me.Label197.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, ALARMLV_COLUMN_GAP)
+        Me.Label197.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
         Me.Label197.TabIndex = 218
         Me.Label197.Text = "Enable"
         Me.Label197.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -587,7 +587,7 @@ Partial Friend Class Form1
         Me.A2_Low_AlarmTimeLabel.AutoSize = True
         Me.A2_Low_AlarmTimeLabel.Location = New System.Drawing.Point(437, 209)
         Me.A2_Low_AlarmTimeLabel.Name = "A2_Low_AlarmTimeLabel"
-        Me.A2_Low_AlarmTimeLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.A2_Low_AlarmTimeLabel.Size = New System.Drawing.Size(12, 13)
         Me.A2_Low_AlarmTimeLabel.TabIndex = 258
         Me.A2_Low_AlarmTimeLabel.Text = "x"
         '
@@ -614,7 +614,7 @@ Partial Friend Class Form1
         Me.Label199.AutoSize = True
         Me.Label199.Location = New System.Drawing.Point(94, 105)
         Me.Label199.Name = "Label199"
-        Me.Label199.Size = New System.Drawing.Size(54, ALARMLV_COLUMN_GAP)
+        Me.Label199.Size = New System.Drawing.Size(54, 13)
         Me.Label199.TabIndex = 219
         Me.Label199.Text = LV_THRESHOLD
         '
@@ -623,7 +623,7 @@ Partial Friend Class Form1
         Me.A2_NALow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.A2_NALow_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 257)
         Me.A2_NALow_AlarmStatusPictureBox.Name = "A2_NALow_AlarmStatusPictureBox"
-        Me.A2_NALow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.A2_NALow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.A2_NALow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.A2_NALow_AlarmStatusPictureBox.TabIndex = 256
         Me.A2_NALow_AlarmStatusPictureBox.TabStop = False
@@ -643,7 +643,7 @@ Partial Friend Class Form1
         Me.A2_NALow_DialOnAlarmCheckBox.AutoSize = True
         Me.A2_NALow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 257)
         Me.A2_NALow_DialOnAlarmCheckBox.Name = "A2_NALow_DialOnAlarmCheckBox"
-        Me.A2_NALow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A2_NALow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A2_NALow_DialOnAlarmCheckBox.TabIndex = 255
         Me.A2_NALow_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -662,7 +662,7 @@ Partial Friend Class Form1
         Me.A2_NALow_AlarmEnableCheckBox.AutoSize = True
         Me.A2_NALow_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 257)
         Me.A2_NALow_AlarmEnableCheckBox.Name = "A2_NALow_AlarmEnableCheckBox"
-        Me.A2_NALow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A2_NALow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A2_NALow_AlarmEnableCheckBox.TabIndex = 254
         Me.A2_NALow_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -671,7 +671,7 @@ Partial Friend Class Form1
         Me.Label208.AutoSize = True
         Me.Label208.Location = New System.Drawing.Point(328, 105)
         Me.Label208.Name = "Label208"
-        Me.Label208.Size = New System.Drawing.Size(31, ALARMLV_COLUMN_GAP)
+        Me.Label208.Size = New System.Drawing.Size(31, 13)
         Me.Label208.TabIndex = 221
         Me.Label208.Text = "Clear"
         '
@@ -689,7 +689,7 @@ Partial Friend Class Form1
         Me.A2_CurLow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.A2_CurLow_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 233)
         Me.A2_CurLow_AlarmStatusPictureBox.Name = "A2_CurLow_AlarmStatusPictureBox"
-        Me.A2_CurLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.A2_CurLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.A2_CurLow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.A2_CurLow_AlarmStatusPictureBox.TabIndex = 252
         Me.A2_CurLow_AlarmStatusPictureBox.TabStop = False
@@ -699,7 +699,7 @@ Partial Friend Class Form1
         Me.A2_CurLow_DialOnAlarmCheckBox.AutoSize = True
         Me.A2_CurLow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 233)
         Me.A2_CurLow_DialOnAlarmCheckBox.Name = "A2_CurLow_DialOnAlarmCheckBox"
-        Me.A2_CurLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A2_CurLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A2_CurLow_DialOnAlarmCheckBox.TabIndex = 251
         Me.A2_CurLow_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -708,7 +708,7 @@ Partial Friend Class Form1
         Me.A2_High_AlarmEnableCheckBox.AutoSize = True
         Me.A2_High_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 135)
         Me.A2_High_AlarmEnableCheckBox.Name = "A2_High_AlarmEnableCheckBox"
-        Me.A2_High_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A2_High_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A2_High_AlarmEnableCheckBox.TabIndex = 225
         Me.A2_High_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -717,7 +717,7 @@ Partial Friend Class Form1
         Me.A2_CurLow_AlarmEnableCheckBox.AutoSize = True
         Me.A2_CurLow_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 233)
         Me.A2_CurLow_AlarmEnableCheckBox.Name = "A2_CurLow_AlarmEnableCheckBox"
-        Me.A2_CurLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A2_CurLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A2_CurLow_AlarmEnableCheckBox.TabIndex = 250
         Me.A2_CurLow_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -726,7 +726,7 @@ Partial Friend Class Form1
         Me.A2_High_DialOnAlarmCheckBox.AutoSize = True
         Me.A2_High_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 135)
         Me.A2_High_DialOnAlarmCheckBox.Name = "A2_High_DialOnAlarmCheckBox"
-        Me.A2_High_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A2_High_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A2_High_DialOnAlarmCheckBox.TabIndex = 226
         Me.A2_High_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -744,7 +744,7 @@ Partial Friend Class Form1
         Me.A2_High_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.A2_High_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 135)
         Me.A2_High_AlarmStatusPictureBox.Name = "A2_High_AlarmStatusPictureBox"
-        Me.A2_High_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.A2_High_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.A2_High_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.A2_High_AlarmStatusPictureBox.TabIndex = 227
         Me.A2_High_AlarmStatusPictureBox.TabStop = False
@@ -754,7 +754,7 @@ Partial Friend Class Form1
         Me.A2_Low_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.A2_Low_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 209)
         Me.A2_Low_AlarmStatusPictureBox.Name = "A2_Low_AlarmStatusPictureBox"
-        Me.A2_Low_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.A2_Low_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.A2_Low_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.A2_Low_AlarmStatusPictureBox.TabIndex = 248
         Me.A2_Low_AlarmStatusPictureBox.TabStop = False
@@ -773,7 +773,7 @@ Partial Friend Class Form1
         Me.A2_Low_DialOnAlarmCheckBox.AutoSize = True
         Me.A2_Low_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 209)
         Me.A2_Low_DialOnAlarmCheckBox.Name = "A2_Low_DialOnAlarmCheckBox"
-        Me.A2_Low_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A2_Low_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A2_Low_DialOnAlarmCheckBox.TabIndex = 247
         Me.A2_Low_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -782,7 +782,7 @@ Partial Friend Class Form1
         Me.A2_CurHigh_AlarmEnableCheckBox.AutoSize = True
         Me.A2_CurHigh_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 159)
         Me.A2_CurHigh_AlarmEnableCheckBox.Name = "A2_CurHigh_AlarmEnableCheckBox"
-        Me.A2_CurHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A2_CurHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A2_CurHigh_AlarmEnableCheckBox.TabIndex = 229
         Me.A2_CurHigh_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -791,7 +791,7 @@ Partial Friend Class Form1
         Me.A2_Low_AlarmEnableCheckBox.AutoSize = True
         Me.A2_Low_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 209)
         Me.A2_Low_AlarmEnableCheckBox.Name = "A2_Low_AlarmEnableCheckBox"
-        Me.A2_Low_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A2_Low_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A2_Low_AlarmEnableCheckBox.TabIndex = 246
         Me.A2_Low_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -800,7 +800,7 @@ Partial Friend Class Form1
         Me.A2_CurHigh_DialOnAlarmCheckBox.AutoSize = True
         Me.A2_CurHigh_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 159)
         Me.A2_CurHigh_DialOnAlarmCheckBox.Name = "A2_CurHigh_DialOnAlarmCheckBox"
-        Me.A2_CurHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A2_CurHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A2_CurHigh_DialOnAlarmCheckBox.TabIndex = 230
         Me.A2_CurHigh_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -818,7 +818,7 @@ Partial Friend Class Form1
         Me.A2_CurHigh_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.A2_CurHigh_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 159)
         Me.A2_CurHigh_AlarmStatusPictureBox.Name = "A2_CurHigh_AlarmStatusPictureBox"
-        Me.A2_CurHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.A2_CurHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.A2_CurHigh_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.A2_CurHigh_AlarmStatusPictureBox.TabIndex = 231
         Me.A2_CurHigh_AlarmStatusPictureBox.TabStop = False
@@ -828,7 +828,7 @@ Partial Friend Class Form1
         Me.A2_NAHigh_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.A2_NAHigh_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 183)
         Me.A2_NAHigh_AlarmStatusPictureBox.Name = "A2_NAHigh_AlarmStatusPictureBox"
-        Me.A2_NAHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.A2_NAHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.A2_NAHigh_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.A2_NAHigh_AlarmStatusPictureBox.TabIndex = 244
         Me.A2_NAHigh_AlarmStatusPictureBox.TabStop = False
@@ -847,7 +847,7 @@ Partial Friend Class Form1
         Me.A2_NAHigh_DialOnAlarmCheckBox.AutoSize = True
         Me.A2_NAHigh_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 183)
         Me.A2_NAHigh_DialOnAlarmCheckBox.Name = "A2_NAHigh_DialOnAlarmCheckBox"
-        Me.A2_NAHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A2_NAHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A2_NAHigh_DialOnAlarmCheckBox.TabIndex = 243
         Me.A2_NAHigh_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -865,7 +865,7 @@ Partial Friend Class Form1
         Me.A2_NAHigh_AlarmEnableCheckBox.AutoSize = True
         Me.A2_NAHigh_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 183)
         Me.A2_NAHigh_AlarmEnableCheckBox.Name = "A2_NAHigh_AlarmEnableCheckBox"
-        Me.A2_NAHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.A2_NAHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.A2_NAHigh_AlarmEnableCheckBox.TabIndex = 242
         Me.A2_NAHigh_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -874,7 +874,7 @@ Partial Friend Class Form1
         Me.Label212.AutoSize = True
         Me.Label212.Location = New System.Drawing.Point(451, 105)
         Me.Label212.Name = "Label212"
-        Me.Label212.Size = New System.Drawing.Size(59, ALARMLV_COLUMN_GAP)
+        Me.Label212.Size = New System.Drawing.Size(59, 13)
         Me.Label212.TabIndex = 234
         Me.Label212.Text = "Alarm Time"
         '
@@ -893,7 +893,7 @@ Partial Friend Class Form1
         Me.A2_High_AlarmTimeLabel.AutoSize = True
         Me.A2_High_AlarmTimeLabel.Location = New System.Drawing.Point(437, 135)
         Me.A2_High_AlarmTimeLabel.Name = "A2_High_AlarmTimeLabel"
-        Me.A2_High_AlarmTimeLabel.Size = New System.Drawing.Size(83, ALARMLV_COLUMN_GAP)
+        Me.A2_High_AlarmTimeLabel.Size = New System.Drawing.Size(83, 13)
         Me.A2_High_AlarmTimeLabel.TabIndex = 235
         Me.A2_High_AlarmTimeLabel.Text = "22/12/24 20:33"
         '
@@ -1015,7 +1015,7 @@ Partial Friend Class Form1
         Me.A3_OffsetUnitLabel.AutoSize = True
         Me.A3_OffsetUnitLabel.Location = New System.Drawing.Point(172, 37)
         Me.A3_OffsetUnitLabel.Name = "A3_OffsetUnitLabel"
-        Me.A3_OffsetUnitLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.A3_OffsetUnitLabel.Size = New System.Drawing.Size(12, 13)
         Me.A3_OffsetUnitLabel.TabIndex = 315
         Me.A3_OffsetUnitLabel.Text = "x"
         '
@@ -1023,7 +1023,7 @@ Partial Friend Class Form1
         '
         Me.Label253.Location = New System.Drawing.Point(25, 37)
         Me.Label253.Name = "Label253"
-        Me.Label253.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label253.Size = New System.Drawing.Size(77, 13)
         Me.Label253.TabIndex = 314
         Me.Label253.Text = "Offset:"
         Me.Label253.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1042,7 +1042,7 @@ Partial Friend Class Form1
         Me.A3_StoredPointsLabel.AutoSize = True
         Me.A3_StoredPointsLabel.Location = New System.Drawing.Point(328, 37)
         Me.A3_StoredPointsLabel.Name = "A3_StoredPointsLabel"
-        Me.A3_StoredPointsLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.A3_StoredPointsLabel.Size = New System.Drawing.Size(12, 13)
         Me.A3_StoredPointsLabel.TabIndex = 312
         Me.A3_StoredPointsLabel.Text = "x"
         '
@@ -1050,16 +1050,16 @@ Partial Friend Class Form1
         '
         Me.Label252.Location = New System.Drawing.Point(245, 37)
         Me.Label252.Name = "Label252"
-        Me.Label252.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label252.Size = New System.Drawing.Size(77, 13)
         Me.Label252.TabIndex = 311
         Me.Label252.Text = "Stored points:"
         Me.Label252.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Label224
         '
-        Me.Label224.Location = New System.Drawing.Point(245, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label224.Location = New System.Drawing.Point(245, 11)
         Me.Label224.Name = "Label224"
-        Me.Label224.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label224.Size = New System.Drawing.Size(77, 13)
         Me.Label224.TabIndex = 310
         Me.Label224.Text = "Rate:"
         Me.Label224.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1068,16 +1068,16 @@ Partial Friend Class Form1
         '
         Me.Label231.Location = New System.Drawing.Point(25, 63)
         Me.Label231.Name = "Label231"
-        Me.Label231.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label231.Size = New System.Drawing.Size(77, 13)
         Me.Label231.TabIndex = 309
         Me.Label231.Text = "Live:"
         Me.Label231.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Label232
         '
-        Me.Label232.Location = New System.Drawing.Point(25, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label232.Location = New System.Drawing.Point(25, 11)
         Me.Label232.Name = "Label232"
-        Me.Label232.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label232.Size = New System.Drawing.Size(77, 13)
         Me.Label232.TabIndex = 305
         Me.Label232.Text = "Range:"
         Me.Label232.TextAlign = System.Drawing.ContentAlignment.TopRight

@@ -38,14 +38,14 @@ Partial Friend Class Form1
         'Label269
         Me.Label269.Location = New System.Drawing.Point(9, 92)
         Me.Label269.Name = "Label269"
-        Me.Label269.Size = New System.Drawing.Size(91, ALARMLV_COLUMN_GAP)
+        Me.Label269.Size = New System.Drawing.Size(91, 13)
         Me.Label269.TabIndex = 6
         Me.Label269.Text = "End time:"
         Me.Label269.TextAlign = System.Drawing.ContentAlignment.TopRight
         'Label268
         Me.Label268.Location = New System.Drawing.Point(9, 68)
         Me.Label268.Name = "Label268"
-        Me.Label268.Size = New System.Drawing.Size(91, ALARMLV_COLUMN_GAP)
+        Me.Label268.Size = New System.Drawing.Size(91, 13)
         Me.Label268.TabIndex = 4
         Me.Label268.Text = "Start time:"
         Me.Label268.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -60,21 +60,21 @@ Partial Friend Class Form1
         'Label267
         Me.Label267.Location = New System.Drawing.Point(9, 44)
         Me.Label267.Name = "Label267"
-        Me.Label267.Size = New System.Drawing.Size(91, ALARMLV_COLUMN_GAP)
+        Me.Label267.Size = New System.Drawing.Size(91, 13)
         Me.Label267.TabIndex = 2
         Me.Label267.Text = "Threshold:"
         Me.Label267.TextAlign = System.Drawing.ContentAlignment.TopRight
         'N4_IoFCurrentValueLabel
         Me.N4_IoFCurrentValueLabel.Location = New System.Drawing.Point(106, 20)
         Me.N4_IoFCurrentValueLabel.Name = "N4_IoFCurrentValueLabel"
-        Me.N4_IoFCurrentValueLabel.Size = New System.Drawing.Size(41, ALARMLV_COLUMN_GAP)
+        Me.N4_IoFCurrentValueLabel.Size = New System.Drawing.Size(41, 13)
         Me.N4_IoFCurrentValueLabel.TabIndex = 1
         Me.N4_IoFCurrentValueLabel.Text = "00000"
         Me.N4_IoFCurrentValueLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
         'Label263
         Me.Label263.Location = New System.Drawing.Point(9, 20)
         Me.Label263.Name = "Label263"
-        Me.Label263.Size = New System.Drawing.Size(91, ALARMLV_COLUMN_GAP)
+        Me.Label263.Size = New System.Drawing.Size(91, 13)
         Me.Label263.TabIndex = 0
         Me.Label263.Text = "Current value:"
         Me.Label263.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -119,27 +119,27 @@ Partial Friend Class Form1
         Me.N4_ControlTimeoutLabel.AutoSize = true
         Me.N4_ControlTimeoutLabel.Location = New System.Drawing.Point(175, 68)
         Me.N4_ControlTimeoutLabel.Name = "N4_ControlTimeoutLabel"
-        Me.N4_ControlTimeoutLabel.Size = New System.Drawing.Size(118, ALARMLV_COLUMN_GAP)
+        Me.N4_ControlTimeoutLabel.Size = New System.Drawing.Size(118, 13)
         Me.N4_ControlTimeoutLabel.TabIndex = 7
         Me.N4_ControlTimeoutLabel.Text = "ops   (10 mins, 50 secs)"
         'Label331
-        Me.Label331.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 20)
+        Me.Label331.Location = New System.Drawing.Point(10, 20)
         Me.Label331.Name = "Label331"
-        Me.Label331.Size = New System.Drawing.Size(105, ALARMLV_COLUMN_GAP)
+        Me.Label331.Size = New System.Drawing.Size(105, 13)
         Me.Label331.TabIndex = 0
         Me.Label331.Text = "Regulation Mode:"
         Me.Label331.TextAlign = System.Drawing.ContentAlignment.TopRight
         'Label375
-        Me.Label375.Location = New System.Drawing.Point(ALARMLV_COLUMN_GAP, 68)
+        Me.Label375.Location = New System.Drawing.Point(13, 68)
         Me.Label375.Name = "Label375"
-        Me.Label375.Size = New System.Drawing.Size(102, ALARMLV_COLUMN_GAP)
+        Me.Label375.Size = New System.Drawing.Size(102, 13)
         Me.Label375.TabIndex = 5
         Me.Label375.Text = "Control timeout:"
         Me.Label375.TextAlign = System.Drawing.ContentAlignment.TopRight
         'Label337
         Me.Label337.Location = New System.Drawing.Point(6, 44)
         Me.Label337.Name = "Label337"
-        Me.Label337.Size = New System.Drawing.Size(109, ALARMLV_COLUMN_GAP)
+        Me.Label337.Size = New System.Drawing.Size(109, 13)
         Me.Label337.TabIndex = 2
         Me.Label337.Text = "Pressure Averaging:"
         Me.Label337.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -147,14 +147,14 @@ Partial Friend Class Form1
         Me.N4_PressureAveragingLabel.AutoSize = true
         Me.N4_PressureAveragingLabel.Location = New System.Drawing.Point(175, 44)
         Me.N4_PressureAveragingLabel.Name = "N4_PressureAveragingLabel"
-        Me.N4_PressureAveragingLabel.Size = New System.Drawing.Size(106, ALARMLV_COLUMN_GAP)
+        Me.N4_PressureAveragingLabel.Size = New System.Drawing.Size(106, 13)
         Me.N4_PressureAveragingLabel.TabIndex = 4
         Me.N4_PressureAveragingLabel.Text = "samples   (10.3 secs)"
         'N4_AdvancedSettingsCheckBox
         Me.N4_AdvancedSettingsCheckBox.AutoSize = true
         Me.N4_AdvancedSettingsCheckBox.Checked = true
         Me.N4_AdvancedSettingsCheckBox.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.N4_AdvancedSettingsCheckBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 372)
+        Me.N4_AdvancedSettingsCheckBox.Location = New System.Drawing.Point(15, 372)
         Me.N4_AdvancedSettingsCheckBox.Name = "N4_AdvancedSettingsCheckBox"
         Me.N4_AdvancedSettingsCheckBox.Size = New System.Drawing.Size(114, 17)
         Me.N4_AdvancedSettingsCheckBox.TabIndex = 4
@@ -185,14 +185,14 @@ Partial Friend Class Form1
         Me.Label312.AutoSize = true
         Me.Label312.Location = New System.Drawing.Point(207, 44)
         Me.Label312.Name = "Label312"
-        Me.Label312.Size = New System.Drawing.Size(20, ALARMLV_COLUMN_GAP)
-        Me.Label312.TabIndex = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+        Me.Label312.Size = New System.Drawing.Size(20, 13)
+        Me.Label312.TabIndex = 12
         Me.Label312.Text = "ms"
         'Label302
         Me.Label302.AutoSize = true
         Me.Label302.Location = New System.Drawing.Point(207, 20)
         Me.Label302.Name = "Label302"
-        Me.Label302.Size = New System.Drawing.Size(20, ALARMLV_COLUMN_GAP)
+        Me.Label302.Size = New System.Drawing.Size(20, 13)
         Me.Label302.TabIndex = 5
         Me.Label302.Text = "ms"
         'N4_ExtendedValveOperationComboBox
@@ -201,10 +201,10 @@ Partial Friend Class Form1
         Me.N4_ExtendedValveOperationComboBox.Location = New System.Drawing.Point(149, 137)
         Me.N4_ExtendedValveOperationComboBox.Name = "N4_ExtendedValveOperationComboBox"
         Me.N4_ExtendedValveOperationComboBox.Size = New System.Drawing.Size(52, 21)
-        Me.N4_ExtendedValveOperationComboBox.TabIndex = ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED
+        Me.N4_ExtendedValveOperationComboBox.TabIndex = 11
         'N4_SettleTimeNUD
         Me.N4_SettleTimeNUD.Location = New System.Drawing.Point(149, 114)
-        Me.N4_SettleTimeNUD.Maximum = New Decimal(New Integer() {ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 0, 0, 0})
+        Me.N4_SettleTimeNUD.Maximum = New Decimal(New Integer() {15, 0, 0, 0})
         Me.N4_SettleTimeNUD.Name = "N4_SettleTimeNUD"
         Me.N4_SettleTimeNUD.Size = New System.Drawing.Size(52, 20)
         Me.N4_SettleTimeNUD.TabIndex = 9
@@ -212,14 +212,14 @@ Partial Friend Class Form1
         'Label275
         Me.Label275.Location = New System.Drawing.Point(4, 140)
         Me.Label275.Name = "Label275"
-        Me.Label275.Size = New System.Drawing.Size(139, ALARMLV_COLUMN_GAP)
-        Me.Label275.TabIndex = ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED
+        Me.Label275.Size = New System.Drawing.Size(139, 13)
+        Me.Label275.TabIndex = 10
         Me.Label275.Text = "Extended valve operation:"
         Me.Label275.TextAlign = System.Drawing.ContentAlignment.TopRight
         'Label257
         Me.Label257.Location = New System.Drawing.Point(6, 116)
         Me.Label257.Name = "Label257"
-        Me.Label257.Size = New System.Drawing.Size(137, ALARMLV_COLUMN_GAP)
+        Me.Label257.Size = New System.Drawing.Size(137, 13)
         Me.Label257.TabIndex = 8
         Me.Label257.Text = "Settle time before sampling:"
         Me.Label257.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -254,28 +254,28 @@ Partial Friend Class Form1
         'Label361
         Me.Label361.Location = New System.Drawing.Point(6, 92)
         Me.Label361.Name = "Label361"
-        Me.Label361.Size = New System.Drawing.Size(137, ALARMLV_COLUMN_GAP)
+        Me.Label361.Size = New System.Drawing.Size(137, 13)
         Me.Label361.TabIndex = 2
         Me.Label361.Text = "Exhaust valve coefficient:"
         Me.Label361.TextAlign = System.Drawing.ContentAlignment.TopRight
         'Label360
         Me.Label360.Location = New System.Drawing.Point(6, 20)
         Me.Label360.Name = "Label360"
-        Me.Label360.Size = New System.Drawing.Size(137, ALARMLV_COLUMN_GAP)
+        Me.Label360.Size = New System.Drawing.Size(137, 13)
         Me.Label360.TabIndex = 4
         Me.Label360.Text = "Inlet valve deadband:"
         Me.Label360.TextAlign = System.Drawing.ContentAlignment.TopRight
         'Label359
         Me.Label359.Location = New System.Drawing.Point(6, 44)
         Me.Label359.Name = "Label359"
-        Me.Label359.Size = New System.Drawing.Size(137, ALARMLV_COLUMN_GAP)
+        Me.Label359.Size = New System.Drawing.Size(137, 13)
         Me.Label359.TabIndex = 6
         Me.Label359.Text = "Exhaust valve deadband:"
         Me.Label359.TextAlign = System.Drawing.ContentAlignment.TopRight
         'Label362
         Me.Label362.Location = New System.Drawing.Point(6, 68)
         Me.Label362.Name = "Label362"
-        Me.Label362.Size = New System.Drawing.Size(137, ALARMLV_COLUMN_GAP)
+        Me.Label362.Size = New System.Drawing.Size(137, 13)
         Me.Label362.TabIndex = 0
         Me.Label362.Text = "Inlet valve coefficient:"
         Me.Label362.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -333,7 +333,7 @@ Partial Friend Class Form1
         Me.N4_PresCon_AlarmsTab.Text = "Alarms"
         'N4_SetStdb7CheckBox
         Me.N4_SetStdb7CheckBox.AutoSize = true
-        Me.N4_SetStdb7CheckBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 256)
+        Me.N4_SetStdb7CheckBox.Location = New System.Drawing.Point(15, 256)
         Me.N4_SetStdb7CheckBox.Name = "N4_SetStdb7CheckBox"
         Me.N4_SetStdb7CheckBox.Size = New System.Drawing.Size(313, 17)
         Me.N4_SetStdb7CheckBox.TabIndex = 31
@@ -343,21 +343,21 @@ Partial Friend Class Form1
         Me.N4_PressureControlTab_Low_AlarmTimeLabel.AutoSize = true
         Me.N4_PressureControlTab_Low_AlarmTimeLabel.Location = New System.Drawing.Point(433, 130)
         Me.N4_PressureControlTab_Low_AlarmTimeLabel.Name = "N4_PressureControlTab_Low_AlarmTimeLabel"
-        Me.N4_PressureControlTab_Low_AlarmTimeLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.N4_PressureControlTab_Low_AlarmTimeLabel.Size = New System.Drawing.Size(12, 13)
         Me.N4_PressureControlTab_Low_AlarmTimeLabel.TabIndex = 20
         Me.N4_PressureControlTab_Low_AlarmTimeLabel.Text = "x"
         'Label243
         Me.Label243.AutoSize = true
         Me.Label243.Location = New System.Drawing.Point(447, 26)
         Me.Label243.Name = "Label243"
-        Me.Label243.Size = New System.Drawing.Size(59, ALARMLV_COLUMN_GAP)
+        Me.Label243.Size = New System.Drawing.Size(59, 13)
         Me.Label243.TabIndex = 4
         Me.Label243.Text = "Alarm Time"
         'N4_PressureControlTab_High_AlarmTimeLabel
         Me.N4_PressureControlTab_High_AlarmTimeLabel.AutoSize = true
         Me.N4_PressureControlTab_High_AlarmTimeLabel.Location = New System.Drawing.Point(433, 56)
         Me.N4_PressureControlTab_High_AlarmTimeLabel.Name = "N4_PressureControlTab_High_AlarmTimeLabel"
-        Me.N4_PressureControlTab_High_AlarmTimeLabel.Size = New System.Drawing.Size(83, ALARMLV_COLUMN_GAP)
+        Me.N4_PressureControlTab_High_AlarmTimeLabel.Size = New System.Drawing.Size(83, 13)
         Me.N4_PressureControlTab_High_AlarmTimeLabel.TabIndex = 9
         Me.N4_PressureControlTab_High_AlarmTimeLabel.Text = "22/12/24 20:33"
         'PictureBox6
@@ -379,7 +379,7 @@ Partial Friend Class Form1
         Me.NA_FTCLow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.NA_FTCLow_AlarmStatusPictureBox.Location = New System.Drawing.Point(278, 178)
         Me.NA_FTCLow_AlarmStatusPictureBox.Name = "NA_FTCLow_AlarmStatusPictureBox"
-        Me.NA_FTCLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.NA_FTCLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.NA_FTCLow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.NA_FTCLow_AlarmStatusPictureBox.TabIndex = 208
         Me.NA_FTCLow_AlarmStatusPictureBox.TabStop = false
@@ -387,14 +387,14 @@ Partial Friend Class Form1
         Me.NA_FTCLow_DialOnAlarmCheckBox.AutoSize = true
         Me.NA_FTCLow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(390, 178)
         Me.NA_FTCLow_DialOnAlarmCheckBox.Name = "NA_FTCLow_DialOnAlarmCheckBox"
-        Me.NA_FTCLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.NA_FTCLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.NA_FTCLow_DialOnAlarmCheckBox.TabIndex = 26
         Me.NA_FTCLow_DialOnAlarmCheckBox.UseVisualStyleBackColor = true
         'NA_FTCLow_AlarmEnableCheckBox
         Me.NA_FTCLow_AlarmEnableCheckBox.AutoSize = true
         Me.NA_FTCLow_AlarmEnableCheckBox.Location = New System.Drawing.Point(222, 178)
         Me.NA_FTCLow_AlarmEnableCheckBox.Name = "NA_FTCLow_AlarmEnableCheckBox"
-        Me.NA_FTCLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.NA_FTCLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.NA_FTCLow_AlarmEnableCheckBox.TabIndex = 24
         Me.NA_FTCLow_AlarmEnableCheckBox.UseVisualStyleBackColor = true
         'PictureBox50
@@ -425,21 +425,21 @@ Partial Friend Class Form1
         Me.NA_FTCHigh_AlarmEnableCheckBox.AutoSize = true
         Me.NA_FTCHigh_AlarmEnableCheckBox.Location = New System.Drawing.Point(222, 104)
         Me.NA_FTCHigh_AlarmEnableCheckBox.Name = "NA_FTCHigh_AlarmEnableCheckBox"
-        Me.NA_FTCHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
-        Me.NA_FTCHigh_AlarmEnableCheckBox.TabIndex = ALARMLV_COLUMN_GAP
+        Me.NA_FTCHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
+        Me.NA_FTCHigh_AlarmEnableCheckBox.TabIndex = 13
         Me.NA_FTCHigh_AlarmEnableCheckBox.UseVisualStyleBackColor = true
         'NA_FTCHigh_DialOnAlarmCheckBox
         Me.NA_FTCHigh_DialOnAlarmCheckBox.AutoSize = true
         Me.NA_FTCHigh_DialOnAlarmCheckBox.Location = New System.Drawing.Point(390, 104)
         Me.NA_FTCHigh_DialOnAlarmCheckBox.Name = "NA_FTCHigh_DialOnAlarmCheckBox"
-        Me.NA_FTCHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
-        Me.NA_FTCHigh_DialOnAlarmCheckBox.TabIndex = ALARMLV_COLUMN_REPEATDATASEND_ENABLED
+        Me.NA_FTCHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
+        Me.NA_FTCHigh_DialOnAlarmCheckBox.TabIndex = 15
         Me.NA_FTCHigh_DialOnAlarmCheckBox.UseVisualStyleBackColor = true
         'NA_FTCHigh_AlarmStatusPictureBox
         Me.NA_FTCHigh_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.NA_FTCHigh_AlarmStatusPictureBox.Location = New System.Drawing.Point(278, 104)
         Me.NA_FTCHigh_AlarmStatusPictureBox.Name = "NA_FTCHigh_AlarmStatusPictureBox"
-        Me.NA_FTCHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.NA_FTCHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.NA_FTCHigh_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.NA_FTCHigh_AlarmStatusPictureBox.TabIndex = 198
         Me.NA_FTCHigh_AlarmStatusPictureBox.TabStop = false
@@ -447,7 +447,7 @@ Partial Friend Class Form1
         Me.NA_FTCHigh_ClearButton.Location = New System.Drawing.Point(327, 102)
         Me.NA_FTCHigh_ClearButton.Name = "NA_FTCHigh_ClearButton"
         Me.NA_FTCHigh_ClearButton.Size = New System.Drawing.Size(33, 23)
-        Me.NA_FTCHigh_ClearButton.TabIndex = ALARMLV_COLUMN_PROFILE_AVAILABLE
+        Me.NA_FTCHigh_ClearButton.TabIndex = 14
         Me.NA_FTCHigh_ClearButton.Text = "X"
         Me.NA_FTCHigh_ClearButton.UseVisualStyleBackColor = true
         'PictureBox1
@@ -477,7 +477,7 @@ Partial Friend Class Form1
         Me.InferenceOfFlow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.InferenceOfFlow_AlarmStatusPictureBox.Location = New System.Drawing.Point(278, 204)
         Me.InferenceOfFlow_AlarmStatusPictureBox.Name = "InferenceOfFlow_AlarmStatusPictureBox"
-        Me.InferenceOfFlow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.InferenceOfFlow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.InferenceOfFlow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.InferenceOfFlow_AlarmStatusPictureBox.TabIndex = 138
         Me.InferenceOfFlow_AlarmStatusPictureBox.TabStop = false
@@ -485,14 +485,14 @@ Partial Friend Class Form1
         Me.InferenceOfFlow_DialOnAlarmCheckBox.AutoSize = true
         Me.InferenceOfFlow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(390, 204)
         Me.InferenceOfFlow_DialOnAlarmCheckBox.Name = "InferenceOfFlow_DialOnAlarmCheckBox"
-        Me.InferenceOfFlow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.InferenceOfFlow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.InferenceOfFlow_DialOnAlarmCheckBox.TabIndex = 30
         Me.InferenceOfFlow_DialOnAlarmCheckBox.UseVisualStyleBackColor = true
         'InferenceOfFlow_AlarmEnableCheckBox
         Me.InferenceOfFlow_AlarmEnableCheckBox.AutoSize = true
         Me.InferenceOfFlow_AlarmEnableCheckBox.Location = New System.Drawing.Point(222, 204)
         Me.InferenceOfFlow_AlarmEnableCheckBox.Name = "InferenceOfFlow_AlarmEnableCheckBox"
-        Me.InferenceOfFlow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.InferenceOfFlow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.InferenceOfFlow_AlarmEnableCheckBox.TabIndex = COGRAPHLEFT
         Me.InferenceOfFlow_AlarmEnableCheckBox.UseVisualStyleBackColor = true
         'CurrentlyFTCLow_ClearButton
@@ -506,7 +506,7 @@ Partial Friend Class Form1
         Me.CurrentlyFTCLow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.CurrentlyFTCLow_AlarmStatusPictureBox.Location = New System.Drawing.Point(278, 154)
         Me.CurrentlyFTCLow_AlarmStatusPictureBox.Name = "CurrentlyFTCLow_AlarmStatusPictureBox"
-        Me.CurrentlyFTCLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.CurrentlyFTCLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.CurrentlyFTCLow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.CurrentlyFTCLow_AlarmStatusPictureBox.TabIndex = 134
         Me.CurrentlyFTCLow_AlarmStatusPictureBox.TabStop = false
@@ -514,14 +514,14 @@ Partial Friend Class Form1
         Me.CurrentlyFTCLow_DialOnAlarmCheckBox.AutoSize = true
         Me.CurrentlyFTCLow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(390, 154)
         Me.CurrentlyFTCLow_DialOnAlarmCheckBox.Name = "CurrentlyFTCLow_DialOnAlarmCheckBox"
-        Me.CurrentlyFTCLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.CurrentlyFTCLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.CurrentlyFTCLow_DialOnAlarmCheckBox.TabIndex = 23
         Me.CurrentlyFTCLow_DialOnAlarmCheckBox.UseVisualStyleBackColor = true
         'CurrentlyFTCLow_AlarmEnableCheckBox
         Me.CurrentlyFTCLow_AlarmEnableCheckBox.AutoSize = true
         Me.CurrentlyFTCLow_AlarmEnableCheckBox.Location = New System.Drawing.Point(222, 154)
         Me.CurrentlyFTCLow_AlarmEnableCheckBox.Name = "CurrentlyFTCLow_AlarmEnableCheckBox"
-        Me.CurrentlyFTCLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.CurrentlyFTCLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.CurrentlyFTCLow_AlarmEnableCheckBox.TabIndex = 21
         Me.CurrentlyFTCLow_AlarmEnableCheckBox.UseVisualStyleBackColor = true
         'FTCLow_ClearButton
@@ -535,7 +535,7 @@ Partial Friend Class Form1
         Me.FTCLow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.FTCLow_AlarmStatusPictureBox.Location = New System.Drawing.Point(278, 130)
         Me.FTCLow_AlarmStatusPictureBox.Name = "FTCLow_AlarmStatusPictureBox"
-        Me.FTCLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.FTCLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.FTCLow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.FTCLow_AlarmStatusPictureBox.TabIndex = 130
         Me.FTCLow_AlarmStatusPictureBox.TabStop = false
@@ -543,28 +543,28 @@ Partial Friend Class Form1
         Me.FTCLow_DialOnAlarmCheckBox.AutoSize = true
         Me.FTCLow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(390, 130)
         Me.FTCLow_DialOnAlarmCheckBox.Name = "FTCLow_DialOnAlarmCheckBox"
-        Me.FTCLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.FTCLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.FTCLow_DialOnAlarmCheckBox.TabIndex = 19
         Me.FTCLow_DialOnAlarmCheckBox.UseVisualStyleBackColor = true
         'FTCLow_AlarmEnableCheckBox
         Me.FTCLow_AlarmEnableCheckBox.AutoSize = true
         Me.FTCLow_AlarmEnableCheckBox.Location = New System.Drawing.Point(222, 130)
         Me.FTCLow_AlarmEnableCheckBox.Name = "FTCLow_AlarmEnableCheckBox"
-        Me.FTCLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.FTCLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.FTCLow_AlarmEnableCheckBox.TabIndex = 17
         Me.FTCLow_AlarmEnableCheckBox.UseVisualStyleBackColor = true
         'CurrentlyFTCHigh_ClearButton
         Me.CurrentlyFTCHigh_ClearButton.Location = New System.Drawing.Point(327, 78)
         Me.CurrentlyFTCHigh_ClearButton.Name = "CurrentlyFTCHigh_ClearButton"
         Me.CurrentlyFTCHigh_ClearButton.Size = New System.Drawing.Size(33, 23)
-        Me.CurrentlyFTCHigh_ClearButton.TabIndex = ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED
+        Me.CurrentlyFTCHigh_ClearButton.TabIndex = 11
         Me.CurrentlyFTCHigh_ClearButton.Text = "X"
         Me.CurrentlyFTCHigh_ClearButton.UseVisualStyleBackColor = true
         'CurrentlyFTCHigh_AlarmStatusPictureBox
         Me.CurrentlyFTCHigh_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.CurrentlyFTCHigh_AlarmStatusPictureBox.Location = New System.Drawing.Point(278, 80)
         Me.CurrentlyFTCHigh_AlarmStatusPictureBox.Name = "CurrentlyFTCHigh_AlarmStatusPictureBox"
-        Me.CurrentlyFTCHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.CurrentlyFTCHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.CurrentlyFTCHigh_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.CurrentlyFTCHigh_AlarmStatusPictureBox.TabIndex = 126
         Me.CurrentlyFTCHigh_AlarmStatusPictureBox.TabStop = false
@@ -572,15 +572,15 @@ Partial Friend Class Form1
         Me.CurrentlyFTCHigh_DialOnAlarmCheckBox.AutoSize = true
         Me.CurrentlyFTCHigh_DialOnAlarmCheckBox.Location = New System.Drawing.Point(390, 80)
         Me.CurrentlyFTCHigh_DialOnAlarmCheckBox.Name = "CurrentlyFTCHigh_DialOnAlarmCheckBox"
-        Me.CurrentlyFTCHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
-        Me.CurrentlyFTCHigh_DialOnAlarmCheckBox.TabIndex = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+        Me.CurrentlyFTCHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
+        Me.CurrentlyFTCHigh_DialOnAlarmCheckBox.TabIndex = 12
         Me.CurrentlyFTCHigh_DialOnAlarmCheckBox.UseVisualStyleBackColor = true
         'CurrentlyFTCHigh_AlarmEnableCheckBox
         Me.CurrentlyFTCHigh_AlarmEnableCheckBox.AutoSize = true
         Me.CurrentlyFTCHigh_AlarmEnableCheckBox.Location = New System.Drawing.Point(222, 80)
         Me.CurrentlyFTCHigh_AlarmEnableCheckBox.Name = "CurrentlyFTCHigh_AlarmEnableCheckBox"
-        Me.CurrentlyFTCHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
-        Me.CurrentlyFTCHigh_AlarmEnableCheckBox.TabIndex = ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED
+        Me.CurrentlyFTCHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
+        Me.CurrentlyFTCHigh_AlarmEnableCheckBox.TabIndex = 10
         Me.CurrentlyFTCHigh_AlarmEnableCheckBox.UseVisualStyleBackColor = true
         'FTCHigh_ClearButton
         Me.FTCHigh_ClearButton.Location = New System.Drawing.Point(327, 54)
@@ -593,7 +593,7 @@ Partial Friend Class Form1
         Me.FTCHigh_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.FTCHigh_AlarmStatusPictureBox.Location = New System.Drawing.Point(278, 56)
         Me.FTCHigh_AlarmStatusPictureBox.Name = "FTCHigh_AlarmStatusPictureBox"
-        Me.FTCHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.FTCHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.FTCHigh_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.FTCHigh_AlarmStatusPictureBox.TabIndex = 122
         Me.FTCHigh_AlarmStatusPictureBox.TabStop = false
@@ -601,21 +601,21 @@ Partial Friend Class Form1
         Me.FTCHigh_DialOnAlarmCheckBox.AutoSize = true
         Me.FTCHigh_DialOnAlarmCheckBox.Location = New System.Drawing.Point(390, 56)
         Me.FTCHigh_DialOnAlarmCheckBox.Name = "FTCHigh_DialOnAlarmCheckBox"
-        Me.FTCHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.FTCHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.FTCHigh_DialOnAlarmCheckBox.TabIndex = 8
         Me.FTCHigh_DialOnAlarmCheckBox.UseVisualStyleBackColor = true
         'FTCHigh_AlarmEnableCheckBox
         Me.FTCHigh_AlarmEnableCheckBox.AutoSize = true
         Me.FTCHigh_AlarmEnableCheckBox.Location = New System.Drawing.Point(222, 56)
         Me.FTCHigh_AlarmEnableCheckBox.Name = "FTCHigh_AlarmEnableCheckBox"
-        Me.FTCHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.FTCHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.FTCHigh_AlarmEnableCheckBox.TabIndex = 6
         Me.FTCHigh_AlarmEnableCheckBox.UseVisualStyleBackColor = true
         'Label259
         Me.Label259.AutoSize = true
         Me.Label259.Location = New System.Drawing.Point(324, 26)
         Me.Label259.Name = "Label259"
-        Me.Label259.Size = New System.Drawing.Size(31, ALARMLV_COLUMN_GAP)
+        Me.Label259.Size = New System.Drawing.Size(31, 13)
         Me.Label259.TabIndex = 3
         Me.Label259.Text = "Clear"
         'Label260
@@ -638,7 +638,7 @@ Partial Friend Class Form1
         Me.Label262.AutoSize = true
         Me.Label262.Location = New System.Drawing.Point(210, 26)
         Me.Label262.Name = "Label262"
-        Me.Label262.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, ALARMLV_COLUMN_GAP)
+        Me.Label262.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
         Me.Label262.TabIndex = 2
         Me.Label262.Text = "Enable"
         Me.Label262.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -646,14 +646,14 @@ Partial Friend Class Form1
         Me.Label264.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label264.Location = New System.Drawing.Point(50, 133)
         Me.Label264.Name = "Label264"
-        Me.Label264.Size = New System.Drawing.Size(127, ALARMLV_COLUMN_GAP)
+        Me.Label264.Size = New System.Drawing.Size(127, 13)
         Me.Label264.TabIndex = 16
         Me.Label264.Text = "Failure to control Low:"
         Me.Label264.TextAlign = System.Drawing.ContentAlignment.TopRight
         'Label265
         Me.Label265.Location = New System.Drawing.Point(53, 207)
         Me.Label265.Name = "Label265"
-        Me.Label265.Size = New System.Drawing.Size(124, ALARMLV_COLUMN_GAP)
+        Me.Label265.Size = New System.Drawing.Size(124, 13)
         Me.Label265.TabIndex = 27
         Me.Label265.Text = "Inference of flow:"
         Me.Label265.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -661,7 +661,7 @@ Partial Friend Class Form1
         Me.Label266.ForeColor = System.Drawing.SystemColors.ControlText
         Me.Label266.Location = New System.Drawing.Point(50, 59)
         Me.Label266.Name = "Label266"
-        Me.Label266.Size = New System.Drawing.Size(127, ALARMLV_COLUMN_GAP)
+        Me.Label266.Size = New System.Drawing.Size(127, 13)
         Me.Label266.TabIndex = 5
         Me.Label266.Text = "Failure to control High:"
         Me.Label266.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -682,9 +682,9 @@ Partial Friend Class Form1
         Me.N4_ControlStatusLabel.Text = PC_CONTROLLING
         Me.N4_ControlStatusLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         'Label377
-        Me.Label377.Location = New System.Drawing.Point(169, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label377.Location = New System.Drawing.Point(169, 11)
         Me.Label377.Name = "Label377"
-        Me.Label377.Size = New System.Drawing.Size(45, ALARMLV_COLUMN_GAP)
+        Me.Label377.Size = New System.Drawing.Size(45, 13)
         Me.Label377.TabIndex = 26
         Me.Label377.Text = "Status:"
         Me.Label377.TextAlign = System.Drawing.ContentAlignment.TopRight

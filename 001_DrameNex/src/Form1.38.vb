@@ -319,7 +319,7 @@ Partial Friend Class Form1
         Me.NpChangesLabel.ForeColor = System.Drawing.Color.White
         Me.NpChangesLabel.Location = New System.Drawing.Point(9, 7)
         Me.NpChangesLabel.Name = "NpChangesLabel"
-        Me.NpChangesLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.NpChangesLabel.Size = New System.Drawing.Size(12, 13)
         Me.NpChangesLabel.TabIndex = 4
         Me.NpChangesLabel.Text = "x"
         Me.NpChangesLabel.Visible = False
@@ -350,7 +350,7 @@ Partial Friend Class Form1
         Me.Label133.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label133.Location = New System.Drawing.Point(197, 44)
         Me.Label133.Name = "Label133"
-        Me.Label133.Size = New System.Drawing.Size(33, ALARMLV_COLUMN_GAP)
+        Me.Label133.Size = New System.Drawing.Size(33, 13)
         Me.Label133.TabIndex = 2
         Me.Label133.Text = "hours"
         Me.Label133.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -359,7 +359,7 @@ Partial Friend Class Form1
         '
         Me.Panel1.Controls.Add(Me.Label137)
         Me.Panel1.Controls.Add(Me.NumericUpDown1)
-        Me.Panel1.Location = New System.Drawing.Point(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 65)
+        Me.Panel1.Location = New System.Drawing.Point(15, 65)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(201, 22)
         Me.Panel1.TabIndex = 33
@@ -368,7 +368,7 @@ Partial Friend Class Form1
         '
         Me.Label137.Location = New System.Drawing.Point(3, 3)
         Me.Label137.Name = "Label137"
-        Me.Label137.Size = New System.Drawing.Size(119, ALARMLV_COLUMN_GAP)
+        Me.Label137.Size = New System.Drawing.Size(119, 13)
         Me.Label137.TabIndex = 3
         Me.Label137.Text = "Modulo Number:"
         Me.Label137.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -395,7 +395,7 @@ Partial Friend Class Form1
         '
         Me.Label138.Location = New System.Drawing.Point(18, 20)
         Me.Label138.Name = "Label138"
-        Me.Label138.Size = New System.Drawing.Size(119, ALARMLV_COLUMN_GAP)
+        Me.Label138.Size = New System.Drawing.Size(119, 13)
         Me.Label138.TabIndex = 0
         Me.Label138.Text = "Number of Low Points:"
         Me.Label138.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -404,7 +404,7 @@ Partial Friend Class Form1
         '
         Me.Label139.Location = New System.Drawing.Point(18, 44)
         Me.Label139.Name = "Label139"
-        Me.Label139.Size = New System.Drawing.Size(119, ALARMLV_COLUMN_GAP)
+        Me.Label139.Size = New System.Drawing.Size(119, 13)
         Me.Label139.TabIndex = 0
         Me.Label139.Text = "Low Point timeout:"
         Me.Label139.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -442,9 +442,9 @@ Partial Friend Class Form1
         Me.HourglassPictureBox.Image = CType(resources.GetObject("HourglassPictureBox.Image"), System.Drawing.Image)
         Me.HourglassPictureBox.Location = New System.Drawing.Point(301, 200)
         Me.HourglassPictureBox.Name = "HourglassPictureBox"
-        Me.HourglassPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, 22)
+        Me.HourglassPictureBox.Size = New System.Drawing.Size(13, 22)
         Me.HourglassPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
-        Me.HourglassPictureBox.TabIndex = ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED
+        Me.HourglassPictureBox.TabIndex = 10
         Me.HourglassPictureBox.TabStop = False
         '
         'Form1

@@ -312,7 +312,7 @@ Partial Class Form1
         Me.IPmodeComboBox.Location = New System.Drawing.Point(469, 39)
         Me.IPmodeComboBox.Name = "IPmodeComboBox"
         Me.IPmodeComboBox.Size = New System.Drawing.Size(86, 21)
-        Me.IPmodeComboBox.TabIndex = ALARMLV_COLUMN_PROFILE_AVAILABLE
+        Me.IPmodeComboBox.TabIndex = 14
         '
         'Label91
         '
@@ -330,7 +330,7 @@ Partial Class Form1
         Me.WITSServerURL4TextBox.MaxLength = 48
         Me.WITSServerURL4TextBox.Name = "WITSServerURL4TextBox"
         Me.WITSServerURL4TextBox.Size = New System.Drawing.Size(212, 20)
-        Me.WITSServerURL4TextBox.TabIndex = ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED
+        Me.WITSServerURL4TextBox.TabIndex = 10
         '
         'WITSPort4TextBox
         '
@@ -339,7 +339,7 @@ Partial Class Form1
         Me.WITSPort4TextBox.MaxLength = 5
         Me.WITSPort4TextBox.Name = "WITSPort4TextBox"
         Me.WITSPort4TextBox.Size = New System.Drawing.Size(47, 20)
-        Me.WITSPort4TextBox.TabIndex = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+        Me.WITSPort4TextBox.TabIndex = 12
         '
         'Label92
         '
@@ -704,7 +704,7 @@ Partial Class Form1
         Me.IssuerPromptLabel.Location = New System.Drawing.Point(9, 80)
         Me.IssuerPromptLabel.Name = "IssuerPromptLabel"
         Me.IssuerPromptLabel.Size = New System.Drawing.Size(56, 13)
-        Me.IssuerPromptLabel.TabIndex = ALARMLV_COLUMN_REPEATDATASEND_ENABLED
+        Me.IssuerPromptLabel.TabIndex = 15
         Me.IssuerPromptLabel.Text = "Issuer:"
         Me.IssuerPromptLabel.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
@@ -794,7 +794,7 @@ Partial Class Form1
         Me.ICCIDTextBox.Name = "ICCIDTextBox"
         Me.ICCIDTextBox.ReadOnly = True
         Me.ICCIDTextBox.Size = New System.Drawing.Size(143, 13)
-        Me.ICCIDTextBox.TabIndex = ALARMLV_COLUMN_PROFILE_AVAILABLE
+        Me.ICCIDTextBox.TabIndex = 14
         Me.ICCIDTextBox.Text = "89882390000053746726"
         '
         'ICCIDPromptLabel
@@ -814,7 +814,7 @@ Partial Class Form1
         Me.IMSITextBox.Name = "IMSITextBox"
         Me.IMSITextBox.ReadOnly = True
         Me.IMSITextBox.Size = New System.Drawing.Size(115, 13)
-        Me.IMSITextBox.TabIndex = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
+        Me.IMSITextBox.TabIndex = 12
         Me.IMSITextBox.Text = "234101111122222"
         '
         'Label35
@@ -876,7 +876,7 @@ Partial Class Form1
         '
         'MAOAdvancedButton
         '
-        Me.MAOAdvancedButton.Location = New System.Drawing.Point(452, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.MAOAdvancedButton.Location = New System.Drawing.Point(452, 14)
         Me.MAOAdvancedButton.Name = "MAOAdvancedButton"
         Me.MAOAdvancedButton.Size = New System.Drawing.Size(75, 23)
         Me.MAOAdvancedButton.TabIndex = 2
@@ -1032,7 +1032,7 @@ Partial Class Form1
         Me.Label71.Location = New System.Drawing.Point(372, 19)
         Me.Label71.Name = "Label71"
         Me.Label71.Size = New System.Drawing.Size(63, 13)
-        Me.Label71.TabIndex = ALARMLV_COLUMN_REPEATDATASEND_ENABLED
+        Me.Label71.TabIndex = 15
         Me.Label71.Text = "Channel:"
         Me.Label71.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
@@ -1043,7 +1043,7 @@ Partial Class Form1
         Me.LPPControlChannelsComboBox.Location = New System.Drawing.Point(441, 16)
         Me.LPPControlChannelsComboBox.Name = "LPPControlChannelsComboBox"
         Me.LPPControlChannelsComboBox.Size = New System.Drawing.Size(127, 21)
-        Me.LPPControlChannelsComboBox.TabIndex = ALARMLV_COLUMN_PROFILE_AVAILABLE
+        Me.LPPControlChannelsComboBox.TabIndex = 14
         '
         'LPPCheckBox
         '
@@ -1087,7 +1087,7 @@ Partial Class Form1
         'SendConfigMsgCheckBox
         '
         Me.SendConfigMsgCheckBox.AutoSize = True
-        Me.SendConfigMsgCheckBox.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_AVAILABLE, 4)
+        Me.SendConfigMsgCheckBox.Location = New System.Drawing.Point(14, 4)
         Me.SendConfigMsgCheckBox.Name = "SendConfigMsgCheckBox"
         Me.SendConfigMsgCheckBox.Size = New System.Drawing.Size(153, 17)
         Me.SendConfigMsgCheckBox.TabIndex = 5
@@ -1107,7 +1107,7 @@ Partial Class Form1
         '
         Me.ConfidMsgIntervalNUD.Enabled = False
         Me.ConfidMsgIntervalNUD.Location = New System.Drawing.Point(171, 3)
-        Me.ConfidMsgIntervalNUD.Maximum = New Decimal(New Integer() {ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 0, 0, 0})
+        Me.ConfidMsgIntervalNUD.Maximum = New Decimal(New Integer() {15, 0, 0, 0})
         Me.ConfidMsgIntervalNUD.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.ConfidMsgIntervalNUD.Name = "ConfidMsgIntervalNUD"
         Me.ConfidMsgIntervalNUD.Size = New System.Drawing.Size(48, 20)

@@ -26,7 +26,7 @@ Partial Friend Class Form1
             ' Val reads the leading number only. Empty text or a lone "-" gives 0, and that 0 is
             ' what gets written.
             temp = Val(sender.Text)
-            If table(3) = ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED Then
+            If table(3) = 10 Then
                 ' In this profile the range is sent multiplied by &H7FFE (32766), e.g. 2.5 is sent
                 ' as 81915.
                 temp *= &H7FFE
@@ -155,8 +155,8 @@ Partial Friend Class Form1
             sender.Value = CDec((therow - Scaling(thischannel).InputOffset) * offsetres)
             AllowUpdate = True
             DiscardReadInFlight = True      ' next response will not have been with this threshold value, so ignore it
-            table(ALARMLV_COLUMN_GAP) = therow
-            N4_CQAddWrite(tabnum, ALARMLV_COLUMN_GAP, 1, EventHandlerTypes.CommsEvent.None, CommPriority.WriteDataWithReceipt_KeepSerialOrder)
+            table(13) = therow
+            N4_CQAddWrite(tabnum, 13, 1, EventHandlerTypes.CommsEvent.None, CommPriority.WriteDataWithReceipt_KeepSerialOrder)
         End If
     End Sub
 
@@ -179,8 +179,8 @@ Partial Friend Class Form1
             sender.Value = CDec((therow - Scaling(thischannel).InputOffset) * offsetres)
             AllowUpdate = True
             DiscardReadInFlight = True      ' next response will not have been with this threshold value, so ignore it
-            table(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED) = therow
-            N4_CQAddWrite(tabnum, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, 1, EventHandlerTypes.CommsEvent.None, CommPriority.WriteDataWithReceipt_KeepSerialOrder)
+            table(12) = therow
+            N4_CQAddWrite(tabnum, 12, 1, EventHandlerTypes.CommsEvent.None, CommPriority.WriteDataWithReceipt_KeepSerialOrder)
         End If
     End Sub
 

@@ -265,10 +265,10 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
         N4_GeneralTab_ScratchpadGroupBox.Enabled = True
     End Sub
     Private Sub N4_GeneralTab_N4_EM()
-        With CType(N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), IList(Of Byte))
+        With CType(N4_Tables(15), IList(Of Byte))
             N4_EMVersionLabel.Text = CurrentFeatures_N4.EM_Name & " " & FormatNumber(CurrentFeatures_N4.EM_Version / 100, 2)
             ' Four big-endian bytes, shown zero-padded to nine digits.
-            N4_EMSerialNumberTextBox.Text = (.Item(7) * &H1000000I + .Item(8) * &H10000 + .Item(9) * &H100 + .Item(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)).ToString("D9")
+            N4_EMSerialNumberTextBox.Text = (.Item(7) * &H1000000I + .Item(8) * &H10000 + .Item(9) * &H100 + .Item(10)).ToString("D9")
             ' The UI suffix keeps the arithmetic unsigned 32-bit. The value is clamped only from
             ' above and written back when clamped.
             Dim userID As UInt32 = (.Item(22) * &H1000000UI + .Item(23) * &H10000 + .Item(24) * &H100 + .Item(25))
@@ -289,17 +289,17 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
     End Sub
     Private Sub Write_EM_Settings_UserID(ByVal userid As UInt32)
         ' Big-endian in bytes 22-25, so 123456 (&H0001E240) is stored as 00 01 E2 40.
-        N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)(22) = CByte(userid \ &H1000000)
-        N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)(23) = CByte((userid And &HFF0000) >> 16)
-        N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)(24) = CByte((userid And &HFF00) >> 8)
-        N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)(25) = CByte(userid And &HFF)
-        N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 22, 4, CommsEvent.None, 1)
+        N4_Tables(15)(22) = CByte(userid \ &H1000000)
+        N4_Tables(15)(23) = CByte((userid And &HFF0000) >> 16)
+        N4_Tables(15)(24) = CByte((userid And &HFF00) >> 8)
+        N4_Tables(15)(25) = CByte(userid And &HFF)
+        N4_CQAddWrite(15, 22, 4, CommsEvent.None, 1)
     End Sub
     Private Sub N4_GeneralTab_N4_EM_Clock()
         N4_ParseEMClock(7)
     End Sub
     Private Sub N4_ParseEMClock(ByVal packetlength As Short)
-        With CType(N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), IList(Of Byte))
+        With CType(N4_Tables(15), IList(Of Byte))
             Dim EM_Clock As Date = Date.FromBinary(0).AddYears(1999)
             EM_Clock = EM_Clock.AddSeconds(.Item(48))
             EM_Clock = EM_Clock.AddMinutes(.Item(49))
@@ -336,7 +336,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
             If (Not Simu_Running) OrElse Simu_ClockTimer.Enabled Then
                 N4_EMClock = GetClock() + N4_EMClockOffset
             End If
-            Dim EMDayOfWeek As Short = CType(N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)(54) - 1, Short)
+            Dim EMDayOfWeek As Short = CType(N4_Tables(15)(54) - 1, Short)
             N4_EMClockLabel.Text = StartDate.AddDays(EMDayOfWeek).ToString("ddd ") & N4_EMClock.ToString("dd MMM yyyy  HH:mm:ss")
         End If
     End Sub
@@ -346,7 +346,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
         Dim Table As Byte() = N4_Tables(67)
         ' The three fields are read back from one block that starts at 1024.
         report = ArrayToString(Table, 1024, 35, False) & vbCrLf
-        report = report & ArrayToString(Table, 1059, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, False) & vbCrLf
+        report = report & ArrayToString(Table, 1059, 12, False) & vbCrLf
         report = report & ArrayToString(Table, 1071, 55, False) & vbCrLf
         If MsgBox(report & vbCrLf & "Copy to Clipboard?", vbInformation Or vbYesNo Or vbDefaultButton2, "Logger version details") = vbYes Then
             Clipboard.SetText(report)
@@ -368,7 +368,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
                 N4_Tables(0)(4) = CByte(Convert.ToInt64(.Value) >> 8)
                 N4_Tables(0)(5) = CByte(Convert.ToInt64(.Value) And &HFFL)
                 N4_CQAddWrite(0, 4, 2, CommsEvent.None, 1)
-                If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) IsNot Nothing Then
+                If N4_Tables(15) IsNot Nothing Then
                     N4_UpdateEMUserIDWarning()
                 End If
             End If
@@ -386,7 +386,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
     End Sub
     Private Sub N4_EMUserIDNUD_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles N4_EMUserIDNUD.ValueChanged
         With N4_EMUserIDNUD
-            If (N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) IsNot Nothing) AndAlso .Enabled Then
+            If (N4_Tables(15) IsNot Nothing) AndAlso .Enabled Then
                 Write_EM_Settings_UserID(Convert.ToUInt32(.Value))
                 If N4_Tables(0) IsNot Nothing Then
                     N4_UpdateEMUserIDWarning()
@@ -436,7 +436,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
         If (N4_Tables(0) IsNot Nothing) AndAlso (Not Logging) AndAlso (Not N4_DataPresent) Then
             N4_SetLoggerClock(pcClock)
         End If
-        If N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) IsNot Nothing Then
+        If N4_Tables(15) IsNot Nothing Then
             N4_SetEMClock(pcClock)
         End If
         CommsQueue_AddCommand(Nothing, CommsEvent.N4_MRT_Status, 1)
@@ -458,7 +458,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
         End With
     End Sub
     Private Sub N4_SetEMClock(ByVal pcclock As Date)
-        With CType(N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED), IList(Of Byte))
+        With CType(N4_Tables(15), IList(Of Byte))
             .Item(48) = CType(pcClock.Second, Byte)                 ' SECOND, 1 byte
             .Item(49) = CType(pcClock.Minute, Byte)                 ' MINUTE, 1 byte
             .Item(50) = CType(pcClock.Hour, Byte)                   ' HOUR, 1 byte
@@ -466,7 +466,7 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
             .Item(52) = CType(pcClock.Month, Byte)                  ' MONTH, 1 byte
             .Item(53) = CType(pcClock.Year Mod 100, Byte)           ' YEAR, 1 byte
             .Item(54) = CType(pcClock.DayOfWeek + 1, Byte)          ' DAY OF WEEK, 1 byte
-            N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 48, 7, CommsEvent.None, 1)
+            N4_CQAddWrite(15, 48, 7, CommsEvent.None, 1)
             N4_EMClockOffset = New TimeSpan(0)
         End With
     End Sub
@@ -487,10 +487,10 @@ Partial Friend Class Form1 : Inherits System.Windows.Forms.Form : Implements IMe
     End Sub
     Private Sub N4_UpdateSetClockButtonAndArrows()
         N4_SetClockButton.Enabled = CBool(((N4_Tables(0) IsNot Nothing) AndAlso (Not Logging) AndAlso (Not N4_DataPresent)) Or
-                                          ((N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) IsNot Nothing)))
+                                          ((N4_Tables(15) IsNot Nothing)))
         ' The logger clock arrow follows the same rule as the set-clock condition.
         N4_SetLoggerClockPictureBox.Visible = CBool((N4_Tables(0) IsNot Nothing) AndAlso (Not Logging) AndAlso (Not N4_DataPresent))
-        N4_SetCellularModuleClockPictureBox.Visible = (N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) IsNot Nothing)
+        N4_SetCellularModuleClockPictureBox.Visible = (N4_Tables(15) IsNot Nothing)
     End Sub
 
 #End Region

@@ -6,7 +6,7 @@ Partial Class Form1
     Private Sub InitializeComponentPart7()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form1))
         Me.CO2GraphPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
-        Me.CO2GraphPictureBox.TabIndex = ALARMLV_COLUMN_PROFILE_AVAILABLE
+        Me.CO2GraphPictureBox.TabIndex = 14
         Me.CO2GraphPictureBox.TabStop = False
         '
         'C4_PressureControlTab
@@ -172,7 +172,7 @@ Partial Class Form1
         Me.C4_Flow1LogLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_Flow1LogLabel.Location = New System.Drawing.Point(0, 0)
         Me.C4_Flow1LogLabel.Name = "C4_Flow1LogLabel"
-        Me.C4_Flow1LogLabel.Size = New System.Drawing.Size(120, ALARMLV_COLUMN_GAP)
+        Me.C4_Flow1LogLabel.Size = New System.Drawing.Size(120, 13)
         Me.C4_Flow1LogLabel.TabIndex = 22
         Me.C4_Flow1LogLabel.Text = PC_LASTLOGGED
         Me.C4_Flow1LogLabel.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -183,7 +183,7 @@ Partial Class Form1
         Me.C4_Flow1ValueLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_Flow1ValueLabel.Location = New System.Drawing.Point(0, 26)
         Me.C4_Flow1ValueLabel.Name = "C4_Flow1ValueLabel"
-        Me.C4_Flow1ValueLabel.Size = New System.Drawing.Size(120, ALARMLV_COLUMN_GAP)
+        Me.C4_Flow1ValueLabel.Size = New System.Drawing.Size(120, 13)
         Me.C4_Flow1ValueLabel.TabIndex = 23
         Me.C4_Flow1ValueLabel.Text = "2600 - 2650 litres/min"
         Me.C4_Flow1ValueLabel.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -192,9 +192,9 @@ Partial Class Form1
         '
         Me.C4_Flow1NameLabel.BackColor = System.Drawing.Color.Violet
         Me.C4_Flow1NameLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.C4_Flow1NameLabel.Location = New System.Drawing.Point(0, ALARMLV_COLUMN_GAP)
+        Me.C4_Flow1NameLabel.Location = New System.Drawing.Point(0, 13)
         Me.C4_Flow1NameLabel.Name = "C4_Flow1NameLabel"
-        Me.C4_Flow1NameLabel.Size = New System.Drawing.Size(120, ALARMLV_COLUMN_GAP)
+        Me.C4_Flow1NameLabel.Size = New System.Drawing.Size(120, 13)
         Me.C4_Flow1NameLabel.TabIndex = 54
         Me.C4_Flow1NameLabel.Text = "Flow"
         Me.C4_Flow1NameLabel.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -217,7 +217,7 @@ Partial Class Form1
         Me.C4_RegulatedFlowLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_RegulatedFlowLabel.Location = New System.Drawing.Point(0, 0)
         Me.C4_RegulatedFlowLabel.Name = "C4_RegulatedFlowLabel"
-        Me.C4_RegulatedFlowLabel.Size = New System.Drawing.Size(120, ALARMLV_COLUMN_GAP)
+        Me.C4_RegulatedFlowLabel.Size = New System.Drawing.Size(120, 13)
         Me.C4_RegulatedFlowLabel.TabIndex = 55
         Me.C4_RegulatedFlowLabel.Text = "Live Regulated"
         Me.C4_RegulatedFlowLabel.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -226,9 +226,9 @@ Partial Class Form1
         '
         Me.C4_Flow2NameLabel.BackColor = System.Drawing.Color.Violet
         Me.C4_Flow2NameLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.C4_Flow2NameLabel.Location = New System.Drawing.Point(0, ALARMLV_COLUMN_GAP)
+        Me.C4_Flow2NameLabel.Location = New System.Drawing.Point(0, 13)
         Me.C4_Flow2NameLabel.Name = "C4_Flow2NameLabel"
-        Me.C4_Flow2NameLabel.Size = New System.Drawing.Size(120, ALARMLV_COLUMN_GAP)
+        Me.C4_Flow2NameLabel.Size = New System.Drawing.Size(120, 13)
         Me.C4_Flow2NameLabel.TabIndex = 57
         Me.C4_Flow2NameLabel.Text = "Flow"
         Me.C4_Flow2NameLabel.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -239,7 +239,7 @@ Partial Class Form1
         Me.C4_Flow2ValueLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_Flow2ValueLabel.Location = New System.Drawing.Point(0, 26)
         Me.C4_Flow2ValueLabel.Name = "C4_Flow2ValueLabel"
-        Me.C4_Flow2ValueLabel.Size = New System.Drawing.Size(120, ALARMLV_COLUMN_GAP)
+        Me.C4_Flow2ValueLabel.Size = New System.Drawing.Size(120, 13)
         Me.C4_Flow2ValueLabel.TabIndex = 56
         Me.C4_Flow2ValueLabel.Text = "2600 litres/min [24]"
         Me.C4_Flow2ValueLabel.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -260,7 +260,7 @@ Partial Class Form1
         'C4_LowPoint2TransmitterPictureBox
         '
         Me.C4_LowPoint2TransmitterPictureBox.Image = CType(resources.GetObject("C4_LowPoint2TransmitterPictureBox.Image"), System.Drawing.Image)
-        Me.C4_LowPoint2TransmitterPictureBox.Location = New System.Drawing.Point(44, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
+        Me.C4_LowPoint2TransmitterPictureBox.Location = New System.Drawing.Point(44, 10)
         Me.C4_LowPoint2TransmitterPictureBox.Name = "C4_LowPoint2TransmitterPictureBox"
         Me.C4_LowPoint2TransmitterPictureBox.Size = New System.Drawing.Size(20, 16)
         Me.C4_LowPoint2TransmitterPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
@@ -283,7 +283,7 @@ Partial Class Form1
         'C4_LowPoint1TransmitterPictureBox
         '
         Me.C4_LowPoint1TransmitterPictureBox.Image = CType(resources.GetObject("C4_LowPoint1TransmitterPictureBox.Image"), System.Drawing.Image)
-        Me.C4_LowPoint1TransmitterPictureBox.Location = New System.Drawing.Point(44, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED)
+        Me.C4_LowPoint1TransmitterPictureBox.Location = New System.Drawing.Point(44, 10)
         Me.C4_LowPoint1TransmitterPictureBox.Name = "C4_LowPoint1TransmitterPictureBox"
         Me.C4_LowPoint1TransmitterPictureBox.Size = New System.Drawing.Size(20, 16)
         Me.C4_LowPoint1TransmitterPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
@@ -335,16 +335,16 @@ Partial Class Form1
         Me.C4_InletProfileXLabel.AutoSize = True
         Me.C4_InletProfileXLabel.Location = New System.Drawing.Point(21, 46)
         Me.C4_InletProfileXLabel.Name = "C4_InletProfileXLabel"
-        Me.C4_InletProfileXLabel.Size = New System.Drawing.Size(39, ALARMLV_COLUMN_GAP)
+        Me.C4_InletProfileXLabel.Size = New System.Drawing.Size(39, 13)
         Me.C4_InletProfileXLabel.TabIndex = 0
         Me.C4_InletProfileXLabel.Text = "Daily 1"
         '
         'C4_InletProfileYLabel
         '
         Me.C4_InletProfileYLabel.AutoSize = True
-        Me.C4_InletProfileYLabel.Location = New System.Drawing.Point(0, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED)
+        Me.C4_InletProfileYLabel.Location = New System.Drawing.Point(0, 12)
         Me.C4_InletProfileYLabel.Name = "C4_InletProfileYLabel"
-        Me.C4_InletProfileYLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_AVAILABLE, ALARMLV_COLUMN_GAP)
+        Me.C4_InletProfileYLabel.Size = New System.Drawing.Size(14, 13)
         Me.C4_InletProfileYLabel.TabIndex = 49
         Me.C4_InletProfileYLabel.Text = "P"
         '
@@ -366,16 +366,16 @@ Partial Class Form1
         Me.C4_OutletProfile2XLabel.AutoSize = True
         Me.C4_OutletProfile2XLabel.Location = New System.Drawing.Point(21, 46)
         Me.C4_OutletProfile2XLabel.Name = "C4_OutletProfile2XLabel"
-        Me.C4_OutletProfile2XLabel.Size = New System.Drawing.Size(39, ALARMLV_COLUMN_GAP)
+        Me.C4_OutletProfile2XLabel.Size = New System.Drawing.Size(39, 13)
         Me.C4_OutletProfile2XLabel.TabIndex = 0
         Me.C4_OutletProfile2XLabel.Text = "Daily 1"
         '
         'C4_OutletProfile2YLabel
         '
         Me.C4_OutletProfile2YLabel.AutoSize = True
-        Me.C4_OutletProfile2YLabel.Location = New System.Drawing.Point(0, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED)
+        Me.C4_OutletProfile2YLabel.Location = New System.Drawing.Point(0, 12)
         Me.C4_OutletProfile2YLabel.Name = "C4_OutletProfile2YLabel"
-        Me.C4_OutletProfile2YLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C4_OutletProfile2YLabel.Size = New System.Drawing.Size(12, 13)
         Me.C4_OutletProfile2YLabel.TabIndex = 49
         Me.C4_OutletProfile2YLabel.Text = "y"
         '
@@ -385,7 +385,7 @@ Partial Class Form1
         Me.C4_BypassValveLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_BypassValveLabel.Location = New System.Drawing.Point(313, 380)
         Me.C4_BypassValveLabel.Name = "C4_BypassValveLabel"
-        Me.C4_BypassValveLabel.Size = New System.Drawing.Size(41, ALARMLV_COLUMN_GAP)
+        Me.C4_BypassValveLabel.Size = New System.Drawing.Size(41, 13)
         Me.C4_BypassValveLabel.TabIndex = 5
         Me.C4_BypassValveLabel.Text = "Bypass"
         Me.C4_BypassValveLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -422,7 +422,7 @@ Partial Class Form1
         Me.C4_InletTargetLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_InletTargetLabel.Location = New System.Drawing.Point(0, 5)
         Me.C4_InletTargetLabel.Name = "C4_InletTargetLabel"
-        Me.C4_InletTargetLabel.Size = New System.Drawing.Size(57, ALARMLV_COLUMN_GAP)
+        Me.C4_InletTargetLabel.Size = New System.Drawing.Size(57, 13)
         Me.C4_InletTargetLabel.TabIndex = 37
         Me.C4_InletTargetLabel.Text = "Sustain:"
         Me.C4_InletTargetLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -432,7 +432,7 @@ Partial Class Form1
         Me.C4_InletThresholdLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_InletThresholdLabel.Location = New System.Drawing.Point(0, 29)
         Me.C4_InletThresholdLabel.Name = "C4_InletThresholdLabel"
-        Me.C4_InletThresholdLabel.Size = New System.Drawing.Size(57, ALARMLV_COLUMN_GAP)
+        Me.C4_InletThresholdLabel.Size = New System.Drawing.Size(57, 13)
         Me.C4_InletThresholdLabel.TabIndex = 41
         Me.C4_InletThresholdLabel.Text = "Threshold:"
         Me.C4_InletThresholdLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -452,7 +452,7 @@ Partial Class Form1
         Me.C4_InletTargetValueLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_InletTargetValueLabel.Location = New System.Drawing.Point(63, 5)
         Me.C4_InletTargetValueLabel.Name = "C4_InletTargetValueLabel"
-        Me.C4_InletTargetValueLabel.Size = New System.Drawing.Size(34, ALARMLV_COLUMN_GAP)
+        Me.C4_InletTargetValueLabel.Size = New System.Drawing.Size(34, 13)
         Me.C4_InletTargetValueLabel.TabIndex = 38
         Me.C4_InletTargetValueLabel.Text = "100.5"
         Me.C4_InletTargetValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -463,7 +463,7 @@ Partial Class Form1
         Me.C4_InletThresholdUnitsLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_InletThresholdUnitsLabel.Location = New System.Drawing.Point(129, 29)
         Me.C4_InletThresholdUnitsLabel.Name = "C4_InletThresholdUnitsLabel"
-        Me.C4_InletThresholdUnitsLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C4_InletThresholdUnitsLabel.Size = New System.Drawing.Size(15, 13)
         Me.C4_InletThresholdUnitsLabel.TabIndex = 43
         Me.C4_InletThresholdUnitsLabel.Text = "m"
         Me.C4_InletThresholdUnitsLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -483,7 +483,7 @@ Partial Class Form1
         Me.C4_InletTargetUnitsLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_InletTargetUnitsLabel.Location = New System.Drawing.Point(129, 5)
         Me.C4_InletTargetUnitsLabel.Name = "C4_InletTargetUnitsLabel"
-        Me.C4_InletTargetUnitsLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C4_InletTargetUnitsLabel.Size = New System.Drawing.Size(15, 13)
         Me.C4_InletTargetUnitsLabel.TabIndex = LIVEINPUTPERSISTTIME
         Me.C4_InletTargetUnitsLabel.Text = "m"
         Me.C4_InletTargetUnitsLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -506,9 +506,9 @@ Partial Class Form1
         'C4_OutletTargetLabel
         '
         Me.C4_OutletTargetLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.C4_OutletTargetLabel.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 5)
+        Me.C4_OutletTargetLabel.Location = New System.Drawing.Point(10, 5)
         Me.C4_OutletTargetLabel.Name = "C4_OutletTargetLabel"
-        Me.C4_OutletTargetLabel.Size = New System.Drawing.Size(47, ALARMLV_COLUMN_GAP)
+        Me.C4_OutletTargetLabel.Size = New System.Drawing.Size(47, 13)
         Me.C4_OutletTargetLabel.TabIndex = 30
         Me.C4_OutletTargetLabel.Text = "Target:"
         Me.C4_OutletTargetLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -518,7 +518,7 @@ Partial Class Form1
         Me.C4_OutletThresholdLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_OutletThresholdLabel.Location = New System.Drawing.Point(0, 29)
         Me.C4_OutletThresholdLabel.Name = "C4_OutletThresholdLabel"
-        Me.C4_OutletThresholdLabel.Size = New System.Drawing.Size(57, ALARMLV_COLUMN_GAP)
+        Me.C4_OutletThresholdLabel.Size = New System.Drawing.Size(57, 13)
         Me.C4_OutletThresholdLabel.TabIndex = 34
         Me.C4_OutletThresholdLabel.Text = "Threshold:"
         Me.C4_OutletThresholdLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -538,7 +538,7 @@ Partial Class Form1
         Me.C4_OutletThresholdUnitsLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_OutletThresholdUnitsLabel.Location = New System.Drawing.Point(129, 29)
         Me.C4_OutletThresholdUnitsLabel.Name = "C4_OutletThresholdUnitsLabel"
-        Me.C4_OutletThresholdUnitsLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C4_OutletThresholdUnitsLabel.Size = New System.Drawing.Size(15, 13)
         Me.C4_OutletThresholdUnitsLabel.TabIndex = COGRAPHHEIGHT
         Me.C4_OutletThresholdUnitsLabel.Text = "m"
         Me.C4_OutletThresholdUnitsLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -549,7 +549,7 @@ Partial Class Form1
         Me.C4_OutletTargetUnitsLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_OutletTargetUnitsLabel.Location = New System.Drawing.Point(129, 5)
         Me.C4_OutletTargetUnitsLabel.Name = "C4_OutletTargetUnitsLabel"
-        Me.C4_OutletTargetUnitsLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C4_OutletTargetUnitsLabel.Size = New System.Drawing.Size(15, 13)
         Me.C4_OutletTargetUnitsLabel.TabIndex = 33
         Me.C4_OutletTargetUnitsLabel.Text = "m"
         Me.C4_OutletTargetUnitsLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -560,7 +560,7 @@ Partial Class Form1
         Me.C4_OutletTargetValueLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_OutletTargetValueLabel.Location = New System.Drawing.Point(63, 5)
         Me.C4_OutletTargetValueLabel.Name = "C4_OutletTargetValueLabel"
-        Me.C4_OutletTargetValueLabel.Size = New System.Drawing.Size(34, ALARMLV_COLUMN_GAP)
+        Me.C4_OutletTargetValueLabel.Size = New System.Drawing.Size(34, 13)
         Me.C4_OutletTargetValueLabel.TabIndex = 31
         Me.C4_OutletTargetValueLabel.Text = "100.5"
         Me.C4_OutletTargetValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -646,7 +646,7 @@ Partial Class Form1
         Me.C4_PumpValueLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_PumpValueLabel.Location = New System.Drawing.Point(90, 5)
         Me.C4_PumpValueLabel.Name = "C4_PumpValueLabel"
-        Me.C4_PumpValueLabel.Size = New System.Drawing.Size(64, ALARMLV_COLUMN_GAP)
+        Me.C4_PumpValueLabel.Size = New System.Drawing.Size(64, 13)
         Me.C4_PumpValueLabel.TabIndex = 37
         Me.C4_PumpValueLabel.Text = "900.0 RPM"
         Me.C4_PumpValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -670,16 +670,16 @@ Partial Class Form1
         Me.C4_OutletProfile1XLabel.AutoSize = True
         Me.C4_OutletProfile1XLabel.Location = New System.Drawing.Point(21, 46)
         Me.C4_OutletProfile1XLabel.Name = "C4_OutletProfile1XLabel"
-        Me.C4_OutletProfile1XLabel.Size = New System.Drawing.Size(39, ALARMLV_COLUMN_GAP)
+        Me.C4_OutletProfile1XLabel.Size = New System.Drawing.Size(39, 13)
         Me.C4_OutletProfile1XLabel.TabIndex = 0
         Me.C4_OutletProfile1XLabel.Text = "Daily 1"
         '
         'C4_OutletProfile1YLabel
         '
         Me.C4_OutletProfile1YLabel.AutoSize = True
-        Me.C4_OutletProfile1YLabel.Location = New System.Drawing.Point(0, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED)
+        Me.C4_OutletProfile1YLabel.Location = New System.Drawing.Point(0, 12)
         Me.C4_OutletProfile1YLabel.Name = "C4_OutletProfile1YLabel"
-        Me.C4_OutletProfile1YLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_AVAILABLE, ALARMLV_COLUMN_GAP)
+        Me.C4_OutletProfile1YLabel.Size = New System.Drawing.Size(14, 13)
         Me.C4_OutletProfile1YLabel.TabIndex = 49
         Me.C4_OutletProfile1YLabel.Text = "P"
         '
@@ -701,9 +701,9 @@ Partial Class Form1
         'C4_FlowTargetLabel
         '
         Me.C4_FlowTargetLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.C4_FlowTargetLabel.Location = New System.Drawing.Point(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 5)
+        Me.C4_FlowTargetLabel.Location = New System.Drawing.Point(10, 5)
         Me.C4_FlowTargetLabel.Name = "C4_FlowTargetLabel"
-        Me.C4_FlowTargetLabel.Size = New System.Drawing.Size(47, ALARMLV_COLUMN_GAP)
+        Me.C4_FlowTargetLabel.Size = New System.Drawing.Size(47, 13)
         Me.C4_FlowTargetLabel.TabIndex = 30
         Me.C4_FlowTargetLabel.Text = "Target:"
         Me.C4_FlowTargetLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -713,7 +713,7 @@ Partial Class Form1
         Me.C4_FlowThresholdLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_FlowThresholdLabel.Location = New System.Drawing.Point(0, 29)
         Me.C4_FlowThresholdLabel.Name = "C4_FlowThresholdLabel"
-        Me.C4_FlowThresholdLabel.Size = New System.Drawing.Size(57, ALARMLV_COLUMN_GAP)
+        Me.C4_FlowThresholdLabel.Size = New System.Drawing.Size(57, 13)
         Me.C4_FlowThresholdLabel.TabIndex = 34
         Me.C4_FlowThresholdLabel.Text = "Threshold:"
         Me.C4_FlowThresholdLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -733,7 +733,7 @@ Partial Class Form1
         Me.C4_FlowThresholdUnitsLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_FlowThresholdUnitsLabel.Location = New System.Drawing.Point(129, 29)
         Me.C4_FlowThresholdUnitsLabel.Name = "C4_FlowThresholdUnitsLabel"
-        Me.C4_FlowThresholdUnitsLabel.Size = New System.Drawing.Size(19, ALARMLV_COLUMN_GAP)
+        Me.C4_FlowThresholdUnitsLabel.Size = New System.Drawing.Size(19, 13)
         Me.C4_FlowThresholdUnitsLabel.TabIndex = COGRAPHHEIGHT
         Me.C4_FlowThresholdUnitsLabel.Text = "l/s"
         Me.C4_FlowThresholdUnitsLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -744,7 +744,7 @@ Partial Class Form1
         Me.C4_FlowTargetUnitsLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_FlowTargetUnitsLabel.Location = New System.Drawing.Point(129, 5)
         Me.C4_FlowTargetUnitsLabel.Name = "C4_FlowTargetUnitsLabel"
-        Me.C4_FlowTargetUnitsLabel.Size = New System.Drawing.Size(19, ALARMLV_COLUMN_GAP)
+        Me.C4_FlowTargetUnitsLabel.Size = New System.Drawing.Size(19, 13)
         Me.C4_FlowTargetUnitsLabel.TabIndex = 33
         Me.C4_FlowTargetUnitsLabel.Text = "l/s"
         Me.C4_FlowTargetUnitsLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -755,7 +755,7 @@ Partial Class Form1
         Me.C4_FlowTargetValueLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_FlowTargetValueLabel.Location = New System.Drawing.Point(63, 5)
         Me.C4_FlowTargetValueLabel.Name = "C4_FlowTargetValueLabel"
-        Me.C4_FlowTargetValueLabel.Size = New System.Drawing.Size(34, ALARMLV_COLUMN_GAP)
+        Me.C4_FlowTargetValueLabel.Size = New System.Drawing.Size(34, 13)
         Me.C4_FlowTargetValueLabel.TabIndex = 31
         Me.C4_FlowTargetValueLabel.Text = "100.5"
         Me.C4_FlowTargetValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -787,7 +787,7 @@ Partial Class Form1
         Me.C4_OutletOffsetLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_OutletOffsetLabel.Location = New System.Drawing.Point(0, 5)
         Me.C4_OutletOffsetLabel.Name = "C4_OutletOffsetLabel"
-        Me.C4_OutletOffsetLabel.Size = New System.Drawing.Size(84, ALARMLV_COLUMN_GAP)
+        Me.C4_OutletOffsetLabel.Size = New System.Drawing.Size(84, 13)
         Me.C4_OutletOffsetLabel.TabIndex = 30
         Me.C4_OutletOffsetLabel.Text = "Tank Fill Offset:"
         Me.C4_OutletOffsetLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -797,7 +797,7 @@ Partial Class Form1
         Me.C4_TimeRemainingLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_TimeRemainingLabel.Location = New System.Drawing.Point(0, 29)
         Me.C4_TimeRemainingLabel.Name = "C4_TimeRemainingLabel"
-        Me.C4_TimeRemainingLabel.Size = New System.Drawing.Size(84, ALARMLV_COLUMN_GAP)
+        Me.C4_TimeRemainingLabel.Size = New System.Drawing.Size(84, 13)
         Me.C4_TimeRemainingLabel.TabIndex = 34
         Me.C4_TimeRemainingLabel.Text = "Time remaining:"
         Me.C4_TimeRemainingLabel.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -808,7 +808,7 @@ Partial Class Form1
         Me.C4_OutletOffsetTimeLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.C4_OutletOffsetTimeLabel.Location = New System.Drawing.Point(90, 29)
         Me.C4_OutletOffsetTimeLabel.Name = "C4_OutletOffsetTimeLabel"
-        Me.C4_OutletOffsetTimeLabel.Size = New System.Drawing.Size(37, ALARMLV_COLUMN_GAP)
+        Me.C4_OutletOffsetTimeLabel.Size = New System.Drawing.Size(37, 13)
         Me.C4_OutletOffsetTimeLabel.TabIndex = COGRAPHHEIGHT
         Me.C4_OutletOffsetTimeLabel.Text = "5 mins"
         Me.C4_OutletOffsetTimeLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -819,7 +819,7 @@ Partial Class Form1
         Me.OutletOffsetValueLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.OutletOffsetValueLabel.Location = New System.Drawing.Point(90, 5)
         Me.OutletOffsetValueLabel.Name = "OutletOffsetValueLabel"
-        Me.OutletOffsetValueLabel.Size = New System.Drawing.Size(68, ALARMLV_COLUMN_GAP)
+        Me.OutletOffsetValueLabel.Size = New System.Drawing.Size(68, 13)
         Me.OutletOffsetValueLabel.TabIndex = 31
         Me.OutletOffsetValueLabel.Text = "100.5 metres"
         Me.OutletOffsetValueLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -874,7 +874,7 @@ Partial Class Form1
         Me.Daily2to1DateTimePicker.CustomFormat = "dd/MM/yyyy HH:mm"
         Me.Daily2to1DateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.Daily2to1DateTimePicker.Location = New System.Drawing.Point(180, 24)
-        Me.Daily2to1DateTimePicker.MaxDate = New Date(2099, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, 31, 0, 0, 0, 0)
+        Me.Daily2to1DateTimePicker.MaxDate = New Date(2099, 12, 31, 0, 0, 0, 0)
         Me.Daily2to1DateTimePicker.MinDate = New Date(2000, 1, 1, 0, 0, 0, 0)
         Me.Daily2to1DateTimePicker.Name = "Daily2to1DateTimePicker"
         Me.Daily2to1DateTimePicker.Size = New System.Drawing.Size(135, 20)
@@ -886,7 +886,7 @@ Partial Class Form1
         Me.Daily1to2DateTimePicker.CustomFormat = "dd/MM/yyyy HH:mm"
         Me.Daily1to2DateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.Daily1to2DateTimePicker.Location = New System.Drawing.Point(180, 0)
-        Me.Daily1to2DateTimePicker.MaxDate = New Date(2099, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, 31, 0, 0, 0, 0)
+        Me.Daily1to2DateTimePicker.MaxDate = New Date(2099, 12, 31, 0, 0, 0, 0)
         Me.Daily1to2DateTimePicker.MinDate = New Date(2000, 1, 1, 0, 0, 0, 0)
         Me.Daily1to2DateTimePicker.Name = "Daily1to2DateTimePicker"
         Me.Daily1to2DateTimePicker.Size = New System.Drawing.Size(135, 20)
@@ -897,7 +897,7 @@ Partial Class Form1
         Me.Daily2to1CheckBox.AutoSize = True
         Me.Daily2to1CheckBox.Location = New System.Drawing.Point(159, 27)
         Me.Daily2to1CheckBox.Name = "Daily2to1CheckBox"
-        Me.Daily2to1CheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.Daily2to1CheckBox.Size = New System.Drawing.Size(15, 14)
         Me.Daily2to1CheckBox.TabIndex = 32
         Me.Daily2to1CheckBox.UseVisualStyleBackColor = True
         '
@@ -906,7 +906,7 @@ Partial Class Form1
         Me.Daily1to2CheckBox.AutoSize = True
         Me.Daily1to2CheckBox.Location = New System.Drawing.Point(159, 3)
         Me.Daily1to2CheckBox.Name = "Daily1to2CheckBox"
-        Me.Daily1to2CheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.Daily1to2CheckBox.Size = New System.Drawing.Size(15, 14)
         Me.Daily1to2CheckBox.TabIndex = 31
         Me.Daily1to2CheckBox.UseVisualStyleBackColor = True
         '
@@ -915,7 +915,7 @@ Partial Class Form1
         Me.Label103.AutoSize = True
         Me.Label103.Location = New System.Drawing.Point(6, 27)
         Me.Label103.Name = "Label103"
-        Me.Label103.Size = New System.Drawing.Size(147, ALARMLV_COLUMN_GAP)
+        Me.Label103.Size = New System.Drawing.Size(147, 13)
         Me.Label103.TabIndex = 30
         Me.Label103.Text = "Switch from Daily 2 to Daily 1:"
         '
@@ -924,7 +924,7 @@ Partial Class Form1
         Me.Label121.AutoSize = True
         Me.Label121.Location = New System.Drawing.Point(6, 3)
         Me.Label121.Name = "Label121"
-        Me.Label121.Size = New System.Drawing.Size(147, ALARMLV_COLUMN_GAP)
+        Me.Label121.Size = New System.Drawing.Size(147, 13)
         Me.Label121.TabIndex = 29
         Me.Label121.Text = "Switch from Daily 1 to Daily 2:"
         '
@@ -943,7 +943,7 @@ Partial Class Form1
         '
         Me.Label112.Location = New System.Drawing.Point(5, 3)
         Me.Label112.Name = "Label112"
-        Me.Label112.Size = New System.Drawing.Size(69, ALARMLV_COLUMN_GAP)
+        Me.Label112.Size = New System.Drawing.Size(69, 13)
         Me.Label112.TabIndex = 22
         Me.Label112.Text = "Headloss:"
         Me.Label112.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -954,7 +954,7 @@ Partial Class Form1
         Me.Label15.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Label15.Location = New System.Drawing.Point(198, 3)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(64, ALARMLV_COLUMN_GAP)
+        Me.Label15.Size = New System.Drawing.Size(64, 13)
     End Sub
 
 End Class

@@ -120,8 +120,8 @@ Partial Friend Class Form1
             Logger_N4_Protocol.N4_CQAddRead(64, LIVEINPUTPERSISTTIME, 1, EventHandlerTypes.CommsEvent.N4_LoggerPowerLive, 1)
             Logger_N4_Protocol.N4_CQAddRead(0, 19, 1, EventHandlerTypes.CommsEvent.N4_LoggerPowerStatus, 1)
         End If
-        If Logger_N4_Protocol.N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED) IsNot Nothing Then
-            Logger_N4_Protocol.N4_CQAddRead(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, 8, EventHandlerTypes.CommsEvent.N4_EMPowerStatus, 1)
+        If Logger_N4_Protocol.N4_Tables(15) IsNot Nothing Then
+            Logger_N4_Protocol.N4_CQAddRead(15, 12, 8, EventHandlerTypes.CommsEvent.N4_EMPowerStatus, 1)
         End If
     End Sub
 
@@ -143,7 +143,7 @@ Partial Friend Class Form1
     End Sub
 
     Private Sub N4_PowerTab_N4_EM()
-        Dim t() As Byte = Logger_N4_Protocol.N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        Dim t() As Byte = Logger_N4_Protocol.N4_Tables(15)
         For i As Integer = 0 To 7
             If N4_PowerTab_EM_AlarmEnableCheckBoxes(i) IsNot Nothing Then
                 Dim bit As Byte = CByte(1 << i)
@@ -185,13 +185,13 @@ Partial Friend Class Form1
     End Sub
 
     Private Sub N4_PowerTab_N4_EMPowerStatus()
-        Dim t() As Byte = Logger_N4_Protocol.N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+        Dim t() As Byte = Logger_N4_Protocol.N4_Tables(15)
         ' The same 0.02 V per count scaling applies here, so a raw 250 shows as 5.00 V.
-        EM_HLC_LiveLabel.Text = FormatNumber(t(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED) * 0.02, 2) & " V"
-        EM_ExtPwr_LiveLabel.Text = FormatNumber(t(ALARMLV_COLUMN_GAP) * 0.02, 2) & " V"
+        EM_HLC_LiveLabel.Text = FormatNumber(t(12) * 0.02, 2) & " V"
+        EM_ExtPwr_LiveLabel.Text = FormatNumber(t(13) * 0.02, 2) & " V"
         ' This value is high byte first in hundredths of a volt, the same layout as the PV battery
         ' threshold.
-        EM_PVBattery_LiveLabel.Text = FormatNumber((CInt(t(ALARMLV_COLUMN_PROFILE_AVAILABLE)) * 256 + t(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)) * 0.01, 2) & " V"
+        EM_PVBattery_LiveLabel.Text = FormatNumber((CInt(t(14)) * 256 + t(15)) * 0.01, 2) & " V"
         For i As Integer = 0 To 7
             If N4_PowerTab_EM_AlarmStatusPictureBoxes(i) IsNot Nothing Then
                 Dim bit As Byte = CByte(1 << i)
@@ -258,8 +258,8 @@ Partial Friend Class Form1
         If EM_ExtPwr_ThresholdNUD.Enabled Then
             ' Volts times 50 must fit a byte, so only 0 to 5.10 V can be stored. Larger values
             ' make CByte throw OverflowException.
-            Logger_N4_Protocol.N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)(16) = CByte(EM_ExtPwr_ThresholdNUD.Value * 50)
-            Logger_N4_Protocol.N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 16, 1, EventHandlerTypes.CommsEvent.None, 1)
+            Logger_N4_Protocol.N4_Tables(15)(16) = CByte(EM_ExtPwr_ThresholdNUD.Value * 50)
+            Logger_N4_Protocol.N4_CQAddWrite(15, 16, 1, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
@@ -268,9 +268,9 @@ Partial Friend Class Form1
             ' Volts times 100 must fit a UShort, so the limit is 655.35 V. For example, 12.34 V
             ' gives 1234, which is stored as high byte 4 and low byte 210.
             Dim i As UShort = CType(EM_PVBattery_ThresholdNUD.Value * 100, UShort)
-            Logger_N4_Protocol.N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)(17) = CType(i >> 8, Byte)
-            Logger_N4_Protocol.N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)(18) = CByte(i And 255)
-            Logger_N4_Protocol.N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 17, 2, EventHandlerTypes.CommsEvent.None, 1)
+            Logger_N4_Protocol.N4_Tables(15)(17) = CType(i >> 8, Byte)
+            Logger_N4_Protocol.N4_Tables(15)(18) = CByte(i And 255)
+            Logger_N4_Protocol.N4_CQAddWrite(15, 17, 2, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
@@ -278,9 +278,9 @@ Partial Friend Class Form1
     Handles EM_ExtPwrLow_AlarmEnableCheckBox.CheckedChanged, EM_PVBatteryLow_AlarmEnableCheckBox.CheckedChanged, EM_ExtPwrNALow_AlarmEnableCheckBox.CheckedChanged, EM_PVBatteryNALow_AlarmEnableCheckBox.CheckedChanged
         If sender.Enabled Then
             Dim bit As Byte = sender.Tag
-            Dim t() As Byte = Logger_N4_Protocol.N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+            Dim t() As Byte = Logger_N4_Protocol.N4_Tables(15)
             t(20) = (t(20) And Not bit) Or IIf(sender.Checked, bit, 0)
-            Logger_N4_Protocol.N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 20, 1, EventHandlerTypes.CommsEvent.N4_EMPowerStatus, 1)
+            Logger_N4_Protocol.N4_CQAddWrite(15, 20, 1, EventHandlerTypes.CommsEvent.N4_EMPowerStatus, 1)
         End If
 
     End Sub
@@ -289,10 +289,10 @@ Partial Friend Class Form1
     Handles EM_ExtPwrLow_ClearButton.Click, EM_PVBatteryLow_ClearButton.Click, EM_ExtPwrNALow_ClearButton.Click, EM_PVBatteryNALow_ClearButton.Click
         If sender.Enabled Then
             Dim bit As Byte = sender.Tag
-            Dim t() As Byte = Logger_N4_Protocol.N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+            Dim t() As Byte = Logger_N4_Protocol.N4_Tables(15)
             DiscardReadInFlight = True
             t(19) = t(19) And Not bit
-            Logger_N4_Protocol.N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 19, 1, EventHandlerTypes.CommsEvent.N4_EMPowerStatus, 3)
+            Logger_N4_Protocol.N4_CQAddWrite(15, 19, 1, EventHandlerTypes.CommsEvent.N4_EMPowerStatus, 3)
         End If
     End Sub
 
@@ -300,19 +300,19 @@ Partial Friend Class Form1
     Handles EM_ExtPwrLow_DialOnAlarmCheckBox.CheckedChanged, EM_PVBatteryLow_DialOnAlarmCheckBox.CheckedChanged, EM_ExtPwrNALow_DialOnAlarmCheckBox.CheckedChanged, EM_PVBatteryNALow_DialOnAlarmCheckBox.CheckedChanged
         If sender.Enabled Then
             Dim bit As Byte = sender.Tag
-            Dim t() As Byte = Logger_N4_Protocol.N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+            Dim t() As Byte = Logger_N4_Protocol.N4_Tables(15)
             t(21) = CType((t(21) And Not bit) Or IIf(sender.Checked, bit, 0), Byte)
-            Logger_N4_Protocol.N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 21, 1, EventHandlerTypes.CommsEvent.None, 1)
+            Logger_N4_Protocol.N4_CQAddWrite(15, 21, 1, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 
     Private Sub N4_ValvePowerCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles N4_ValvePowerCheckBox.CheckedChanged
         If N4_ValvePowerCheckBox.Enabled Then
-            Dim t As Byte() = Logger_N4_Protocol.N4_Tables(ALARMLV_COLUMN_REPEATDATASEND_ENABLED)
+            Dim t As Byte() = Logger_N4_Protocol.N4_Tables(15)
             ' &HF7 clears only bit 3, which has the value 8. The remaining valve and module bits
             ' are written back as cached.
             t(66) = CType((t(66) And &HF7) Or IIf(N4_ValvePowerCheckBox.Checked, CByte(8), 0), Byte)
-            Logger_N4_Protocol.N4_CQAddWrite(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, 66, 1, EventHandlerTypes.CommsEvent.None, 1)
+            Logger_N4_Protocol.N4_CQAddWrite(15, 66, 1, EventHandlerTypes.CommsEvent.None, 1)
         End If
     End Sub
 

@@ -9,15 +9,15 @@ Partial Class Form1
     Private Sub InitializeComponentPart12()
         'DF_High_ThresholdUnitLabel
         '
-        Me.DF_High_ThresholdUnitLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.DF_High_ThresholdUnitLabel.Size = New System.Drawing.Size(12, 13)
         Me.DF_High_ThresholdUnitLabel.TabIndex = 279
         Me.DF_High_ThresholdUnitLabel.Text = "x"
         '
         'Label299
         '
-        Me.Label299.Location = New System.Drawing.Point(25, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label299.Location = New System.Drawing.Point(25, 11)
         Me.Label299.Name = "Label299"
-        Me.Label299.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label299.Size = New System.Drawing.Size(77, 13)
         Me.Label299.TabIndex = 275
         Me.Label299.Text = "Range:"
         Me.Label299.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -52,7 +52,7 @@ Partial Class Form1
         Me.Label300.AutoSize = True
         Me.Label300.Location = New System.Drawing.Point(214, 105)
         Me.Label300.Name = "Label300"
-        Me.Label300.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, ALARMLV_COLUMN_GAP)
+        Me.Label300.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
         Me.Label300.TabIndex = 235
         Me.Label300.Text = "Enable"
         Me.Label300.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -62,7 +62,7 @@ Partial Class Form1
         Me.DF_Low_AlarmTimeLabel.AutoSize = True
         Me.DF_Low_AlarmTimeLabel.Location = New System.Drawing.Point(437, 209)
         Me.DF_Low_AlarmTimeLabel.Name = "DF_Low_AlarmTimeLabel"
-        Me.DF_Low_AlarmTimeLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.DF_Low_AlarmTimeLabel.Size = New System.Drawing.Size(12, 13)
         Me.DF_Low_AlarmTimeLabel.TabIndex = 274
         Me.DF_Low_AlarmTimeLabel.Text = "x"
         '
@@ -89,7 +89,7 @@ Partial Class Form1
         Me.Label308.AutoSize = True
         Me.Label308.Location = New System.Drawing.Point(94, 105)
         Me.Label308.Name = "Label308"
-        Me.Label308.Size = New System.Drawing.Size(54, ALARMLV_COLUMN_GAP)
+        Me.Label308.Size = New System.Drawing.Size(54, 13)
         Me.Label308.TabIndex = 236
         Me.Label308.Text = LV_THRESHOLD
         '
@@ -98,7 +98,7 @@ Partial Class Form1
         Me.DF_NALow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.DF_NALow_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 257)
         Me.DF_NALow_AlarmStatusPictureBox.Name = "DF_NALow_AlarmStatusPictureBox"
-        Me.DF_NALow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.DF_NALow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.DF_NALow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.DF_NALow_AlarmStatusPictureBox.TabIndex = 272
         Me.DF_NALow_AlarmStatusPictureBox.TabStop = False
@@ -118,7 +118,7 @@ Partial Class Form1
         Me.DF_NALow_DialOnAlarmCheckBox.AutoSize = True
         Me.DF_NALow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 257)
         Me.DF_NALow_DialOnAlarmCheckBox.Name = "DF_NALow_DialOnAlarmCheckBox"
-        Me.DF_NALow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.DF_NALow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.DF_NALow_DialOnAlarmCheckBox.TabIndex = 271
         Me.DF_NALow_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -137,7 +137,7 @@ Partial Class Form1
         Me.DF_NALow_AlarmEnableCheckBox.AutoSize = True
         Me.DF_NALow_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 257)
         Me.DF_NALow_AlarmEnableCheckBox.Name = "DF_NALow_AlarmEnableCheckBox"
-        Me.DF_NALow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.DF_NALow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.DF_NALow_AlarmEnableCheckBox.TabIndex = 270
         Me.DF_NALow_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -146,7 +146,7 @@ Partial Class Form1
         Me.Label311.AutoSize = True
         Me.Label311.Location = New System.Drawing.Point(328, 105)
         Me.Label311.Name = "Label311"
-        Me.Label311.Size = New System.Drawing.Size(31, ALARMLV_COLUMN_GAP)
+        Me.Label311.Size = New System.Drawing.Size(31, 13)
         Me.Label311.TabIndex = 238
         Me.Label311.Text = "Clear"
         '
@@ -164,7 +164,7 @@ Partial Class Form1
         Me.DF_CurLow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.DF_CurLow_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 233)
         Me.DF_CurLow_AlarmStatusPictureBox.Name = "DF_CurLow_AlarmStatusPictureBox"
-        Me.DF_CurLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.DF_CurLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.DF_CurLow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.DF_CurLow_AlarmStatusPictureBox.TabIndex = 268
         Me.DF_CurLow_AlarmStatusPictureBox.TabStop = False
@@ -174,7 +174,7 @@ Partial Class Form1
         Me.DF_LiveLabel.AutoSize = True
         Me.DF_LiveLabel.Location = New System.Drawing.Point(108, 63)
         Me.DF_LiveLabel.Name = "DF_LiveLabel"
-        Me.DF_LiveLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.DF_LiveLabel.Size = New System.Drawing.Size(12, 13)
         Me.DF_LiveLabel.TabIndex = 240
         Me.DF_LiveLabel.Text = "x"
         '
@@ -183,7 +183,7 @@ Partial Class Form1
         Me.DF_CurLow_DialOnAlarmCheckBox.AutoSize = True
         Me.DF_CurLow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 233)
         Me.DF_CurLow_DialOnAlarmCheckBox.Name = "DF_CurLow_DialOnAlarmCheckBox"
-        Me.DF_CurLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.DF_CurLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.DF_CurLow_DialOnAlarmCheckBox.TabIndex = 267
         Me.DF_CurLow_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -192,7 +192,7 @@ Partial Class Form1
         Me.DF_High_AlarmEnableCheckBox.AutoSize = True
         Me.DF_High_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 135)
         Me.DF_High_AlarmEnableCheckBox.Name = "DF_High_AlarmEnableCheckBox"
-        Me.DF_High_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.DF_High_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.DF_High_AlarmEnableCheckBox.TabIndex = 241
         Me.DF_High_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -201,7 +201,7 @@ Partial Class Form1
         Me.DF_CurLow_AlarmEnableCheckBox.AutoSize = True
         Me.DF_CurLow_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 233)
         Me.DF_CurLow_AlarmEnableCheckBox.Name = "DF_CurLow_AlarmEnableCheckBox"
-        Me.DF_CurLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.DF_CurLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.DF_CurLow_AlarmEnableCheckBox.TabIndex = 266
         Me.DF_CurLow_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -210,7 +210,7 @@ Partial Class Form1
         Me.DF_High_DialOnAlarmCheckBox.AutoSize = True
         Me.DF_High_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 135)
         Me.DF_High_DialOnAlarmCheckBox.Name = "DF_High_DialOnAlarmCheckBox"
-        Me.DF_High_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.DF_High_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.DF_High_DialOnAlarmCheckBox.TabIndex = 242
         Me.DF_High_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -228,7 +228,7 @@ Partial Class Form1
         Me.DF_High_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.DF_High_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 135)
         Me.DF_High_AlarmStatusPictureBox.Name = "DF_High_AlarmStatusPictureBox"
-        Me.DF_High_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.DF_High_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.DF_High_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.DF_High_AlarmStatusPictureBox.TabIndex = 243
         Me.DF_High_AlarmStatusPictureBox.TabStop = False
@@ -238,7 +238,7 @@ Partial Class Form1
         Me.DF_Low_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.DF_Low_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 209)
         Me.DF_Low_AlarmStatusPictureBox.Name = "DF_Low_AlarmStatusPictureBox"
-        Me.DF_Low_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.DF_Low_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.DF_Low_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.DF_Low_AlarmStatusPictureBox.TabIndex = 264
         Me.DF_Low_AlarmStatusPictureBox.TabStop = False
@@ -257,7 +257,7 @@ Partial Class Form1
         Me.DF_Low_DialOnAlarmCheckBox.AutoSize = True
         Me.DF_Low_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 209)
         Me.DF_Low_DialOnAlarmCheckBox.Name = "DF_Low_DialOnAlarmCheckBox"
-        Me.DF_Low_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.DF_Low_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.DF_Low_DialOnAlarmCheckBox.TabIndex = 263
         Me.DF_Low_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -266,7 +266,7 @@ Partial Class Form1
         Me.DF_CurHigh_AlarmEnableCheckBox.AutoSize = True
         Me.DF_CurHigh_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 159)
         Me.DF_CurHigh_AlarmEnableCheckBox.Name = "DF_CurHigh_AlarmEnableCheckBox"
-        Me.DF_CurHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.DF_CurHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.DF_CurHigh_AlarmEnableCheckBox.TabIndex = 245
         Me.DF_CurHigh_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -275,7 +275,7 @@ Partial Class Form1
         Me.DF_Low_AlarmEnableCheckBox.AutoSize = True
         Me.DF_Low_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 209)
         Me.DF_Low_AlarmEnableCheckBox.Name = "DF_Low_AlarmEnableCheckBox"
-        Me.DF_Low_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.DF_Low_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.DF_Low_AlarmEnableCheckBox.TabIndex = 262
         Me.DF_Low_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -284,7 +284,7 @@ Partial Class Form1
         Me.DF_CurHigh_DialOnAlarmCheckBox.AutoSize = True
         Me.DF_CurHigh_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 159)
         Me.DF_CurHigh_DialOnAlarmCheckBox.Name = "DF_CurHigh_DialOnAlarmCheckBox"
-        Me.DF_CurHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.DF_CurHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.DF_CurHigh_DialOnAlarmCheckBox.TabIndex = 246
         Me.DF_CurHigh_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -302,7 +302,7 @@ Partial Class Form1
         Me.DF_CurHigh_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.DF_CurHigh_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 159)
         Me.DF_CurHigh_AlarmStatusPictureBox.Name = "DF_CurHigh_AlarmStatusPictureBox"
-        Me.DF_CurHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.DF_CurHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.DF_CurHigh_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.DF_CurHigh_AlarmStatusPictureBox.TabIndex = 247
         Me.DF_CurHigh_AlarmStatusPictureBox.TabStop = False
@@ -312,7 +312,7 @@ Partial Class Form1
         Me.DF_NAHigh_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.DF_NAHigh_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 183)
         Me.DF_NAHigh_AlarmStatusPictureBox.Name = "DF_NAHigh_AlarmStatusPictureBox"
-        Me.DF_NAHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.DF_NAHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.DF_NAHigh_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.DF_NAHigh_AlarmStatusPictureBox.TabIndex = 260
         Me.DF_NAHigh_AlarmStatusPictureBox.TabStop = False
@@ -331,7 +331,7 @@ Partial Class Form1
         Me.DF_NAHigh_DialOnAlarmCheckBox.AutoSize = True
         Me.DF_NAHigh_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 183)
         Me.DF_NAHigh_DialOnAlarmCheckBox.Name = "DF_NAHigh_DialOnAlarmCheckBox"
-        Me.DF_NAHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.DF_NAHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.DF_NAHigh_DialOnAlarmCheckBox.TabIndex = 259
         Me.DF_NAHigh_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -349,7 +349,7 @@ Partial Class Form1
         Me.DF_NAHigh_AlarmEnableCheckBox.AutoSize = True
         Me.DF_NAHigh_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 183)
         Me.DF_NAHigh_AlarmEnableCheckBox.Name = "DF_NAHigh_AlarmEnableCheckBox"
-        Me.DF_NAHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.DF_NAHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.DF_NAHigh_AlarmEnableCheckBox.TabIndex = 258
         Me.DF_NAHigh_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -358,7 +358,7 @@ Partial Class Form1
         Me.Label313.AutoSize = True
         Me.Label313.Location = New System.Drawing.Point(451, 105)
         Me.Label313.Name = "Label313"
-        Me.Label313.Size = New System.Drawing.Size(59, ALARMLV_COLUMN_GAP)
+        Me.Label313.Size = New System.Drawing.Size(59, 13)
         Me.Label313.TabIndex = 250
         Me.Label313.Text = "Alarm Time"
         '
@@ -377,7 +377,7 @@ Partial Class Form1
         Me.DF_High_AlarmTimeLabel.AutoSize = True
         Me.DF_High_AlarmTimeLabel.Location = New System.Drawing.Point(437, 135)
         Me.DF_High_AlarmTimeLabel.Name = "DF_High_AlarmTimeLabel"
-        Me.DF_High_AlarmTimeLabel.Size = New System.Drawing.Size(83, ALARMLV_COLUMN_GAP)
+        Me.DF_High_AlarmTimeLabel.Size = New System.Drawing.Size(83, 13)
         Me.DF_High_AlarmTimeLabel.TabIndex = 251
         Me.DF_High_AlarmTimeLabel.Text = "22/12/24 20:33"
         '
@@ -496,7 +496,7 @@ Partial Class Form1
         Me.C1_StoredPointsLabel.AutoSize = True
         Me.C1_StoredPointsLabel.Location = New System.Drawing.Point(328, 37)
         Me.C1_StoredPointsLabel.Name = "C1_StoredPointsLabel"
-        Me.C1_StoredPointsLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C1_StoredPointsLabel.Size = New System.Drawing.Size(12, 13)
         Me.C1_StoredPointsLabel.TabIndex = 395
         Me.C1_StoredPointsLabel.Text = "x"
         '
@@ -504,16 +504,16 @@ Partial Class Form1
         '
         Me.Label256.Location = New System.Drawing.Point(245, 37)
         Me.Label256.Name = "Label256"
-        Me.Label256.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label256.Size = New System.Drawing.Size(77, 13)
         Me.Label256.TabIndex = 394
         Me.Label256.Text = "Stored points:"
         Me.Label256.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Label244
         '
-        Me.Label244.Location = New System.Drawing.Point(245, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label244.Location = New System.Drawing.Point(245, 11)
         Me.Label244.Name = "Label244"
-        Me.Label244.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label244.Size = New System.Drawing.Size(77, 13)
         Me.Label244.TabIndex = 393
         Me.Label244.Text = "Rate:"
         Me.Label244.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -522,16 +522,16 @@ Partial Class Form1
         '
         Me.Label245.Location = New System.Drawing.Point(25, 63)
         Me.Label245.Name = "Label245"
-        Me.Label245.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label245.Size = New System.Drawing.Size(77, 13)
         Me.Label245.TabIndex = 392
         Me.Label245.Text = "Live:"
         Me.Label245.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Label246
         '
-        Me.Label246.Location = New System.Drawing.Point(25, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label246.Location = New System.Drawing.Point(25, 11)
         Me.Label246.Name = "Label246"
-        Me.Label246.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label246.Size = New System.Drawing.Size(77, 13)
         Me.Label246.TabIndex = 388
         Me.Label246.Text = "1 pulse ="
         Me.Label246.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -566,7 +566,7 @@ Partial Class Form1
         Me.C1_LiveLabel.AutoSize = True
         Me.C1_LiveLabel.Location = New System.Drawing.Point(108, 63)
         Me.C1_LiveLabel.Name = "C1_LiveLabel"
-        Me.C1_LiveLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C1_LiveLabel.Size = New System.Drawing.Size(12, 13)
         Me.C1_LiveLabel.TabIndex = 387
         Me.C1_LiveLabel.Text = "x"
         '
@@ -575,7 +575,7 @@ Partial Class Form1
         Me.C1_Low_ThresholdUnitLabel.AutoSize = True
         Me.C1_Low_ThresholdUnitLabel.Location = New System.Drawing.Point(130, 209)
         Me.C1_Low_ThresholdUnitLabel.Name = "C1_Low_ThresholdUnitLabel"
-        Me.C1_Low_ThresholdUnitLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C1_Low_ThresholdUnitLabel.Size = New System.Drawing.Size(12, 13)
         Me.C1_Low_ThresholdUnitLabel.TabIndex = 386
         Me.C1_Low_ThresholdUnitLabel.Text = "x"
         '
@@ -584,7 +584,7 @@ Partial Class Form1
         Me.C1_High_ThresholdUnitLabel.AutoSize = True
         Me.C1_High_ThresholdUnitLabel.Location = New System.Drawing.Point(129, 135)
         Me.C1_High_ThresholdUnitLabel.Name = "C1_High_ThresholdUnitLabel"
-        Me.C1_High_ThresholdUnitLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C1_High_ThresholdUnitLabel.Size = New System.Drawing.Size(12, 13)
         Me.C1_High_ThresholdUnitLabel.TabIndex = 385
         Me.C1_High_ThresholdUnitLabel.Text = "x"
         '
@@ -593,7 +593,7 @@ Partial Class Form1
         Me.Label218.AutoSize = True
         Me.Label218.Location = New System.Drawing.Point(214, 105)
         Me.Label218.Name = "Label218"
-        Me.Label218.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, ALARMLV_COLUMN_GAP)
+        Me.Label218.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
         Me.Label218.TabIndex = 344
         Me.Label218.Text = "Enable"
         Me.Label218.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -603,7 +603,7 @@ Partial Class Form1
         Me.C1_Low_AlarmTimeLabel.AutoSize = True
         Me.C1_Low_AlarmTimeLabel.Location = New System.Drawing.Point(437, 209)
         Me.C1_Low_AlarmTimeLabel.Name = "C1_Low_AlarmTimeLabel"
-        Me.C1_Low_AlarmTimeLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C1_Low_AlarmTimeLabel.Size = New System.Drawing.Size(12, 13)
         Me.C1_Low_AlarmTimeLabel.TabIndex = 384
         Me.C1_Low_AlarmTimeLabel.Text = "x"
         '
@@ -630,7 +630,7 @@ Partial Class Form1
         Me.Label227.AutoSize = True
         Me.Label227.Location = New System.Drawing.Point(94, 105)
         Me.Label227.Name = "Label227"
-        Me.Label227.Size = New System.Drawing.Size(54, ALARMLV_COLUMN_GAP)
+        Me.Label227.Size = New System.Drawing.Size(54, 13)
         Me.Label227.TabIndex = 345
         Me.Label227.Text = LV_THRESHOLD
         '
@@ -639,7 +639,7 @@ Partial Class Form1
         Me.C1_NALow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.C1_NALow_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 257)
         Me.C1_NALow_AlarmStatusPictureBox.Name = "C1_NALow_AlarmStatusPictureBox"
-        Me.C1_NALow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.C1_NALow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.C1_NALow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.C1_NALow_AlarmStatusPictureBox.TabIndex = 382
         Me.C1_NALow_AlarmStatusPictureBox.TabStop = False
@@ -659,7 +659,7 @@ Partial Class Form1
         Me.C1_NALow_DialOnAlarmCheckBox.AutoSize = True
         Me.C1_NALow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 257)
         Me.C1_NALow_DialOnAlarmCheckBox.Name = "C1_NALow_DialOnAlarmCheckBox"
-        Me.C1_NALow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.C1_NALow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.C1_NALow_DialOnAlarmCheckBox.TabIndex = 381
         Me.C1_NALow_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -678,7 +678,7 @@ Partial Class Form1
         Me.C1_NALow_AlarmEnableCheckBox.AutoSize = True
         Me.C1_NALow_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 257)
         Me.C1_NALow_AlarmEnableCheckBox.Name = "C1_NALow_AlarmEnableCheckBox"
-        Me.C1_NALow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.C1_NALow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.C1_NALow_AlarmEnableCheckBox.TabIndex = 380
         Me.C1_NALow_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -687,7 +687,7 @@ Partial Class Form1
         Me.Label230.AutoSize = True
         Me.Label230.Location = New System.Drawing.Point(328, 105)
         Me.Label230.Name = "Label230"
-        Me.Label230.Size = New System.Drawing.Size(31, ALARMLV_COLUMN_GAP)
+        Me.Label230.Size = New System.Drawing.Size(31, 13)
         Me.Label230.TabIndex = 347
         Me.Label230.Text = "Clear"
         '
@@ -705,7 +705,7 @@ Partial Class Form1
         Me.C1_CurLow_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.C1_CurLow_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 233)
         Me.C1_CurLow_AlarmStatusPictureBox.Name = "C1_CurLow_AlarmStatusPictureBox"
-        Me.C1_CurLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.C1_CurLow_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.C1_CurLow_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.C1_CurLow_AlarmStatusPictureBox.TabIndex = 378
         Me.C1_CurLow_AlarmStatusPictureBox.TabStop = False
@@ -715,7 +715,7 @@ Partial Class Form1
         Me.C1_CurLow_DialOnAlarmCheckBox.AutoSize = True
         Me.C1_CurLow_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 233)
         Me.C1_CurLow_DialOnAlarmCheckBox.Name = "C1_CurLow_DialOnAlarmCheckBox"
-        Me.C1_CurLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.C1_CurLow_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.C1_CurLow_DialOnAlarmCheckBox.TabIndex = 377
         Me.C1_CurLow_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -724,7 +724,7 @@ Partial Class Form1
         Me.C1_High_AlarmEnableCheckBox.AutoSize = True
         Me.C1_High_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 135)
         Me.C1_High_AlarmEnableCheckBox.Name = "C1_High_AlarmEnableCheckBox"
-        Me.C1_High_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.C1_High_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.C1_High_AlarmEnableCheckBox.TabIndex = 351
         Me.C1_High_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -733,7 +733,7 @@ Partial Class Form1
         Me.C1_CurLow_AlarmEnableCheckBox.AutoSize = True
         Me.C1_CurLow_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 233)
         Me.C1_CurLow_AlarmEnableCheckBox.Name = "C1_CurLow_AlarmEnableCheckBox"
-        Me.C1_CurLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.C1_CurLow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.C1_CurLow_AlarmEnableCheckBox.TabIndex = 376
         Me.C1_CurLow_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -742,7 +742,7 @@ Partial Class Form1
         Me.C1_High_DialOnAlarmCheckBox.AutoSize = True
         Me.C1_High_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 135)
         Me.C1_High_DialOnAlarmCheckBox.Name = "C1_High_DialOnAlarmCheckBox"
-        Me.C1_High_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.C1_High_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.C1_High_DialOnAlarmCheckBox.TabIndex = 352
         Me.C1_High_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -760,7 +760,7 @@ Partial Class Form1
         Me.C1_High_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.C1_High_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 135)
         Me.C1_High_AlarmStatusPictureBox.Name = "C1_High_AlarmStatusPictureBox"
-        Me.C1_High_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.C1_High_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.C1_High_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.C1_High_AlarmStatusPictureBox.TabIndex = 353
         Me.C1_High_AlarmStatusPictureBox.TabStop = False
@@ -770,7 +770,7 @@ Partial Class Form1
         Me.C1_Low_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.C1_Low_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 209)
         Me.C1_Low_AlarmStatusPictureBox.Name = "C1_Low_AlarmStatusPictureBox"
-        Me.C1_Low_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.C1_Low_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.C1_Low_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.C1_Low_AlarmStatusPictureBox.TabIndex = 374
         Me.C1_Low_AlarmStatusPictureBox.TabStop = False
@@ -789,7 +789,7 @@ Partial Class Form1
         Me.C1_Low_DialOnAlarmCheckBox.AutoSize = True
         Me.C1_Low_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 209)
         Me.C1_Low_DialOnAlarmCheckBox.Name = "C1_Low_DialOnAlarmCheckBox"
-        Me.C1_Low_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.C1_Low_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.C1_Low_DialOnAlarmCheckBox.TabIndex = 373
         Me.C1_Low_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -798,7 +798,7 @@ Partial Class Form1
         Me.C1_CurHigh_AlarmEnableCheckBox.AutoSize = True
         Me.C1_CurHigh_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 159)
         Me.C1_CurHigh_AlarmEnableCheckBox.Name = "C1_CurHigh_AlarmEnableCheckBox"
-        Me.C1_CurHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.C1_CurHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.C1_CurHigh_AlarmEnableCheckBox.TabIndex = 355
         Me.C1_CurHigh_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -807,7 +807,7 @@ Partial Class Form1
         Me.C1_Low_AlarmEnableCheckBox.AutoSize = True
         Me.C1_Low_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 209)
         Me.C1_Low_AlarmEnableCheckBox.Name = "C1_Low_AlarmEnableCheckBox"
-        Me.C1_Low_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.C1_Low_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.C1_Low_AlarmEnableCheckBox.TabIndex = 372
         Me.C1_Low_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -816,7 +816,7 @@ Partial Class Form1
         Me.C1_CurHigh_DialOnAlarmCheckBox.AutoSize = True
         Me.C1_CurHigh_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 159)
         Me.C1_CurHigh_DialOnAlarmCheckBox.Name = "C1_CurHigh_DialOnAlarmCheckBox"
-        Me.C1_CurHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.C1_CurHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.C1_CurHigh_DialOnAlarmCheckBox.TabIndex = 356
         Me.C1_CurHigh_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -834,7 +834,7 @@ Partial Class Form1
         Me.C1_CurHigh_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.C1_CurHigh_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 159)
         Me.C1_CurHigh_AlarmStatusPictureBox.Name = "C1_CurHigh_AlarmStatusPictureBox"
-        Me.C1_CurHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.C1_CurHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.C1_CurHigh_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.C1_CurHigh_AlarmStatusPictureBox.TabIndex = 357
         Me.C1_CurHigh_AlarmStatusPictureBox.TabStop = False
@@ -844,7 +844,7 @@ Partial Class Form1
         Me.C1_NAHigh_AlarmStatusPictureBox.Image = My.Resources.Resources.Indicator_Transparent
         Me.C1_NAHigh_AlarmStatusPictureBox.Location = New System.Drawing.Point(282, 183)
         Me.C1_NAHigh_AlarmStatusPictureBox.Name = "C1_NAHigh_AlarmStatusPictureBox"
-        Me.C1_NAHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_GAP, ALARMLV_COLUMN_GAP)
+        Me.C1_NAHigh_AlarmStatusPictureBox.Size = New System.Drawing.Size(13, 13)
         Me.C1_NAHigh_AlarmStatusPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.C1_NAHigh_AlarmStatusPictureBox.TabIndex = 370
         Me.C1_NAHigh_AlarmStatusPictureBox.TabStop = False
@@ -863,7 +863,7 @@ Partial Class Form1
         Me.C1_NAHigh_DialOnAlarmCheckBox.AutoSize = True
         Me.C1_NAHigh_DialOnAlarmCheckBox.Location = New System.Drawing.Point(394, 183)
         Me.C1_NAHigh_DialOnAlarmCheckBox.Name = "C1_NAHigh_DialOnAlarmCheckBox"
-        Me.C1_NAHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.C1_NAHigh_DialOnAlarmCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.C1_NAHigh_DialOnAlarmCheckBox.TabIndex = 369
         Me.C1_NAHigh_DialOnAlarmCheckBox.UseVisualStyleBackColor = True
         '
@@ -881,7 +881,7 @@ Partial Class Form1
         Me.C1_NAHigh_AlarmEnableCheckBox.AutoSize = True
         Me.C1_NAHigh_AlarmEnableCheckBox.Location = New System.Drawing.Point(226, 183)
         Me.C1_NAHigh_AlarmEnableCheckBox.Name = "C1_NAHigh_AlarmEnableCheckBox"
-        Me.C1_NAHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(ALARMLV_COLUMN_REPEATDATASEND_ENABLED, ALARMLV_COLUMN_PROFILE_AVAILABLE)
+        Me.C1_NAHigh_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
         Me.C1_NAHigh_AlarmEnableCheckBox.TabIndex = 368
         Me.C1_NAHigh_AlarmEnableCheckBox.UseVisualStyleBackColor = True
         '
@@ -890,7 +890,7 @@ Partial Class Form1
         Me.Label233.AutoSize = True
         Me.Label233.Location = New System.Drawing.Point(451, 105)
         Me.Label233.Name = "Label233"
-        Me.Label233.Size = New System.Drawing.Size(59, ALARMLV_COLUMN_GAP)
+        Me.Label233.Size = New System.Drawing.Size(59, 13)
         Me.Label233.TabIndex = 360
         Me.Label233.Text = "Alarm Time"
         '
@@ -909,7 +909,7 @@ Partial Class Form1
         Me.C1_High_AlarmTimeLabel.AutoSize = True
         Me.C1_High_AlarmTimeLabel.Location = New System.Drawing.Point(437, 135)
         Me.C1_High_AlarmTimeLabel.Name = "C1_High_AlarmTimeLabel"
-        Me.C1_High_AlarmTimeLabel.Size = New System.Drawing.Size(83, ALARMLV_COLUMN_GAP)
+        Me.C1_High_AlarmTimeLabel.Size = New System.Drawing.Size(83, 13)
         Me.C1_High_AlarmTimeLabel.TabIndex = 361
         Me.C1_High_AlarmTimeLabel.Text = "22/12/24 20:33"
         '
@@ -1029,7 +1029,7 @@ Partial Class Form1
         Me.C2_StoredPointsLabel.AutoSize = True
         Me.C2_StoredPointsLabel.Location = New System.Drawing.Point(328, 37)
         Me.C2_StoredPointsLabel.Name = "C2_StoredPointsLabel"
-        Me.C2_StoredPointsLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C2_StoredPointsLabel.Size = New System.Drawing.Size(12, 13)
         Me.C2_StoredPointsLabel.TabIndex = 437
         Me.C2_StoredPointsLabel.Text = "x"
         '
@@ -1037,16 +1037,16 @@ Partial Class Form1
         '
         Me.Label258.Location = New System.Drawing.Point(245, 37)
         Me.Label258.Name = "Label258"
-        Me.Label258.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label258.Size = New System.Drawing.Size(77, 13)
         Me.Label258.TabIndex = 436
         Me.Label258.Text = "Stored points:"
         Me.Label258.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Label248
         '
-        Me.Label248.Location = New System.Drawing.Point(245, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label248.Location = New System.Drawing.Point(245, 11)
         Me.Label248.Name = "Label248"
-        Me.Label248.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label248.Size = New System.Drawing.Size(77, 13)
         Me.Label248.TabIndex = 435
         Me.Label248.Text = "Rate:"
         Me.Label248.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1055,16 +1055,16 @@ Partial Class Form1
         '
         Me.Label249.Location = New System.Drawing.Point(25, 63)
         Me.Label249.Name = "Label249"
-        Me.Label249.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label249.Size = New System.Drawing.Size(77, 13)
         Me.Label249.TabIndex = 434
         Me.Label249.Text = "Live:"
         Me.Label249.TextAlign = System.Drawing.ContentAlignment.TopRight
         '
         'Label250
         '
-        Me.Label250.Location = New System.Drawing.Point(25, ALARMLV_COLUMN_PROFILE_CURRENTLYLOW_ENABLED)
+        Me.Label250.Location = New System.Drawing.Point(25, 11)
         Me.Label250.Name = "Label250"
-        Me.Label250.Size = New System.Drawing.Size(77, ALARMLV_COLUMN_GAP)
+        Me.Label250.Size = New System.Drawing.Size(77, 13)
         Me.Label250.TabIndex = 430
         Me.Label250.Text = "1 pulse ="
         Me.Label250.TextAlign = System.Drawing.ContentAlignment.TopRight
@@ -1099,7 +1099,7 @@ Partial Class Form1
         Me.C2_LiveLabel.AutoSize = True
         Me.C2_LiveLabel.Location = New System.Drawing.Point(108, 63)
         Me.C2_LiveLabel.Name = "C2_LiveLabel"
-        Me.C2_LiveLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C2_LiveLabel.Size = New System.Drawing.Size(12, 13)
         Me.C2_LiveLabel.TabIndex = 429
         Me.C2_LiveLabel.Text = "x"
         '
@@ -1108,7 +1108,7 @@ Partial Class Form1
         Me.C2_Low_ThresholdUnitLabel.AutoSize = True
         Me.C2_Low_ThresholdUnitLabel.Location = New System.Drawing.Point(130, 209)
         Me.C2_Low_ThresholdUnitLabel.Name = "C2_Low_ThresholdUnitLabel"
-        Me.C2_Low_ThresholdUnitLabel.Size = New System.Drawing.Size(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, ALARMLV_COLUMN_GAP)
+        Me.C2_Low_ThresholdUnitLabel.Size = New System.Drawing.Size(12, 13)
         Me.C2_Low_ThresholdUnitLabel.TabIndex = 428
         Me.C2_Low_ThresholdUnitLabel.Text = "x"
     End Sub

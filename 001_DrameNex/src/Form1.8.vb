@@ -317,7 +317,7 @@ Partial Friend Class Form1
             this_table = N4_Tables(PressureControlTableNumber)
 
             ' The table may not be loaded yet, but the limits are still set.
-            If Not this_table Is Nothing Then .Value = this_table(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED) * pressure_resolution
+            If Not this_table Is Nothing Then .Value = this_table(10) * pressure_resolution
 
             .Enabled = True
 
@@ -350,12 +350,12 @@ Partial Friend Class Form1
                 this_table = N4_Tables(PressureControlTableNumber)
 
                 ' Writes only when the byte has actually changed.
-                If this_table(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED) <> newval Then
+                If this_table(10) <> newval Then
 
                     Comms.DiscardReadInFlight = True
 
-                    this_table(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED) = newval
-                    N4_CQAddWrite(PressureControlTableNumber, ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED, 1, None, 3)
+                    this_table(10) = newval
+                    N4_CQAddWrite(PressureControlTableNumber, 10, 1, None, 3)
 
                 End If
 
@@ -373,7 +373,7 @@ Partial Friend Class Form1
             ' ValueChanged from writing the value back.
             If .Enabled = True Then
                 .Enabled = False
-                .Value = ScaledPressureValue(Scaling(0), N4_Tables(PressureControlTableNumber)(ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED))
+                .Value = ScaledPressureValue(Scaling(0), N4_Tables(PressureControlTableNumber)(10))
                 .Enabled = True
             End If
         End With
@@ -578,14 +578,14 @@ Partial Friend Class Form1
 
                 this_table = N4_Tables(PressureControlTableNumber)
 
-                If (this_table(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED) And ALARMLV_COLUMN_REPEATDATASEND_ENABLED) <> newval Then
+                If (this_table(12) And 15) <> newval Then
 
                     Comms.DiscardReadInFlight = True
 
                     ' The inlet deadband sits in the low nibble, and &HF0 keeps the settle time in
                     ' the high nibble.
-                    this_table(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED) = (this_table(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED) And &HF0) Or newval
-                    N4_CQAddWrite(PressureControlTableNumber, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, 1, None, 3)
+                    this_table(12) = (this_table(12) And &HF0) Or newval
+                    N4_CQAddWrite(PressureControlTableNumber, 12, 1, None, 3)
 
                 End If
 
@@ -613,7 +613,7 @@ Partial Friend Class Form1
 
                 ' Sent as a direct write command rather than through N4_CQAddWrite, so the cached
                 ' pressure-control table is not updated here.
-                command = New Byte() {&H57, PressureControlTableNumber, &H0, ALARMLV_COLUMN_GAP, newval}
+                command = New Byte() {&H57, PressureControlTableNumber, &H0, 13, newval}
 
                 CommsQueue_AddCommand(command, CommsEvent.None, 1)
             End If
@@ -642,7 +642,7 @@ Partial Friend Class Form1
                 sent = True
 
                 ' Same direct write as the exhaust deadband, leaving the cached table unchanged.
-                command = New Byte() {&H57, PressureControlTableNumber, &H0, ALARMLV_COLUMN_PROFILE_AVAILABLE, newval}
+                command = New Byte() {&H57, PressureControlTableNumber, &H0, 14, newval}
 
                 CommsQueue_AddCommand(command, CommsEvent.None, 1)
             End If
@@ -668,7 +668,7 @@ Partial Friend Class Form1
                 N4_ExhaustValveCoefficientNUD.Value = COEFFICIENTSCALER * newval
                 sent = True
 
-                command = New Byte() {&H57, PressureControlTableNumber, &H0, ALARMLV_COLUMN_REPEATDATASEND_ENABLED, newval}
+                command = New Byte() {&H57, PressureControlTableNumber, &H0, 15, newval}
 
                 CommsQueue_AddCommand(command, CommsEvent.None, 1)
             End If
@@ -690,9 +690,9 @@ Partial Friend Class Form1
 
             ' Settle time goes into the high nibble while the masked low bits keep the inlet
             ' deadband. The value must be 0–15 to fit.
-            t(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED) = (t(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED) And ALARMLV_COLUMN_REPEATDATASEND_ENABLED) Or (CLng(N4_SettleTimeNUD.Value) << 4)
+            t(12) = (t(12) And 15) Or (CLng(N4_SettleTimeNUD.Value) << 4)
 
-            N4_CQAddWrite(PressureControlTableNumber, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, 1, None, 3)
+            N4_CQAddWrite(PressureControlTableNumber, 12, 1, None, 3)
 
         End If
 

@@ -111,17 +111,17 @@ Partial Friend Class Form1
 
     Private Sub N4_RemoteCommsTab_N4_MRT()
         ' Table 0 holds the three dial-out fields at offsets 23, 35 and 47, each
-        ' ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED bytes long.
+        ' 12 bytes long.
         Dim local_mr As Byte() = Logger_N4_Protocol.N4_Tables(0)
 
-        N4_Dialout1TextBox.MaxLength = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
-        N4_Dialout1TextBox.Text = ArrayToString(local_mr, 23, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, False)
+        N4_Dialout1TextBox.MaxLength = 12
+        N4_Dialout1TextBox.Text = ArrayToString(local_mr, 23, 12, False)
         N4_UpdateDialout1Warning()
-        N4_Dialout2TextBox.MaxLength = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
-        N4_Dialout2TextBox.Text = ArrayToString(local_mr, 35, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, False)
+        N4_Dialout2TextBox.MaxLength = 12
+        N4_Dialout2TextBox.Text = ArrayToString(local_mr, 35, 12, False)
         N4_UpdateDialout2Warning()
-        N4_Dialout3TextBox.MaxLength = ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED
-        N4_Dialout3TextBox.Text = ArrayToString(local_mr, 47, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, False)
+        N4_Dialout3TextBox.MaxLength = 12
+        N4_Dialout3TextBox.Text = ArrayToString(local_mr, 47, 12, False)
         N4_UpdateDialout3Warning()
         N4_UpdateDialOutNumber3Usage()
 
@@ -241,8 +241,8 @@ Partial Friend Class Form1
 
         ' Nulls pad the text to the full field, so a shorter number overwrites the old tail. The
         ' whole field is queued, not just the changed characters.
-        StringToArray(N4_Dialout1TextBox.Text.PadRight(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, vbNullChar), Logger_N4_Protocol.N4_Tables(0), 23)
-        N4_CQAddWrite(0, 23, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, EventHandlerTypes.CommsEvent.None, 1)
+        StringToArray(N4_Dialout1TextBox.Text.PadRight(12, vbNullChar), Logger_N4_Protocol.N4_Tables(0), 23)
+        N4_CQAddWrite(0, 23, 12, EventHandlerTypes.CommsEvent.None, 1)
         N4_UpdateDialout1Warning()
         N4_UpdateDialOutNumber3Usage()
     End Sub
@@ -268,8 +268,8 @@ Partial Friend Class Form1
         If Logger_N4_Protocol.N4_Tables(0) Is Nothing Then Exit Sub
         If Not N4_Dialout3TextBox.Enabled Then Exit Sub
 
-        StringToArray(N4_Dialout2TextBox.Text.PadRight(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, vbNullChar), Logger_N4_Protocol.N4_Tables(0), 35)
-        N4_CQAddWrite(0, 35, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, EventHandlerTypes.CommsEvent.None, 1)
+        StringToArray(N4_Dialout2TextBox.Text.PadRight(12, vbNullChar), Logger_N4_Protocol.N4_Tables(0), 35)
+        N4_CQAddWrite(0, 35, 12, EventHandlerTypes.CommsEvent.None, 1)
         N4_UpdateDialout2Warning()
         N4_UpdateDialOutNumber3Usage()
     End Sub
@@ -282,8 +282,8 @@ Partial Friend Class Form1
         If Logger_N4_Protocol.N4_Tables(0) Is Nothing Then Exit Sub
         If Not N4_Dialout3TextBox.Enabled Then Exit Sub
 
-        StringToArray(N4_Dialout3TextBox.Text.PadRight(ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, vbNullChar), Logger_N4_Protocol.N4_Tables(0), 47)
-        N4_CQAddWrite(0, 47, ALARMLV_COLUMN_PROFILE_LOWTONORMAL_ENABLED, EventHandlerTypes.CommsEvent.None, 1)
+        StringToArray(N4_Dialout3TextBox.Text.PadRight(12, vbNullChar), Logger_N4_Protocol.N4_Tables(0), 47)
+        N4_CQAddWrite(0, 47, 12, EventHandlerTypes.CommsEvent.None, 1)
         N4_UpdateDialout3Warning()
         N4_UpdateDialOutNumber3Usage()
     End Sub

@@ -477,7 +477,7 @@ Partial Friend Class Form1
             Select Case SignalStrength
                 Case 4, 5
                     CelloReguloToolStripMenuItem.Enabled = True
-                Case ALARMLV_COLUMN_GAP
+                Case 13
                     WaterSamplingValveToolStripMenuItem.Enabled = True
             End Select
 
