@@ -146,7 +146,7 @@ Partial Class Form1
         '
         'Ch1_ClearButton
         '
-        Ch1_ClearButton.Location = New System.Drawing.Point(214, COGRAPHHEIGHT)
+        Ch1_ClearButton.Location = New System.Drawing.Point(214, 36)
         Ch1_ClearButton.Name = "Ch1_ClearButton"
         Ch1_ClearButton.Size = New System.Drawing.Size(33, 23)
         Ch1_ClearButton.TabIndex = 11
@@ -281,7 +281,7 @@ Partial Class Form1
         Label293.AutoSize = True
         Label293.Location = New System.Drawing.Point(423, 71)
         Label293.Name = "Label293"
-        Label293.Size = New System.Drawing.Size(COGRAPHLEFT, 13)
+        Label293.Size = New System.Drawing.Size(28, 13)
         Label293.TabIndex = 70
         Label293.Text = "mins"
         '

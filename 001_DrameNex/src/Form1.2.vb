@@ -2,10 +2,6 @@ Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
     Implements IMessageFilter
 
-    ''' <summary>
-    ''' Besides sizing, this value is the MkII firmware threshold used in CommsEventHandler_N4_MRT,
-    ''' so changing it also changes which loggers count as MkII.
-    ''' </summary>
     Private Const COGRAPHWIDTH As Integer = 480
 
     Private Const ALARMLV_COLUMN_PROFILE_NORMALTOLOW_ENABLED As Integer = 10
@@ -181,7 +177,7 @@ Partial Friend Class Form1
         ' 4.85); at most 255*100+255 = 25755, which fits in a Short.
         CurrentFeatures_N4.Logger_Version = CShort((CInt(MRTTable(11)) * 100) + MRTTable(12))
         ' The threshold is 480, i.e. 4.80; MkIII below starts at &H1EF = 495.
-        CurrentFeatures_N4.Logger_MkII_OrLater = (CurrentFeatures_N4.Logger_Version >= COGRAPHWIDTH)
+        CurrentFeatures_N4.Logger_MkII_OrLater = (CurrentFeatures_N4.Logger_Version >= 480)
         CurrentFeatures_N4.Logger_MkIII_OrLater = (CurrentFeatures_N4.Logger_Version >= &H1EF)
         ' A big-endian word from bytes 68 and 69, divided by 4, e.g. &H01,&H00 gives 256 \ 4 = 64;
         ' at most 16383, which fits in a Short.

@@ -150,17 +150,17 @@ Partial Friend Class Form1
         ' top section.
         Select Case GetRemoteCommsModeFromCB()
             Case RemoteCommsMode.CSD
-                e.Graphics.DrawLine(Pens.Black, COGRAPHLEFT, COGRAPHLEFT, COGRAPHLEFT, 45)
-                e.Graphics.DrawLine(Pens.Black, COGRAPHLEFT, 45, LIVEINPUTPERSISTTIME, 45)
+                e.Graphics.DrawLine(Pens.Black, 28, 28, 28, 45)
+                e.Graphics.DrawLine(Pens.Black, 28, 45, LIVEINPUTPERSISTTIME, 45)
             Case RemoteCommsMode.SMS, RemoteCommsMode.GPRS_IP, RemoteCommsMode.Satellite
-                e.Graphics.DrawLine(Pens.Black, COGRAPHLEFT, COGRAPHLEFT, COGRAPHLEFT, 191)
-                e.Graphics.DrawLine(Pens.Black, COGRAPHLEFT, 45, LIVEINPUTPERSISTTIME, 45)
-                e.Graphics.DrawLine(Pens.Black, COGRAPHLEFT, 144, LIVEINPUTPERSISTTIME, 144)
-                e.Graphics.DrawLine(Pens.Black, COGRAPHLEFT, 191, LIVEINPUTPERSISTTIME, 191)
+                e.Graphics.DrawLine(Pens.Black, 28, 28, 28, 191)
+                e.Graphics.DrawLine(Pens.Black, 28, 45, LIVEINPUTPERSISTTIME, 45)
+                e.Graphics.DrawLine(Pens.Black, 28, 144, LIVEINPUTPERSISTTIME, 144)
+                e.Graphics.DrawLine(Pens.Black, 28, 191, LIVEINPUTPERSISTTIME, 191)
             Case RemoteCommsMode.WITS
-                e.Graphics.DrawLine(Pens.Black, COGRAPHLEFT, COGRAPHLEFT, COGRAPHLEFT, 144)
-                e.Graphics.DrawLine(Pens.Black, COGRAPHLEFT, 45, LIVEINPUTPERSISTTIME, 45)
-                e.Graphics.DrawLine(Pens.Black, COGRAPHLEFT, 144, LIVEINPUTPERSISTTIME, 144)
+                e.Graphics.DrawLine(Pens.Black, 28, 28, 28, 144)
+                e.Graphics.DrawLine(Pens.Black, 28, 45, LIVEINPUTPERSISTTIME, 45)
+                e.Graphics.DrawLine(Pens.Black, 28, 144, LIVEINPUTPERSISTTIME, 144)
         End Select
     End Sub
 

@@ -653,8 +653,8 @@ Partial Friend Class Form1
             If ResetLogger_N4_Obj.UseCurrentID Then
                 Dim address As Byte() = N4_Tables(0)
                 ' N4_Tables(0) must hold at least six bytes, since bytes 4 and 5 are copied into
-                ' this command. COGRAPHLEFT is used here only for its value, 28.
-                CommandString = {&H57, &H43, &H0, COGRAPHLEFT, address(4), address(5)}
+                ' this command.
+                CommandString = {&H57, &H43, &H0, 28, address(4), address(5)}
                 CommsQueue_AddCommand(CommandString, EventHandlerTypes.CommsEvent.None, 1)
             End If
             ' Both flags are stored before the reset command is queued, so they are already set

@@ -528,7 +528,7 @@ Partial Friend Class Form1
         Me.AlarmIconsAdvancedPictureBox.Image = CType(resources.GetObject("AlarmIconsAdvancedPictureBox.Image"), System.Drawing.Image)
         Me.AlarmIconsAdvancedPictureBox.Location = New System.Drawing.Point(562, 16)
         Me.AlarmIconsAdvancedPictureBox.Name = "AlarmIconsAdvancedPictureBox"
-        Me.AlarmIconsAdvancedPictureBox.Size = New System.Drawing.Size(COGRAPHHEIGHT, 24)
+        Me.AlarmIconsAdvancedPictureBox.Size = New System.Drawing.Size(36, 24)
         Me.AlarmIconsAdvancedPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.AlarmIconsAdvancedPictureBox.TabIndex = 10
         Me.AlarmIconsAdvancedPictureBox.TabStop = False
@@ -572,7 +572,7 @@ Partial Friend Class Form1
         Me.Label127.AutoSize = True
         Me.Label127.Location = New System.Drawing.Point(173, 45)
         Me.Label127.Name = "Label127"
-        Me.Label127.Size = New System.Drawing.Size(COGRAPHLEFT, 13)
+        Me.Label127.Size = New System.Drawing.Size(28, 13)
         Me.Label127.TabIndex = 5
         Me.Label127.Text = "mins"
         '
@@ -815,7 +815,7 @@ Partial Friend Class Form1
         '
         Me.AlarmsLVColumnHeader17.Text = "Advanced Alarms available"
         Me.AlarmsLVColumnHeader17.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
-        Me.AlarmsLVColumnHeader17.Width = COGRAPHHEIGHT
+        Me.AlarmsLVColumnHeader17.Width = 36
         '
         'ATabLVContextMenu
         '

@@ -25,7 +25,7 @@ Partial Class Form1
         Me.CurrentReservoirLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.CurrentReservoirLabel.Location = New System.Drawing.Point(117, 25)
         Me.CurrentReservoirLabel.Name = "CurrentReservoirLabel"
-        Me.CurrentReservoirLabel.Size = New System.Drawing.Size(COGRAPHHEIGHT, 13)
+        Me.CurrentReservoirLabel.Size = New System.Drawing.Size(36, 13)
         Me.CurrentReservoirLabel.TabIndex = 1
         Me.CurrentReservoirLabel.Text = "100 m"
         '
@@ -75,7 +75,7 @@ Partial Class Form1
         '
         'Label46
         '
-        Me.Label46.Location = New System.Drawing.Point(COGRAPHHEIGHT, 54)
+        Me.Label46.Location = New System.Drawing.Point(36, 54)
         Me.Label46.Name = "Label46"
         Me.Label46.Size = New System.Drawing.Size(69, 13)
         Me.Label46.TabIndex = 6
@@ -122,7 +122,7 @@ Partial Class Form1
         '
         'PumpTimeoutLabel
         '
-        Me.PumpTimeoutLabel.Location = New System.Drawing.Point(9, COGRAPHLEFT)
+        Me.PumpTimeoutLabel.Location = New System.Drawing.Point(9, 28)
         Me.PumpTimeoutLabel.Name = "PumpTimeoutLabel"
         Me.PumpTimeoutLabel.Size = New System.Drawing.Size(96, 13)
         Me.PumpTimeoutLabel.TabIndex = 3
@@ -312,7 +312,7 @@ Partial Class Form1
         '
         'Label99
         '
-        Me.Label99.Location = New System.Drawing.Point(15, COGRAPHHEIGHT)
+        Me.Label99.Location = New System.Drawing.Point(15, 36)
         Me.Label99.Name = "Label99"
         Me.Label99.Size = New System.Drawing.Size(108, 13)
         Me.Label99.TabIndex = 11
@@ -331,7 +331,7 @@ Partial Class Form1
         'Label100
         '
         Me.Label100.AutoSize = True
-        Me.Label100.Location = New System.Drawing.Point(187, COGRAPHHEIGHT)
+        Me.Label100.Location = New System.Drawing.Point(187, 36)
         Me.Label100.Name = "Label100"
         Me.Label100.Size = New System.Drawing.Size(29, 13)
         Me.Label100.TabIndex = 13

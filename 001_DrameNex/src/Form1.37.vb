@@ -493,7 +493,7 @@ Partial Friend Class Form1
         Me.InferenceOfFlow_AlarmEnableCheckBox.Location = New System.Drawing.Point(222, 204)
         Me.InferenceOfFlow_AlarmEnableCheckBox.Name = "InferenceOfFlow_AlarmEnableCheckBox"
         Me.InferenceOfFlow_AlarmEnableCheckBox.Size = New System.Drawing.Size(15, 14)
-        Me.InferenceOfFlow_AlarmEnableCheckBox.TabIndex = COGRAPHLEFT
+        Me.InferenceOfFlow_AlarmEnableCheckBox.TabIndex = 28
         Me.InferenceOfFlow_AlarmEnableCheckBox.UseVisualStyleBackColor = true
         'CurrentlyFTCLow_ClearButton
         Me.CurrentlyFTCLow_ClearButton.Location = New System.Drawing.Point(327, 152)
@@ -669,7 +669,7 @@ Partial Friend Class Form1
         Me.N4_StartStopControlButton.Location = New System.Drawing.Point(325, 6)
         Me.N4_StartStopControlButton.Name = "N4_StartStopControlButton"
         Me.N4_StartStopControlButton.Size = New System.Drawing.Size(75, 23)
-        Me.N4_StartStopControlButton.TabIndex = COGRAPHLEFT
+        Me.N4_StartStopControlButton.TabIndex = 28
         Me.N4_StartStopControlButton.Text = "Start Control"
         Me.N4_StartStopControlButton.UseVisualStyleBackColor = true
         'N4_ControlStatusLabel

@@ -192,7 +192,7 @@ Partial Class Form1
         'APNmodeLabel
         '
         Me.APNmodeLabel.AutoSize = True
-        Me.APNmodeLabel.Location = New System.Drawing.Point(COGRAPHWIDTH, 53)
+        Me.APNmodeLabel.Location = New System.Drawing.Point(480, 53)
         Me.APNmodeLabel.Name = "APNmodeLabel"
         Me.APNmodeLabel.Size = New System.Drawing.Size(61, 13)
         Me.APNmodeLabel.TabIndex = 4
@@ -203,7 +203,7 @@ Partial Class Form1
         Me.APNmodeComboBox.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.APNmodeComboBox.FormattingEnabled = True
         Me.APNmodeComboBox.Items.AddRange(New Object() {"Balance", "Failover"})
-        Me.APNmodeComboBox.Location = New System.Drawing.Point(COGRAPHWIDTH, 69)
+        Me.APNmodeComboBox.Location = New System.Drawing.Point(480, 69)
         Me.APNmodeComboBox.Name = "APNmodeComboBox"
         Me.APNmodeComboBox.Size = New System.Drawing.Size(86, 21)
         Me.APNmodeComboBox.TabIndex = 5
@@ -905,7 +905,7 @@ Partial Class Form1
         'SMSPollCheckBox
         '
         Me.SMSPollCheckBox.AutoSize = True
-        Me.SMSPollCheckBox.Location = New System.Drawing.Point(78, COGRAPHLEFT)
+        Me.SMSPollCheckBox.Location = New System.Drawing.Point(78, 28)
         Me.SMSPollCheckBox.Name = "SMSPollCheckBox"
         Me.SMSPollCheckBox.Size = New System.Drawing.Size(166, 17)
         Me.SMSPollCheckBox.TabIndex = 0
@@ -1081,7 +1081,7 @@ Partial Class Form1
         Me.ConfidMsgPanel2.Controls.Add(Me.ConfidMsgIntervalNUD)
         Me.ConfidMsgPanel2.Location = New System.Drawing.Point(6, 72)
         Me.ConfidMsgPanel2.Name = "ConfidMsgPanel2"
-        Me.ConfidMsgPanel2.Size = New System.Drawing.Size(323, COGRAPHLEFT)
+        Me.ConfidMsgPanel2.Size = New System.Drawing.Size(323, 28)
         Me.ConfidMsgPanel2.TabIndex = 8
         '
         'SendConfigMsgCheckBox

@@ -56,7 +56,7 @@ Partial Class Form1
         '
         Me.PagerSMS3TextBox.BackColor = System.Drawing.SystemColors.Window
         Me.PagerSMS3TextBox.ContextMenuStrip = Me.MSISDNContextMenuStrip
-        Me.PagerSMS3TextBox.Location = New System.Drawing.Point(38, COGRAPHLEFT)
+        Me.PagerSMS3TextBox.Location = New System.Drawing.Point(38, 28)
         Me.PagerSMS3TextBox.MaxLength = 16
         Me.PagerSMS3TextBox.Name = "PagerSMS3TextBox"
         Me.PagerSMS3TextBox.Size = New System.Drawing.Size(125, 20)
@@ -273,7 +273,7 @@ Partial Class Form1
         Me.ErrorCategoryInfoPictureBox.Name = "ErrorCategoryInfoPictureBox"
         Me.ErrorCategoryInfoPictureBox.Size = New System.Drawing.Size(18, 18)
         Me.ErrorCategoryInfoPictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
-        Me.ErrorCategoryInfoPictureBox.TabIndex = COGRAPHHEIGHT
+        Me.ErrorCategoryInfoPictureBox.TabIndex = 36
         Me.ErrorCategoryInfoPictureBox.TabStop = False
         '
         'Label69
@@ -569,7 +569,7 @@ Partial Class Form1
         Me.CO1WarningPanel.Controls.Add(Me.CO1WarningLabel)
         Me.CO1WarningPanel.Location = New System.Drawing.Point(6, 70)
         Me.CO1WarningPanel.Name = "CO1WarningPanel"
-        Me.CO1WarningPanel.Size = New System.Drawing.Size(199, COGRAPHHEIGHT)
+        Me.CO1WarningPanel.Size = New System.Drawing.Size(199, 36)
         Me.CO1WarningPanel.TabIndex = 25
         Me.CO1WarningPanel.Visible = False
         '
@@ -1052,7 +1052,7 @@ Partial Class Form1
         Me.CO2WarningPanel.Controls.Add(Me.CO2WarningLabel)
         Me.CO2WarningPanel.Location = New System.Drawing.Point(7, 70)
         Me.CO2WarningPanel.Name = "CO2WarningPanel"
-        Me.CO2WarningPanel.Size = New System.Drawing.Size(199, COGRAPHHEIGHT)
+        Me.CO2WarningPanel.Size = New System.Drawing.Size(199, 36)
         Me.CO2WarningPanel.TabIndex = 24
         Me.CO2WarningPanel.Visible = False
         '

@@ -102,7 +102,7 @@ Partial Class Form1
         '
         Me.C4_InletValueLabel.BackColor = System.Drawing.Color.Violet
         Me.C4_InletValueLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.C4_InletValueLabel.Location = New System.Drawing.Point(-1, COGRAPHHEIGHT)
+        Me.C4_InletValueLabel.Location = New System.Drawing.Point(-1, 36)
         Me.C4_InletValueLabel.Name = "C4_InletValueLabel"
         Me.C4_InletValueLabel.Size = New System.Drawing.Size(159, 23)
         Me.C4_InletValueLabel.TabIndex = 18
@@ -136,7 +136,7 @@ Partial Class Form1
         '
         Me.C4_OutletValueLabel.BackColor = System.Drawing.Color.Violet
         Me.C4_OutletValueLabel.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.C4_OutletValueLabel.Location = New System.Drawing.Point(0, COGRAPHHEIGHT)
+        Me.C4_OutletValueLabel.Location = New System.Drawing.Point(0, 36)
         Me.C4_OutletValueLabel.Name = "C4_OutletValueLabel"
         Me.C4_OutletValueLabel.Size = New System.Drawing.Size(160, 23)
         Me.C4_OutletValueLabel.TabIndex = 21
@@ -295,7 +295,7 @@ Partial Class Form1
         Me.C4_OutletProtectionWarningLabel.BackColor = System.Drawing.SystemColors.Control
         Me.C4_OutletProtectionWarningLabel.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.C4_OutletProtectionWarningLabel.ForeColor = System.Drawing.SystemColors.ControlDark
-        Me.C4_OutletProtectionWarningLabel.Location = New System.Drawing.Point(COGRAPHWIDTH, 7)
+        Me.C4_OutletProtectionWarningLabel.Location = New System.Drawing.Point(480, 7)
         Me.C4_OutletProtectionWarningLabel.Name = "C4_OutletProtectionWarningLabel"
         Me.C4_OutletProtectionWarningLabel.Size = New System.Drawing.Size(70, 35)
         Me.C4_OutletProtectionWarningLabel.TabIndex = 52
@@ -397,7 +397,7 @@ Partial Class Form1
         Me.C4_BypassValvePictureBox.InitialImage = Nothing
         Me.C4_BypassValvePictureBox.Location = New System.Drawing.Point(264, 362)
         Me.C4_BypassValvePictureBox.Name = "C4_BypassValvePictureBox"
-        Me.C4_BypassValvePictureBox.Size = New System.Drawing.Size(46, COGRAPHLEFT)
+        Me.C4_BypassValvePictureBox.Size = New System.Drawing.Size(46, 28)
         Me.C4_BypassValvePictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
         Me.C4_BypassValvePictureBox.TabIndex = 47
         Me.C4_BypassValvePictureBox.TabStop = False
@@ -539,7 +539,7 @@ Partial Class Form1
         Me.C4_OutletThresholdUnitsLabel.Location = New System.Drawing.Point(129, 29)
         Me.C4_OutletThresholdUnitsLabel.Name = "C4_OutletThresholdUnitsLabel"
         Me.C4_OutletThresholdUnitsLabel.Size = New System.Drawing.Size(15, 13)
-        Me.C4_OutletThresholdUnitsLabel.TabIndex = COGRAPHHEIGHT
+        Me.C4_OutletThresholdUnitsLabel.TabIndex = 36
         Me.C4_OutletThresholdUnitsLabel.Text = "m"
         Me.C4_OutletThresholdUnitsLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -623,7 +623,7 @@ Partial Class Form1
         Me.C4_LowPointTimeoutWarningLabel.Location = New System.Drawing.Point(97, 7)
         Me.C4_LowPointTimeoutWarningLabel.Name = "C4_LowPointTimeoutWarningLabel"
         Me.C4_LowPointTimeoutWarningLabel.Size = New System.Drawing.Size(122, 35)
-        Me.C4_LowPointTimeoutWarningLabel.TabIndex = COGRAPHLEFT
+        Me.C4_LowPointTimeoutWarningLabel.TabIndex = 28
         Me.C4_LowPointTimeoutWarningLabel.Text = "Low Points Timeout." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Fallback to Profiling"
         Me.C4_LowPointTimeoutWarningLabel.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.ToolTip1.SetToolTip(Me.C4_LowPointTimeoutWarningLabel, "Cleared when next alarm or confidence" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "message is received from a Low Po" & _
@@ -734,7 +734,7 @@ Partial Class Form1
         Me.C4_FlowThresholdUnitsLabel.Location = New System.Drawing.Point(129, 29)
         Me.C4_FlowThresholdUnitsLabel.Name = "C4_FlowThresholdUnitsLabel"
         Me.C4_FlowThresholdUnitsLabel.Size = New System.Drawing.Size(19, 13)
-        Me.C4_FlowThresholdUnitsLabel.TabIndex = COGRAPHHEIGHT
+        Me.C4_FlowThresholdUnitsLabel.TabIndex = 36
         Me.C4_FlowThresholdUnitsLabel.Text = "l/s"
         Me.C4_FlowThresholdUnitsLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
@@ -809,7 +809,7 @@ Partial Class Form1
         Me.C4_OutletOffsetTimeLabel.Location = New System.Drawing.Point(90, 29)
         Me.C4_OutletOffsetTimeLabel.Name = "C4_OutletOffsetTimeLabel"
         Me.C4_OutletOffsetTimeLabel.Size = New System.Drawing.Size(37, 13)
-        Me.C4_OutletOffsetTimeLabel.TabIndex = COGRAPHHEIGHT
+        Me.C4_OutletOffsetTimeLabel.TabIndex = 36
         Me.C4_OutletOffsetTimeLabel.Text = "5 mins"
         Me.C4_OutletOffsetTimeLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '

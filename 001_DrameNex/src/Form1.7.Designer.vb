@@ -149,7 +149,7 @@ Partial Class Form1
         Me.InletGroupBox.Location = New System.Drawing.Point(6, 182)
         Me.InletGroupBox.Name = "InletGroupBox"
         Me.InletGroupBox.Size = New System.Drawing.Size(570, 47)
-        Me.InletGroupBox.TabIndex = COGRAPHHEIGHT
+        Me.InletGroupBox.TabIndex = 36
         Me.InletGroupBox.TabStop = False
         Me.InletGroupBox.Text = "Inlet"
         '
@@ -558,7 +558,7 @@ Partial Class Form1
         Me.AlarmDecayPanel.Location = New System.Drawing.Point(306, 67)
         Me.AlarmDecayPanel.Name = "AlarmDecayPanel"
         Me.AlarmDecayPanel.Size = New System.Drawing.Size(264, 22)
-        Me.AlarmDecayPanel.TabIndex = COGRAPHHEIGHT
+        Me.AlarmDecayPanel.TabIndex = 36
         '
         'AlarmDecaySettingsPanel
         '
@@ -630,7 +630,7 @@ Partial Class Form1
         Me.AveragingTimeLabel.Location = New System.Drawing.Point(171, 44)
         Me.AveragingTimeLabel.Name = "AveragingTimeLabel"
         Me.AveragingTimeLabel.Size = New System.Drawing.Size(106, 13)
-        Me.AveragingTimeLabel.TabIndex = COGRAPHLEFT
+        Me.AveragingTimeLabel.TabIndex = 28
         Me.AveragingTimeLabel.Text = "samples   (10.3 secs)"
         '
         'TankLevelGroupBox
@@ -656,7 +656,7 @@ Partial Class Form1
         Me.TankLevelSettingsPanel.Location = New System.Drawing.Point(8, 17)
         Me.TankLevelSettingsPanel.Name = "TankLevelSettingsPanel"
         Me.TankLevelSettingsPanel.Size = New System.Drawing.Size(253, 48)
-        Me.TankLevelSettingsPanel.TabIndex = COGRAPHLEFT
+        Me.TankLevelSettingsPanel.TabIndex = 28
         '
         'Label123
         '
@@ -1118,7 +1118,7 @@ Partial Class Form1
         '
         Me.ZeroReservoirButton.Location = New System.Drawing.Point(207, 20)
         Me.ZeroReservoirButton.Name = "ZeroReservoirButton"
-        Me.ZeroReservoirButton.Size = New System.Drawing.Size(COGRAPHHEIGHT, 23)
+        Me.ZeroReservoirButton.Size = New System.Drawing.Size(36, 23)
         Me.ZeroReservoirButton.TabIndex = 6
         Me.ZeroReservoirButton.Text = "=0"
         Me.ZeroReservoirButton.UseVisualStyleBackColor = True

@@ -271,7 +271,7 @@ Partial Friend Class Form1
 		' The count read from offset 6 has to reach at least offset 33, because the update handler
 		' uses bytes 19-21, the alarm times at 22 and 27, and the current value at 32-33.
 		N4_CQAddRead(PressureControlTableNumber, 6, _
-					 COGRAPHLEFT, CommsEvent.N4_PresConTabUpdate, 1)
+					 28, CommsEvent.N4_PresConTabUpdate, 1)
 
 	End Sub
 

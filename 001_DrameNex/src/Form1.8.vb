@@ -458,11 +458,11 @@ Partial Friend Class Form1
                 LastIoFStartMinute = s
                 'scale into control profile
 
-                N4_Tables(PressureControlTableNumber)(COGRAPHHEIGHT) = s * 600 \ IoFinterval
+                N4_Tables(PressureControlTableNumber)(36) = s * 600 \ IoFinterval
 
-                ' The byte at COGRAPHHEIGHT holds the interval count, 40 in that example, and is
+                ' The byte at 36 holds the interval count, 40 in that example, and is
                 ' capped at 255.
-                N4_CQAddWrite(PressureControlTableNumber, COGRAPHHEIGHT, 1, CommsEvent.None, 1)
+                N4_CQAddWrite(PressureControlTableNumber, 36, 1, CommsEvent.None, 1)
 
                 .Enabled = False
                 .Value = New Date(2000, 1, 1, s \ 60, s Mod 60, 0)
