@@ -176,7 +176,7 @@ Partial Class Form1
         Label174.AutoSize = True
         Label174.Location = New System.Drawing.Point(324, 4)
         Label174.Name = "Label174"
-        Label174.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 26)
+        Label174.Size = New System.Drawing.Size(40, 26)
         Label174.TabIndex = 6
         Label174.Text = "Dial on" & ChrW(13) & ChrW(10) & "clear"
         Label174.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -186,7 +186,7 @@ Partial Class Form1
         Label173.AutoSize = True
         Label173.Location = New System.Drawing.Point(267, 4)
         Label173.Name = "Label173"
-        Label173.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 26)
+        Label173.Size = New System.Drawing.Size(40, 26)
         Label173.TabIndex = 5
         Label173.Text = "Dial on" & ChrW(13) & ChrW(10) & "alarm"
         Label173.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -206,7 +206,7 @@ Partial Class Form1
         Label171.AutoSize = True
         Label171.Location = New System.Drawing.Point(44, 11)
         Label171.Name = "Label171"
-        Label171.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
+        Label171.Size = New System.Drawing.Size(40, 13)
         Label171.TabIndex = 1
         Label171.Text = "Enable"
         Label171.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -923,7 +923,7 @@ Partial Class Form1
         '
         'Label83
         '
-        Label83.Location = New System.Drawing.Point(6, LIVEINPUTPERSISTTIME)
+        Label83.Location = New System.Drawing.Point(6, 40)
         Label83.Name = "Label83"
         Label83.Size = New System.Drawing.Size(107, 20)
         Label83.TabIndex = 2

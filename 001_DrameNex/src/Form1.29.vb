@@ -151,16 +151,16 @@ Partial Friend Class Form1
         Select Case GetRemoteCommsModeFromCB()
             Case RemoteCommsMode.CSD
                 e.Graphics.DrawLine(Pens.Black, 28, 28, 28, 45)
-                e.Graphics.DrawLine(Pens.Black, 28, 45, LIVEINPUTPERSISTTIME, 45)
+                e.Graphics.DrawLine(Pens.Black, 28, 45, 40, 45)
             Case RemoteCommsMode.SMS, RemoteCommsMode.GPRS_IP, RemoteCommsMode.Satellite
                 e.Graphics.DrawLine(Pens.Black, 28, 28, 28, 191)
-                e.Graphics.DrawLine(Pens.Black, 28, 45, LIVEINPUTPERSISTTIME, 45)
-                e.Graphics.DrawLine(Pens.Black, 28, 144, LIVEINPUTPERSISTTIME, 144)
-                e.Graphics.DrawLine(Pens.Black, 28, 191, LIVEINPUTPERSISTTIME, 191)
+                e.Graphics.DrawLine(Pens.Black, 28, 45, 40, 45)
+                e.Graphics.DrawLine(Pens.Black, 28, 144, 40, 144)
+                e.Graphics.DrawLine(Pens.Black, 28, 191, 40, 191)
             Case RemoteCommsMode.WITS
                 e.Graphics.DrawLine(Pens.Black, 28, 28, 28, 144)
-                e.Graphics.DrawLine(Pens.Black, 28, 45, LIVEINPUTPERSISTTIME, 45)
-                e.Graphics.DrawLine(Pens.Black, 28, 144, LIVEINPUTPERSISTTIME, 144)
+                e.Graphics.DrawLine(Pens.Black, 28, 45, 40, 45)
+                e.Graphics.DrawLine(Pens.Black, 28, 144, 40, 144)
         End Select
     End Sub
 

@@ -6,7 +6,7 @@ Partial Friend Class Form1
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponentPart10()
         Me.Label206.Name = "Label206"
-        Me.Label206.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
+        Me.Label206.Size = New System.Drawing.Size(40, 13)
         Me.Label206.TabIndex = 176
         Me.Label206.Text = "Enable"
         Me.Label206.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -81,7 +81,7 @@ Partial Friend Class Form1
         Me.Label204.AutoSize = True
         Me.Label204.Location = New System.Drawing.Point(381, 98)
         Me.Label204.Name = "Label204"
-        Me.Label204.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 26)
+        Me.Label204.Size = New System.Drawing.Size(40, 26)
         Me.Label204.TabIndex = 180
         Me.Label204.Text = "Dial on" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "alarm"
         Me.Label204.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -577,7 +577,7 @@ Partial Friend Class Form1
         Me.Label197.AutoSize = True
         Me.Label197.Location = New System.Drawing.Point(214, 105)
         Me.Label197.Name = "Label197"
-        Me.Label197.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
+        Me.Label197.Size = New System.Drawing.Size(40, 13)
         Me.Label197.TabIndex = 218
         Me.Label197.Text = "Enable"
         Me.Label197.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -652,7 +652,7 @@ Partial Friend Class Form1
         Me.Label201.AutoSize = True
         Me.Label201.Location = New System.Drawing.Point(381, 98)
         Me.Label201.Name = "Label201"
-        Me.Label201.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 26)
+        Me.Label201.Size = New System.Drawing.Size(40, 26)
         Me.Label201.TabIndex = 222
         Me.Label201.Text = "Dial on" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "alarm"
         Me.Label201.TextAlign = System.Drawing.ContentAlignment.TopCenter

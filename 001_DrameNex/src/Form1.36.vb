@@ -39,7 +39,7 @@ Partial Friend Class Form1
         Me.Label198.AutoSize = True
         Me.Label198.Location = New System.Drawing.Point(214, 105)
         Me.Label198.Name = "Label198"
-        Me.Label198.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
+        Me.Label198.Size = New System.Drawing.Size(40, 13)
         Me.Label198.TabIndex = 260
         Me.Label198.Text = "Enable"
         Me.Label198.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -90,7 +90,7 @@ Partial Friend Class Form1
         Me.Label215.AutoSize = True
         Me.Label215.Location = New System.Drawing.Point(381, 98)
         Me.Label215.Name = "Label215"
-        Me.Label215.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 26)
+        Me.Label215.Size = New System.Drawing.Size(40, 26)
         Me.Label215.TabIndex = 264
         Me.Label215.Text = "Dial on" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "alarm"
         Me.Label215.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -437,7 +437,7 @@ Partial Friend Class Form1
         Me.Label211.AutoSize = True
         Me.Label211.Location = New System.Drawing.Point(214, 105)
         Me.Label211.Name = "Label211"
-        Me.Label211.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
+        Me.Label211.Size = New System.Drawing.Size(40, 13)
         Me.Label211.TabIndex = 302
         Me.Label211.Text = "Enable"
         Me.Label211.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -488,7 +488,7 @@ Partial Friend Class Form1
         Me.Label222.AutoSize = True
         Me.Label222.Location = New System.Drawing.Point(381, 98)
         Me.Label222.Name = "Label222"
-        Me.Label222.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 26)
+        Me.Label222.Size = New System.Drawing.Size(40, 26)
         Me.Label222.TabIndex = 306
         Me.Label222.Text = "Dial on" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "alarm"
         Me.Label222.TextAlign = System.Drawing.ContentAlignment.TopCenter

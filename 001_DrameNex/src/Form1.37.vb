@@ -622,7 +622,7 @@ Partial Friend Class Form1
         Me.Label260.AutoSize = true
         Me.Label260.Location = New System.Drawing.Point(377, 19)
         Me.Label260.Name = "Label260"
-        Me.Label260.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 26)
+        Me.Label260.Size = New System.Drawing.Size(40, 26)
         Me.Label260.TabIndex = 1
         Me.Label260.Text = "Dial on" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "alarm"
         Me.Label260.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -638,7 +638,7 @@ Partial Friend Class Form1
         Me.Label262.AutoSize = true
         Me.Label262.Location = New System.Drawing.Point(210, 26)
         Me.Label262.Name = "Label262"
-        Me.Label262.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
+        Me.Label262.Size = New System.Drawing.Size(40, 13)
         Me.Label262.TabIndex = 2
         Me.Label262.Text = "Enable"
         Me.Label262.TextAlign = System.Drawing.ContentAlignment.TopCenter

@@ -484,7 +484,7 @@ Partial Class Form1
         Me.C4_InletTargetUnitsLabel.Location = New System.Drawing.Point(129, 5)
         Me.C4_InletTargetUnitsLabel.Name = "C4_InletTargetUnitsLabel"
         Me.C4_InletTargetUnitsLabel.Size = New System.Drawing.Size(15, 13)
-        Me.C4_InletTargetUnitsLabel.TabIndex = LIVEINPUTPERSISTTIME
+        Me.C4_InletTargetUnitsLabel.TabIndex = 40
         Me.C4_InletTargetUnitsLabel.Text = "m"
         Me.C4_InletTargetUnitsLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '

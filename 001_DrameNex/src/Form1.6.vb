@@ -117,7 +117,7 @@ Partial Friend Class Form1
         ' Logger reads are queued only after table 0 has been loaded. EM reads below wait on their
         ' own table in the same way.
         If Logger_N4_Protocol.N4_Tables(0) IsNot Nothing Then
-            Logger_N4_Protocol.N4_CQAddRead(64, LIVEINPUTPERSISTTIME, 1, EventHandlerTypes.CommsEvent.N4_LoggerPowerLive, 1)
+            Logger_N4_Protocol.N4_CQAddRead(64, 40, 1, EventHandlerTypes.CommsEvent.N4_LoggerPowerLive, 1)
             Logger_N4_Protocol.N4_CQAddRead(0, 19, 1, EventHandlerTypes.CommsEvent.N4_LoggerPowerStatus, 1)
         End If
         If Logger_N4_Protocol.N4_Tables(15) IsNot Nothing Then
@@ -179,7 +179,7 @@ Partial Friend Class Form1
     Private Sub N4_PowerTab_N4_LoggerPowerLive()
         ' The raw byte is shown as its decimal number with no scaling. The same text goes to both
         ' labels.
-        Dim s As String = Logger_N4_Protocol.N4_Tables(64)(LIVEINPUTPERSISTTIME)
+        Dim s As String = Logger_N4_Protocol.N4_Tables(64)(40)
         Logger_ExtPwr_LiveLabel.Text = s
         Logger_Battery_LiveLabel.Text = s
     End Sub

@@ -38,7 +38,7 @@ Partial Class Form1
         Me.BypassValveDisableLabel.Location = New System.Drawing.Point(109, 20)
         Me.BypassValveDisableLabel.Name = "BypassValveDisableLabel"
         Me.BypassValveDisableLabel.Size = New System.Drawing.Size(209, 13)
-        Me.BypassValveDisableLabel.TabIndex = LIVEINPUTPERSISTTIME
+        Me.BypassValveDisableLabel.TabIndex = 40
         Me.BypassValveDisableLabel.Text = "Disabled (Outlet && Inlet ranges must match)"
         '
         '_420FeedbackPanel
@@ -49,7 +49,7 @@ Partial Class Form1
         Me._420FeedbackPanel.Location = New System.Drawing.Point(0, 65)
         Me._420FeedbackPanel.Name = "_420FeedbackPanel"
         Me._420FeedbackPanel.Size = New System.Drawing.Size(570, 17)
-        Me._420FeedbackPanel.TabIndex = LIVEINPUTPERSISTTIME
+        Me._420FeedbackPanel.TabIndex = 40
         '
         'Label134
         '
@@ -226,7 +226,7 @@ Partial Class Form1
         Me.InletDisabledLabel.Location = New System.Drawing.Point(118, 20)
         Me.InletDisabledLabel.Name = "InletDisabledLabel"
         Me.InletDisabledLabel.Size = New System.Drawing.Size(136, 13)
-        Me.InletDisabledLabel.TabIndex = LIVEINPUTPERSISTTIME
+        Me.InletDisabledLabel.TabIndex = 40
         Me.InletDisabledLabel.Text = "Disabled (Premium Feature)"
         '
         'C4_OutletGroupBox
@@ -547,7 +547,7 @@ Partial Class Form1
         Me.OutletAltProfileDisabledLabel.Location = New System.Drawing.Point(92, 3)
         Me.OutletAltProfileDisabledLabel.Name = "OutletAltProfileDisabledLabel"
         Me.OutletAltProfileDisabledLabel.Size = New System.Drawing.Size(136, 13)
-        Me.OutletAltProfileDisabledLabel.TabIndex = LIVEINPUTPERSISTTIME
+        Me.OutletAltProfileDisabledLabel.TabIndex = 40
         Me.OutletAltProfileDisabledLabel.Text = "Disabled (Premium Feature)"
         '
         'AlarmDecayPanel
@@ -603,7 +603,7 @@ Partial Class Form1
         Me.AlarmDecayDisabledLabel.Location = New System.Drawing.Point(92, 3)
         Me.AlarmDecayDisabledLabel.Name = "AlarmDecayDisabledLabel"
         Me.AlarmDecayDisabledLabel.Size = New System.Drawing.Size(136, 13)
-        Me.AlarmDecayDisabledLabel.TabIndex = LIVEINPUTPERSISTTIME
+        Me.AlarmDecayDisabledLabel.TabIndex = 40
         Me.AlarmDecayDisabledLabel.Text = "Disabled (Premium Feature)"
         '
         'Label17
@@ -1031,7 +1031,7 @@ Partial Class Form1
         Me.Label50.AutoSize = True
         Me.Label50.Location = New System.Drawing.Point(202, 97)
         Me.Label50.Name = "Label50"
-        Me.Label50.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
+        Me.Label50.Size = New System.Drawing.Size(40, 13)
         Me.Label50.TabIndex = 11
         Me.Label50.Text = "(0-255)"
         '
@@ -1040,7 +1040,7 @@ Partial Class Form1
         Me.Label51.AutoSize = True
         Me.Label51.Location = New System.Drawing.Point(202, 73)
         Me.Label51.Name = "Label51"
-        Me.Label51.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
+        Me.Label51.Size = New System.Drawing.Size(40, 13)
         Me.Label51.TabIndex = 8
         Me.Label51.Text = "(0-255)"
         '
@@ -1049,7 +1049,7 @@ Partial Class Form1
         Me.Label52.AutoSize = True
         Me.Label52.Location = New System.Drawing.Point(202, 49)
         Me.Label52.Name = "Label52"
-        Me.Label52.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
+        Me.Label52.Size = New System.Drawing.Size(40, 13)
         Me.Label52.TabIndex = 5
         Me.Label52.Text = "(0-255)"
         '
@@ -1058,7 +1058,7 @@ Partial Class Form1
         Me.Label53.AutoSize = True
         Me.Label53.Location = New System.Drawing.Point(202, 25)
         Me.Label53.Name = "Label53"
-        Me.Label53.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
+        Me.Label53.Size = New System.Drawing.Size(40, 13)
         Me.Label53.TabIndex = 2
         Me.Label53.Text = "(0-255)"
         '

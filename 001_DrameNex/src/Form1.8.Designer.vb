@@ -52,7 +52,7 @@ Partial Class Form1
         Me.Label300.AutoSize = True
         Me.Label300.Location = New System.Drawing.Point(214, 105)
         Me.Label300.Name = "Label300"
-        Me.Label300.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
+        Me.Label300.Size = New System.Drawing.Size(40, 13)
         Me.Label300.TabIndex = 235
         Me.Label300.Text = "Enable"
         Me.Label300.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -127,7 +127,7 @@ Partial Class Form1
         Me.Label310.AutoSize = True
         Me.Label310.Location = New System.Drawing.Point(381, 98)
         Me.Label310.Name = "Label310"
-        Me.Label310.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 26)
+        Me.Label310.Size = New System.Drawing.Size(40, 26)
         Me.Label310.TabIndex = 239
         Me.Label310.Text = "Dial on" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "alarm"
         Me.Label310.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -593,7 +593,7 @@ Partial Class Form1
         Me.Label218.AutoSize = True
         Me.Label218.Location = New System.Drawing.Point(214, 105)
         Me.Label218.Name = "Label218"
-        Me.Label218.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 13)
+        Me.Label218.Size = New System.Drawing.Size(40, 13)
         Me.Label218.TabIndex = 344
         Me.Label218.Text = "Enable"
         Me.Label218.TextAlign = System.Drawing.ContentAlignment.TopCenter
@@ -668,7 +668,7 @@ Partial Class Form1
         Me.Label229.AutoSize = True
         Me.Label229.Location = New System.Drawing.Point(381, 98)
         Me.Label229.Name = "Label229"
-        Me.Label229.Size = New System.Drawing.Size(LIVEINPUTPERSISTTIME, 26)
+        Me.Label229.Size = New System.Drawing.Size(40, 26)
         Me.Label229.TabIndex = 348
         Me.Label229.Text = "Dial on" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "alarm"
         Me.Label229.TextAlign = System.Drawing.ContentAlignment.TopCenter

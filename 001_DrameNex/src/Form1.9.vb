@@ -196,8 +196,8 @@ Partial Friend Class Form1
         N4_APNUserNameTextBox.Text = ArrayToString(local_em, 101, 16, False)
         N4_APNPasswordTextBox.MaxLength = 16
         N4_APNPasswordTextBox.Text = ArrayToString(local_em, 117, 16, False)
-        N4_MQTTBrokerURLTextBox.MaxLength = LIVEINPUTPERSISTTIME
-        N4_MQTTBrokerURLTextBox.Text = ArrayToString(local_em, 133, LIVEINPUTPERSISTTIME, False)
+        N4_MQTTBrokerURLTextBox.MaxLength = 40
+        N4_MQTTBrokerURLTextBox.Text = ArrayToString(local_em, 133, 40, False)
         N4_MQTTBrokerPortTextBox.MaxLength = 5
         N4_MQTTBrokerPortTextBox.Text = ArrayToString(local_em, 173, 5, False)
         N4_MQTTBrokerUserNameTextBox.MaxLength = 16
