@@ -497,7 +497,7 @@ Partial Friend Class TerminalForm
                                 Case ModemMake.SierraWireless
                                     ' SW can handle 4G in CCED
                                     If ModemCmd("AT+CCED=0,3", -1) Then Exit While
-                                    If ParseModemError(Rx) = TRYMODEMCOMMS Then
+                                    If ParseModemError(Rx) = 30 Then
                                         If ModemCmd("AT+CCED=0,1", -1) Then Exit While
                                     End If
                                     modemeq = DecodeCCED(Rx, activeBands)

@@ -122,7 +122,7 @@ ExitCommsSession:
         If Form1a.FunctionKeysObj Is Nothing Then
             Form1a.FunctionKeysObj = New FunctionKeysForm
             ' Opens 300 px to the right and 30 px below the terminal.
-            Form1a.FunctionKeysObj.Location = Me.Location + New System.Drawing.Size(300, TRYMODEMCOMMS)
+            Form1a.FunctionKeysObj.Location = Me.Location + New System.Drawing.Size(300, 30)
             Form1a.FunctionKeysObj.Show()
         Else
             Form1a.FunctionKeysObj.Close()
