@@ -531,6 +531,7 @@ Module Simulator_C4
                             Simu_Memory(&H60) = Simu_Memory(&H60) Or &H40
                             CommsTimeout = EPMODETIMEOUT
                             LastEP_B_Seq = -1
+                            LastEP_P_Seq = -1
                             LastEP_W_Seq = -1
                             ' Unless no password is set, EP commands other than Q, V and z need a
                             ' z packet carrying the password first.
@@ -724,10 +725,16 @@ Module Simulator_C4
                         TxCTLine("")
                         ' D takes a four-digit hex start and end, padded with F. "D10" dumps
                         ' &H10FF to &HFFFF, and "D" alone dumps the single byte &HFFFF. Non-hex
-                        ' digits make Convert.ToUInt16 throw.
+                        ' digits answer EH?.
                         Dim start As String = Left(Mid(cmd, 2) & "FFFFFFFF", 8)
-                        Dim FromAddress As Integer = Convert.ToUInt16(Left(start, 4), 16)
-                        Dim ToAddress As Integer = Convert.ToUInt16(Right(start, 4), 16)
+                        Dim FromAddress, ToAddress As Integer
+                        Try
+                            FromAddress = Convert.ToUInt16(Left(start, 4), 16)
+                            ToAddress = Convert.ToUInt16(Right(start, 4), 16)
+                        Catch ex As Exception
+                            TxCTResultString("EH?")
+                            Exit Select
+                        End Try
                         Dim op As UInt16 = 0
                         Dim line As Short = 0
                         Dim s As String = ""
@@ -863,7 +870,12 @@ Module Simulator_C4
                     Case "M"
                         ' The address is padded with F: "M" alone opens &HFFFF and "M12" opens
                         ' &H12FF.
-                        MemoryModifyAddress = Convert.ToUInt16(Left(Mid(cmd, 2) & "FFFF", 4), 16)
+                        Try
+                            MemoryModifyAddress = Convert.ToUInt16(Left(Mid(cmd, 2) & "FFFF", 4), 16)
+                        Catch ex As Exception
+                            TxCTResultString("EH?")
+                            Exit Select
+                        End Try
                         PresentMemoryLocation()
                         InputMode = CTInputMode.MemoryModify
                         Exit Sub
@@ -1961,7 +1973,7 @@ Module Simulator_C4
                             End If
                             Select Case ChanType
                                 Case Logger_C4_Protocol.ChType.State
-                                    If (timeofday Mod IntervalPeriod) <> 0 Then
+                                    If (timeofday Mod IntervalPeriod) = 0 Then
                                         If FirstHeader(ChanNum) Then
                                             WriteHeader()
                                             LogvalueMax = UInt16.MaxValue
@@ -2066,7 +2078,7 @@ Module Simulator_C4
                                                         WriteDataByteAndInc(SummaryMin(ChanNum))
                                                         Dim a As Integer = SummaryTotal(ChanNum) / SummaryCount(ChanNum)
                                                         WriteDataByteAndInc(a)
-                                                        WriteDataByteAndInc(((SummaryCount(ChanNum) * SummarySquaredTotal(ChanNum)) - SummaryTotal(ChanNum) ^ 2) ^ 0.5 / SummaryCount(ChanNum))
+                                                        WriteDataByteAndInc(((CLng(SummaryCount(ChanNum)) * SummarySquaredTotal(ChanNum)) - SummaryTotal(ChanNum) ^ 2) ^ 0.5 / SummaryCount(ChanNum))
                                                         ClearSummary(ChanNum)
                                                         Simu_Memory(&HA2 + ChanAddress) = 0
                                                         Simu_Memory(&HA3 + ChanAddress) = a And 255

@@ -181,6 +181,44 @@ Public Class LoggerMenuJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub SimulatedLoggerLogsStateAtItsIntervalAndSummariesOfMinutes()
+        Dim f = StartMainWindow()
+        Dim volts = Options.CurrentOptions.SimuControlVoltage(0)
+        Try
+            UseSimulator(f, "C401")
+            ' the simulated clock stepped as its timer steps it, from a set time
+            Simulator_C4.SimuEnableClock(False)
+            Dim clock = GetType(Simulator_C4).GetField("Clock", BindingFlags.NonPublic Or BindingFlags.Static)
+            Dim tick = GetType(Simulator_C4).GetMethod("ClockTimer_Tick", BindingFlags.NonPublic Or BindingFlags.Static)
+            Dim runTo = Sub(t As Date)
+                            Do While CDate(clock.GetValue(Nothing)) < t
+                                tick.Invoke(Nothing, {Nothing, EventArgs.Empty})
+                            Loop
+                        End Sub
+            ' a State channel logged every minute: nothing before the minute, one record at it
+            clock.SetValue(Nothing, #1/1/2026 10:00:58 AM#)
+            StartSimulatedLogging(Logger_C4_Protocol.ChType.State, 1, 1)
+            runTo(#1/1/2026 10:00:59 AM#.AddMilliseconds(500))
+            Assert.Equal(0, SimChannelBytes(0))
+            runTo(#1/1/2026 10:01:00 AM#)
+            Dim atMinute = SimChannelBytes(0)
+            Assert.NotEqual(0, atMinute)
+            runTo(#1/1/2026 10:01:02 AM#)
+            Assert.Equal(atMinute, SimChannelBytes(0))
+            ' a Summary channel of 5 minutes at 200: the first record holds 300 samples
+            Simulator_C4.Simu_Memory(&H60) = Simulator_C4.Simu_Memory(&H60) And CByte(&HFE)
+            Options.CurrentOptions.SimuControlVoltage(0) = 200
+            clock.SetValue(Nothing, #1/1/2026 11:04:59 AM#)
+            StartSimulatedLogging(Logger_C4_Protocol.ChType.Summary_LoRes, 5, 1)
+            runTo(#1/1/2026 11:10:00 AM#)
+            Assert.Equal(200, CInt(Simulator_C4.Simu_Memory(&HA3)))   ' its mean, the last value logged
+        Finally
+            Options.CurrentOptions.SimuControlVoltage(0) = volts
+            EndTest(f)
+        End Try
+    End Sub
+
     ' ---------- J10 View logs ----------
 
     <Fact>

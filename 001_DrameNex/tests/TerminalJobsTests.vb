@@ -168,6 +168,49 @@ Public Class TerminalJobsTests
     End Sub
 
     <Fact>
+    Public Sub T1_OnTheSimulatorABadAddressAnswersEhAndAnEpSessionCanStartWithTheNotepad()
+        Dim f = StartMainWindow()
+        Try
+            f.SimulatorRunToolStripMenuItem.PerformClick()
+            PumpUntil(Function() f.TerminalToolStripMenuItem.Enabled, "terminal offered")
+            f.TerminalToolStripMenuItem.PerformClick()
+            PumpUntil(Function() Form1a.TerminalObj IsNot Nothing AndAlso Form1a.TerminalObj.Visible, "terminal shown")
+            Dim t = Form1a.TerminalObj
+            TypeKeys(t, vbCr)
+            PumpUntil(Function() Simulator_C4.Simu_RxBufferCount = 0, "the logger woken")
+            TypeKeys(t, "T")
+            PumpUntil(Function() t.CharTextBox.Text.Contains("]"), "the logger's monitor prompt")
+            ' the dump and modify commands with an address that is not hex
+            For Each cmd In {"DZZ", "MZZ"}
+                t.Edit_ClearAllToolStripMenuItem.PerformClick()
+                TypeKeys(t, cmd & vbCr)
+                PumpUntil(Function() t.CharTextBox.Text.Contains("EH?"), cmd & " refused")
+            Next
+            ' the notepad's first line, written at the monitor
+            TypeKeys(t, "W" & vbCr)
+            PumpUntil(Function() t.CharTextBox.Text.Contains("NOTEPAD"), "notepad prompt")
+            TypeKeys(t, "Site A" & vbCr)
+            PumpUntil(Function() t.CharTextBox.Text.Contains("Site A"), "the line echoed")
+            TypeKeys(t, "Q" & vbCr)
+            PumpUntil(Function() (Simulator_C4.Simu_Memory(&H60) And &H4A) = 0 AndAlso Simulator_C4.Simu_RxBufferCount = 0, "the logger asleep")
+            ' an EP session whose first packet reads the notepad from its start (sequence 0), its reply seen in the comms window
+            t.ShowCommsToolStripMenuItem.PerformClick()
+            PumpUntil(Function() Form1a.ShowCommsObj IsNot Nothing AndAlso Form1a.ShowCommsObj.Visible, "comms window")
+            TypeKeys(t, vbCr)
+            PumpUntil(Function() Simulator_C4.Simu_RxBufferCount = 0, "the logger woken again")
+            TypeKeys(t, "L")
+            PumpUntil(Function() Simulator_C4.Simu_RxBufferCount = 0, "EP mode")
+            Dim packet As Byte() = {4, Simulator_C4.Simu_Memory(&H6A), AscW("P"c), 0, 0}
+            packet(4) = CByte(CalculateChecksum(packet, 4) And &HFF)
+            Comms.LoggedSerialBufferWrite(packet, 0, packet.Length)
+            PumpUntil(Function() Form1a.ShowCommsObj.CommsRichTextBox.Text.Contains("Site A"), "the notepad's first line")
+            Form1a.ShowCommsObj.Close()
+        Finally
+            CloseAll(f)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub T2_PortSettingsSetTheRateAndControlLines()
         StartStandIn()
         Dim f = StartMainWindow()
